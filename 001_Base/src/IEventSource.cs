@@ -1,0 +1,6 @@
+using System;
+
+public interface IEventSource<TArgs> where TArgs: EventArgs 
+{
+    void Raise();
+}

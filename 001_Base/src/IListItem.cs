@@ -1,0 +1,44 @@
+using System.Windows.Forms;
+
+public interface IListItem
+{
+    string Title
+    {
+        get;
+    }
+    string Subtitle
+    {
+        get;
+    }
+    /// <summary>
+    /// the file name with extension
+    /// </summary>
+    string FileName
+    {
+        get;
+    }
+    /// <summary>
+    /// popup menu
+    /// </summary>
+    ContextMenu ContextActions
+    {
+        get;
+    }
+
+    bool IsSelectable
+    {
+        get;
+    }
+
+    /// <summary>
+    /// Returns array of details for this item
+    /// </summary>
+    /// <returns></returns>
+    string[] GetRowValues();
+
+    /// <summary>
+    /// Returns array of columns headers for result list
+    /// </summary>
+    /// <returns></returns>
+    ColumnHeader[] GetColumnHeaders();
+}

@@ -1,0 +1,45 @@
+Imports System.Windows.Forms
+Imports Microsoft.Win32
+Imports System
+Imports Interfaces
+Imports System.Management
+Imports Localizator
+Imports Utils
+
+Public Class CurrentUserIntervalTweak
+    Implements IIntervalSelecter
+
+    Public ReadOnly Property Title As String Implements IIntervalSelecter.Caption
+        Get
+            Return SG.Tr(StringTable.Decode("╞", 5), 2326)
+        End Get
+    End Property
+    Public ReadOnly Property Description As String Implements IIntervalSelecter.Details
+        Get
+            Return Nothing
+        End Get
+    End Property
+    Public Property Value As Integer Implements IIntervalSelecter.Value
+        Get
+            Return Convert.ToInt32(RegistryTweakHelpers.ReadValue(Registry.CurrentUser, StringTable.Decode("╚╒", 2), StringTable.Decode("╚╓", 6), 400))
+        End Get
+        Set(ByVal value As Integer)
+            RegistryTweakHelpers.SetValueCreatingKey(Registry.CurrentUser, StringTable.Decode("╥╗", 7), StringTable.Decode("╥╚", 8), value, RegistryValueKind.String)
+        End Set
+    End Property
+    Public ReadOnly Property Maximum As Integer Implements IIntervalSelecter.Maximum
+        Get
+            Return 1000
+        End Get
+    End Property
+    Public ReadOnly Property Minimum As Integer Implements IIntervalSelecter.Minimum
+        Get
+            Return 0
+        End Get
+    End Property
+    Public ReadOnly Property [Step] As Integer Implements IIntervalSelecter.Step_
+        Get
+            Return 100
+        End Get
+    End Property
+End Class

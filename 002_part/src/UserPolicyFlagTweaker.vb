@@ -1,0 +1,31 @@
+Public Class UserPolicyFlagTweaker
+    Inherits RegistryHelper
+    Implements Interfaces.IBooleanTweaker
+
+
+    Public ReadOnly Property Title() As String Implements Interfaces.IBooleanTweaker.Name
+        Get
+            Return Localizator.SG.Tr("", 2414)
+
+        End Get
+    End Property
+
+    Public ReadOnly Property Description() As String Implements Interfaces.IBooleanTweaker.TweakToolTip
+        Get
+            Return Localizator.SG.Tr("", 2415)
+
+        End Get
+    End Property
+
+    Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.Parameter
+        Get
+            _rootKey = Microsoft.Win32.Registry.CurrentUser
+            Return DwordFlags.IsFlagSet("", "")
+        End Get
+        Set(ByVal value As Boolean)
+            _rootKey = Microsoft.Win32.Registry.CurrentUser
+            DwordFlags.SetFlag("", "", value)
+        End Set
+    End Property
+
+End Class

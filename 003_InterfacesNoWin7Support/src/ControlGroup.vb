@@ -1,0 +1,111 @@
+Public Class ControlGroup
+
+	Private Const space As Integer = 10
+	Private Const defaultColumnCount As Integer = 4
+	Private Const minPaddning As Integer = 5
+
+	Private _columnCount As Integer
+	Private ReadOnly _tlpControls As TableLayoutPanel
+	Private _oldWidth As Integer
+	Private ReadOnly _enableTlpHeight As Boolean
+
+	Public Sub New(ByVal Name As String, ByVal ParamArray Controls() As Control)
+		Me.New(Name, 4, False, 0, Controls)
+	End Sub
+
+	Public Sub New(ByVal Height As Integer, ByVal Name As String, ByVal ParamArray Controls() As Control)
+		Me.New(Name, 4, True, Height, Controls)
+	End Sub
+
+	Public Sub New(ByVal Name As String, ByVal ColumnCount As Integer, ByVal ParamArray Controls() As Control)
+		Me.New(Name, ColumnCount, False, 0, Controls)
+	End Sub
+
+	Public Sub New(ByVal Name As String, ByVal ColumnCount As Integer, ByVal enableTlpHeight As Boolean, ByVal Height As Integer, ByVal ParamArray Controls() As Control)
+		MyBase.New(Name)
+		InitializeComponent()
+
+		BackColor = Color.Transparent
+		_oldWidth = Width
+		_tlpControls = New TableLayoutPanel
+		_columnCount = ColumnCount
+		_enableTlpHeight = enableTlpHeight
+
+		Me.Height = Height
+
+		AddHandler SizeChanged, AddressOf ControlGroup_SizeChanged
+
+		arControlProc(Controls)
+	End Sub
+
+	Private Sub ControlGroup_SizeChanged(ByVal sender As Object, ByVal e As EventArgs)
+		If _oldWidth = Width Then
+			Return
+		End If
+		_oldWidth = Width
+		_tlpControls.Width = Width - minPaddning
+	End Sub
+
+	Private Sub arControlProc(ByVal ParamArray Controls() As Control)
+		' настройка таблицы
+		If (Controls.Length = 1) Then
+			_columnCount = 1
+		End If
+		_tlpControls.Margin = New Windows.Forms.Padding(0, 0, 0, 0)
+		_tlpControls.ColumnCount = _columnCount
+		_tlpControls.ColumnStyles.Clear()
+		For i As Integer = 0 To _columnCount - 1
+			_tlpControls.ColumnStyles.Add(New ColumnStyle(SizeType.Percent, 100.0F / _columnCount))
+		Next
+		_tlpControls.Location = New Point(space, 5 + _headerLabel.Height)
+		_tlpControls.RowCount = Controls.Length \ _columnCount + If(Controls.Length Mod _columnCount > 0, 1, 0)
+		Dim W As Integer = 0
+
+		' заполнение таблицы
+		For i As Integer = 0 To Controls.Length - 1
+			_tlpControls.Controls.Add(Controls(i), i Mod _columnCount, i \ _columnCount)
+
+			If (i Mod _columnCount <> 0) Then
+				Continue For
+			End If
+
+			Dim ht As Integer = Controls(i).Height
+			Dim hnext As Integer = 0
+
+			If Controls.Length > i + 1 AndAlso Controls(i + 1) IsNot Nothing Then
+				hnext = Controls(i + 1).Height
+			End If
+
+			W += If(ht > hnext, ht, hnext)
+		Next
+
+		For i As Integer = 0 To _tlpControls.RowCount - 1
+			Dim ht As Integer = Controls(i * _columnCount).Height
+			Dim hnext As Integer = 0
+
+			If Controls.Length > i * _columnCount + 1 Then
+				hnext = Controls(i * _columnCount + 1).Height
+			End If
+
+			Dim ih As Integer = If((ht > hnext), ht, hnext)
+			_tlpControls.RowStyles.Add(New RowStyle(SizeType.Percent, ih / CSng(W)))
+		Next
+
+		Dim totalHeight As Integer = CInt(Fix(W * 1.2))
+
+		_tlpControls.Height = totalHeight
+
+		If (Not [_enableTlpHeight]) Then
+			Height = totalHeight + space + _headerLabel.Height
+		End If
+
+		If _columnCount = 1 Then
+			For i As Integer = 0 To Controls.Length - 1
+				Controls(i).Dock = DockStyle.Fill
+			Next
+		End If
+
+		Me.Controls.Add(_tlpControls)
+	End Sub
+
+End Class
