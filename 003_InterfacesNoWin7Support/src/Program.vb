@@ -1,0 +1,8 @@
+Friend Module Program
+    <STAThread()>
+    Public Sub Main()
+        Application.EnableVisualStyles()
+        Application.SetCompatibleTextRenderingDefault(False)
+        Application.Run(New Form())
+    End Sub
+End Module
