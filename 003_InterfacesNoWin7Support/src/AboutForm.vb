@@ -25,7 +25,7 @@ Partial Public Class AboutForm
 
         AddHandler lblLicence.LinkClicked, AddressOf _lnkWebsite_LinkClicked
 
-        AddHandler LicenseActivator.a, AddressOf CheckLicense
+        AddHandler LicenseActivator.RegKeyChanged, AddressOf CheckLicense
 
         Me.ClientSize = New Size(420, Me.ClientSize.Height)
 

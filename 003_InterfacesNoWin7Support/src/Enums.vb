@@ -4,6 +4,7 @@ Public Enum EntryKind As Integer
     File = 2
     Link = 3
     Registry = 4
+    None2 = -1
 End Enum
 
 <Flags>
@@ -24,6 +25,7 @@ Public Enum AccessFlags As Integer
     Cached = 13
     Exclusive = 14
     [Default] = 15
+    All = 15
 End Enum
 
 Public Enum Alignment As Integer

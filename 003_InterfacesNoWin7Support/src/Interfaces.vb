@@ -8,3 +8,7 @@ Public Interface ISettingItem
     Sub Apply()
     Sub Revert()
 End Interface
+
+' A panel that shows the main window's reminders (ReminderPanel).
+Public Interface IAlertPanel
+End Interface

@@ -51,6 +51,12 @@ Public Class MessageBar
         End Set
     End Property
 
+    Public ReadOnly Property a() As AlertItem
+        Get
+            Return m_Item
+        End Get
+    End Property
+
     Private Function GetCaptionColor() As Color
         Select Case m_Item.Severity
             Case AlertSeverity.Information

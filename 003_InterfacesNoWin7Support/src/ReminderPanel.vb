@@ -197,8 +197,8 @@ Public Class ReminderPanel
             For Each item As AlertItem In activeItems
                 If Not HasBarFor(item) Then
                     Dim bar As New MessageBar(item)
-                    AddHandler bar.a, AddressOf Bar_Hidden
-                    AddHandler bar.b, AddressOf Bar_Closed
+                    AddHandler bar.CloseClicked, AddressOf Bar_Hidden
+                    AddHandler bar.ActionInvoked, AddressOf Bar_Closed
                     bar.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
                     Me.Controls.Add(bar)
                 End If

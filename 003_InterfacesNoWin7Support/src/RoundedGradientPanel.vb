@@ -234,4 +234,21 @@ Public Class RoundedGradientPanel
 		Return Decimal.ToInt32(Decimal.Floor(Decimal.Parse(Dbldata.ToString)))
 	End Function
 
+	' The outline of the panel: its client rectangle with the corners rounded by EffectiveCornerRadius.
+	Private Function GetCornerRectangle() As GraphicsPath
+		Dim path As New GraphicsPath()
+		Dim bounds As Rectangle = New Rectangle(0, 0, Math.Max(Me.ClientRectangle.Width - 1, 1), Math.Max(Me.ClientRectangle.Height - 1, 1))
+		Dim diameter As Integer = Me.EffectiveCornerRadius * 2
+		If diameter <= 0 Then
+			path.AddRectangle(bounds)
+			Return path
+		End If
+		path.AddArc(bounds.Left, bounds.Top, diameter, diameter, 180, 90)
+		path.AddArc(bounds.Right - diameter, bounds.Top, diameter, diameter, 270, 90)
+		path.AddArc(bounds.Right - diameter, bounds.Bottom - diameter, diameter, diameter, 0, 90)
+		path.AddArc(bounds.Left, bounds.Bottom - diameter, diameter, diameter, 90, 90)
+		path.CloseFigure()
+		Return path
+	End Function
+
 End Class

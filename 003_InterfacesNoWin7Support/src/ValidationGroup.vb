@@ -5,7 +5,7 @@ Public Class ValidationGroup
 
 	Public Event ValidityChanged As EventHandler
 
-	Public Sub AddValidator(ByVal validator As IStartable)
+	Public Sub AddValidator(ByVal validator As ValidatorBase)
 		_validators.Add(validator)
 		AddHandler validator.ValidityChanged, AddressOf UpdateState
 		UpdateState(Nothing, Nothing)
@@ -17,7 +17,7 @@ Public Class ValidationGroup
 	End Sub
 
 	Public Function IsValid() As Boolean
-		For Each validator As IStartable In _validators
+		For Each validator As ValidatorBase In _validators
 			If Not validator.IsValid() Then Return False
 		Next
 		Return True
