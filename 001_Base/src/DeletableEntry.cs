@@ -92,6 +92,13 @@ public class DeletableEntry : EventArgs, IListItem ,Interfaces.IBooleanTweaker
             {
             }
         }
+        try
+        {
+            directory.Delete(); // the folder goes too once it is empty (an "empty folder" finding is otherwise never removed)
+        }
+        catch
+        {
+        }
     }
 
     
@@ -283,6 +290,13 @@ public class DeletableEntry : EventArgs, IListItem ,Interfaces.IBooleanTweaker
             ErrorLogger.b(ex);
         }
     }
+
+    // the ticked state, as ScanView (a) and the results list (Value) set it
+    public bool a { get { return this.Subtitle; } set { this.Subtitle = value; } }
+    public bool g { get; set; }
+    public bool Value { get { return this.Subtitle; } set { this.Subtitle = value; } }
+    public string Name { get { return this.filePath; } }
+    public string Description { get { return this.displayText; } }
 
     public override string ToString()
     {

@@ -37,7 +37,14 @@ public class DiskDrive
 		get
 		{
 			long g, h, i;
-			return KernelNativeMethods.GetDiskFreeSpaceEx(VolumeLabel, out i, out h, out g) ? g : 0;
+			try
+			{
+				return KernelNativeMethods.GetDiskFreeSpaceEx(RootPath, out i, out h, out g) ? g : 0;
+			}
+			catch (System.Exception ex) when (ex is System.DllNotFoundException || ex is System.EntryPointNotFoundException)
+			{
+				return new System.IO.DriveInfo(RootPath).TotalFreeSpace; // no kernel32 here: the file system tells it
+			}
 		}
 	}
 

@@ -41,4 +41,10 @@ public interface IListItem
     /// </summary>
     /// <returns></returns>
     ColumnHeader[] GetColumnHeaders();
+
+    /// <summary>ticked in the results (ScanView)</summary>
+    bool a { get; set; }
+
+    /// <summary>just added (true) or taken off (false) when ScanView reports the change</summary>
+    bool g { get; set; }
 }

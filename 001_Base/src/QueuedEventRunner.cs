@@ -5,7 +5,7 @@ using System.Collections.Generic;
 using System.Runtime.CompilerServices;
 using INT;
 
-internal class QueuedEventRunner<TItem> : ScanWorker<TItem> where TItem : EventArgs, IListItem
+internal class QueuedEventRunner<TItem> : ScanWorker<TItem> where TItem : EventArgs, IListItem, IQueuedItem
 {
     private List<TItem> _MyCollections;
     
@@ -15,7 +15,7 @@ internal class QueuedEventRunner<TItem> : ScanWorker<TItem> where TItem : EventA
     public QueuedEventRunner(List<TItem> Collections)
     {
         _MyCollections = Collections;
-        this.Finished = false;
+        this.IsRunning = false;
     }
     
     /// <summary>

@@ -30,7 +30,7 @@ public abstract class ScanWorker<T0> : IEventSource<T0>, IScanWorker where T0 : 
 	public string ErrorMessage
 	{
 		get { return this.errorMessage; }
-		private set { this.errorMessage = value; }
+		private set { this.errorMessage = value; if (statusChanged != null) statusChanged(this, System.EventArgs.Empty); }
 	}
 
 	public void Start(bool background)
@@ -93,6 +93,11 @@ public abstract class ScanWorker<T0> : IEventSource<T0>, IScanWorker where T0 : 
 					? Localizator.SG.Tr(StringDecoder.Decode("", 7), 2181)
 					: Localizator.SG.Tr(StringDecoder.Decode("", 1), 2182);
 			}
+			catch (System.Exception ex)
+			{
+				ErrorLogger.a(ex);
+				this.ErrorMessage = Localizator.SG.Tr(StringDecoder.Decode("", 1), 2182);
+			}
 		}
 		finally
 		{
@@ -107,6 +112,11 @@ public abstract class ScanWorker<T0> : IEventSource<T0>, IScanWorker where T0 : 
 	}
 
 	protected abstract void Execute();
+
+	protected void ReportCurrentPath(string path)
+	{
+		this.ErrorMessage = path;
+	}
 
 	protected void ThrowIfCancelled()
 	{

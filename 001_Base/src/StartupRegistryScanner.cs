@@ -94,7 +94,7 @@ public class StartupRegistryScanner : RegistryCheckBase
 			RegistryKey localMachine = Registry.LocalMachine.OpenSubKey(@"Software");
 			if (localMachine == null)
 			{
-				return;
+				throw new System.IO.IOException(@"HKLM\Software is missing"); // skip to the current user's half, not past it
 			}
 			
 			string[] subkeys = localMachine.GetSubKeyNames();

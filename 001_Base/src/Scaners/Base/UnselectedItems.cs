@@ -95,7 +95,7 @@ namespace Scaners.Base
 				{
 					return;
 				}
-				if (!File.Exists(appDataDir + "\\excls.exc"))
+				if (!Directory.Exists(appDataDir))
 				{
 					return;
 				}

@@ -1,0 +1,91 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Runtime.Serialization.Formatters.Binary;
+
+// What only 001 lacks, written from its callers.
+
+/// <summary>A running scan worker, as WorkerRegistry keeps it.</summary>
+public interface IScanWorker
+{
+}
+
+/// <summary>The scan workers now running: ScanWorker adds itself when it starts (a) and removes itself when it ends (b).</summary>
+public static class WorkerRegistry
+{
+	private static readonly List<IScanWorker> running = new List<IScanWorker>();
+
+	public static void a(IScanWorker worker)
+	{
+		lock (running)
+			running.Add(worker);
+	}
+
+	public static void b(IScanWorker worker)
+	{
+		lock (running)
+			running.Remove(worker);
+	}
+}
+
+/// <summary>A WMI property value as text (null stays null).</summary>
+public static class PropertyReader
+{
+	public static string a(object value)
+	{
+		return value == null ? null : Convert.ToString(value, System.Globalization.CultureInfo.InvariantCulture);
+	}
+}
+
+/// <summary>Turns a [Serializable] object into text and back (binary formatter, base64).</summary>
+public static class Serializer
+{
+	public static object a(string text)
+	{
+		using (MemoryStream stream = new MemoryStream(Convert.FromBase64String(text)))
+			return new BinaryFormatter().Deserialize(stream);
+	}
+
+	public static string a(object value)
+	{
+		using (MemoryStream stream = new MemoryStream())
+		{
+			new BinaryFormatter().Serialize(stream, value);
+			return Convert.ToBase64String(stream.ToArray());
+		}
+	}
+}
+
+/// <summary>The program's resource texts: they are not in the repository, so each is empty.</summary>
+public static class State
+{
+	public static class Strings
+	{
+		public static string GetString(string name)
+		{
+			return string.Empty;
+		}
+	}
+}
+
+/// <summary>The argument of ArgsHandler (a3.cs); nothing uses either.</summary>
+public class a3
+{
+}
+
+/// <summary>What QueuedEventRunner asks of its items.</summary>
+public interface IQueuedItem
+{
+	bool Enabled { get; }
+	void Scan();
+}
+
+// `using INT;` is the Interfaces namespace under its short name (002 imports it as INT = Interfaces);
+// nothing of it is used by these files. `using Utils;` likewise names nothing used here.
+namespace INT
+{
+}
+
+namespace Utils
+{
+}
