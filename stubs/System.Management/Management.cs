@@ -1,0 +1,231 @@
+// Stands in for the System.Management (WMI) classes that the code calls (Mono's throw NotImplementedException):
+// ManagementScope, ManagementPath, ObjectGetOptions, InvokeMethodOptions, ObjectQuery, ManagementObjectSearcher,
+// ManagementClass, ManagementObject, ManagementBaseObject, ManagementObjectCollection, ManagementException.
+// Queries and classes are answered from this Linux machine by the providers in WmiClasses*.cs.
+using System.Collections;
+using System.Collections.Generic;
+using System.Management.Providers;
+
+namespace System.Management
+{
+    public enum ManagementStatus
+    {
+        Failed = unchecked((int)0x80041001),
+        NotFound = unchecked((int)0x80041002),
+        InvalidParameter = unchecked((int)0x80041008),
+        InvalidNamespace = unchecked((int)0x8004100E),
+        InvalidClass = unchecked((int)0x80041010),
+        InvalidQuery = unchecked((int)0x80041017),
+        InvalidMethod = unchecked((int)0x80041055),
+    }
+
+    public class ManagementException : SystemException
+    {
+        public ManagementException(ManagementStatus code, string message) : base(message) { ErrorCode = code; }
+        public ManagementStatus ErrorCode { get; }
+    }
+
+    public class ManagementScope
+    {
+        public ManagementScope() : this(null) { }
+        public ManagementScope(string path) { Path = new ManagementPath(path); }
+        public ManagementPath Path { get; }
+        // "\\.\root\cimv2", "root\WMI", "" (default namespace) → "root\cimv2" / "root\WMI"
+        internal string NamespaceName
+        {
+            get
+            {
+                string p = (Path.Path ?? "").Replace('/', '\\');
+                if (p.StartsWith("\\\\")) { int i = p.IndexOf('\\', 2); p = i < 0 ? "" : p.Substring(i + 1); }
+                int colon = p.IndexOf(':');
+                if (colon >= 0) p = p.Substring(0, colon);
+                return p.Trim('\\').Length == 0 ? "root\\cimv2" : p.Trim('\\');
+            }
+        }
+    }
+
+    public class ManagementPath
+    {
+        public ManagementPath() : this(null) { }
+        public ManagementPath(string path) { Path = path ?? ""; }
+        public string Path { get; set; }
+        // the class part of "\\server\namespace:Class" or "Class" or "Class.Key=..."
+        public string ClassName
+        {
+            get
+            {
+                string p = Path;
+                int colon = p.LastIndexOf(':');
+                if (colon >= 0) p = p.Substring(colon + 1);
+                else if (p.Contains("\\")) return "";
+                int dot = p.IndexOf('.');
+                return (dot >= 0 ? p.Substring(0, dot) : p).Trim();
+            }
+        }
+        public override string ToString() => Path;
+    }
+
+    public class ObjectGetOptions { }
+
+    public class InvokeMethodOptions { }
+
+    public class ObjectQuery
+    {
+        public ObjectQuery() : this(null) { }
+        public ObjectQuery(string query) { QueryString = query ?? ""; }
+        public string QueryString { get; set; }
+        public override string ToString() => QueryString;
+    }
+
+    public class ManagementBaseObject
+    {
+        internal readonly string className;
+        internal readonly Dictionary<string, object> properties;
+        internal readonly List<string> names = new List<string>();
+
+        internal ManagementBaseObject(string className, IDictionary<string, object> values)
+        {
+            this.className = className;
+            properties = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
+            if (values != null)
+                foreach (var kv in values) { properties[kv.Key] = kv.Value; names.Add(kv.Key); }
+        }
+
+        // WMI property names are not case-sensitive; a name the class lacks fails as WMI does.
+        public object this[string propertyName]
+        {
+            get
+            {
+                object value;
+                if (propertyName == null || !properties.TryGetValue(propertyName, out value))
+                    throw new ManagementException(ManagementStatus.NotFound, "Not found");
+                return value;
+            }
+            set
+            {
+                if (propertyName == null || !properties.ContainsKey(propertyName))
+                    throw new ManagementException(ManagementStatus.NotFound, "Not found");
+                properties[propertyName] = value;
+            }
+        }
+
+        public object GetPropertyValue(string propertyName) => this[propertyName];
+
+        public string ClassName => className;
+    }
+
+    public class ManagementObject : ManagementBaseObject
+    {
+        internal ManagementObject(string className, IDictionary<string, object> values) : base(className, values) { }
+
+        internal virtual WmiClassProvider Provider => WmiClassProvider.Find(className);
+
+        // Out-parameters are written back into args (e.g. GetOwner: user, domain); returns ReturnValue.
+        public object InvokeMethod(string methodName, object[] args)
+        {
+            WmiClassProvider provider = Provider;
+            string[] parameters = provider.MethodParameters(methodName);
+            if (parameters == null) throw new ManagementException(ManagementStatus.InvalidMethod, "Invalid method");
+            var inParams = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
+            int n = 0;
+            foreach (string p in parameters)
+                if (!p.StartsWith("out:")) inParams[p] = args != null && n < args.Length ? args[n++] : null;
+            var outParams = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
+            object result = provider.Invoke(this, methodName, inParams, outParams);
+            foreach (string p in parameters)
+                if (p.StartsWith("out:") && args != null && n < args.Length) args[n++] = outParams.TryGetValue(p.Substring(4), out object v) ? v : null;
+            return result;
+        }
+
+        public ManagementBaseObject InvokeMethod(string methodName, ManagementBaseObject inParameters, InvokeMethodOptions options)
+        {
+            WmiClassProvider provider = Provider;
+            string[] parameters = provider.MethodParameters(methodName);
+            if (parameters == null) throw new ManagementException(ManagementStatus.InvalidMethod, "Invalid method");
+            var inParams = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
+            foreach (string p in parameters)
+                if (!p.StartsWith("out:")) inParams[p] = inParameters != null && inParameters.properties.TryGetValue(p, out object v) ? v : null;
+            var outParams = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
+            object result = provider.Invoke(this, methodName, inParams, outParams);
+            outParams["ReturnValue"] = result;
+            return new ManagementBaseObject("__PARAMETERS", outParams);
+        }
+
+        public ManagementBaseObject GetMethodParameters(string methodName)
+        {
+            string[] parameters = Provider.MethodParameters(methodName);
+            if (parameters == null) throw new ManagementException(ManagementStatus.InvalidMethod, "Invalid method");
+            var values = new Dictionary<string, object>();
+            foreach (string p in parameters) if (!p.StartsWith("out:")) values[p] = null;
+            return new ManagementBaseObject("__PARAMETERS", values);
+        }
+    }
+
+    public class ManagementClass : ManagementObject
+    {
+        private readonly ManagementScope scope;
+        private readonly ManagementPath path;
+
+        public ManagementClass(string path) : this(new ManagementScope(path != null && path.Contains(":") ? path.Substring(0, path.LastIndexOf(':')) : null), new ManagementPath(path), null) { }
+
+        public ManagementClass(ManagementScope scope, ManagementPath path, ObjectGetOptions options) : base(path?.ClassName ?? "", null)
+        {
+            this.scope = scope ?? new ManagementScope();
+            this.path = path ?? new ManagementPath();
+        }
+
+        internal override WmiClassProvider Provider
+        {
+            get
+            {
+                var provider = WmiClassProvider.Find(scope.NamespaceName, path.ClassName);
+                if (provider == null) throw new ManagementException(ManagementStatus.NotFound, "Not found");
+                return provider;
+            }
+        }
+
+        // Like WMI, an unknown class fails when the collection is enumerated.
+        public ManagementObjectCollection GetInstances() => new ManagementObjectCollection(() => Provider.GetInstances(null, null));
+    }
+
+    public class ManagementObjectCollection : IEnumerable, IDisposable
+    {
+        private readonly Func<List<ManagementObject>> run;
+        private List<ManagementObject> items;
+
+        internal ManagementObjectCollection(Func<List<ManagementObject>> run) { this.run = run; }
+
+        private List<ManagementObject> Items => items ?? (items = run());
+
+        public int Count => Items.Count;
+
+        public IEnumerator GetEnumerator() => Items.GetEnumerator();
+
+        public void Dispose() { }
+    }
+
+    public class ManagementObjectSearcher : IDisposable
+    {
+        public ManagementObjectSearcher() : this(new ManagementScope(), new ObjectQuery()) { }
+        public ManagementObjectSearcher(string queryString) : this(new ManagementScope(), new ObjectQuery(queryString)) { }
+        public ManagementObjectSearcher(string scope, string queryString) : this(new ManagementScope(scope), new ObjectQuery(queryString)) { }
+        public ManagementObjectSearcher(ManagementScope scope, ObjectQuery query)
+        {
+            Scope = scope ?? new ManagementScope();
+            Query = query ?? new ObjectQuery();
+        }
+
+        public ManagementScope Scope { get; set; }
+        public ObjectQuery Query { get; set; }
+
+        // A blank, malformed or unknown query fails when the result is enumerated, as WMI does.
+        public ManagementObjectCollection Get()
+        {
+            string ns = Scope.NamespaceName;
+            string text = Query.QueryString;
+            return new ManagementObjectCollection(() => Wql.Run(ns, text));
+        }
+
+        public void Dispose() { }
+    }
+}

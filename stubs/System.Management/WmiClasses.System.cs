@@ -1,0 +1,247 @@
+// Stands in for WMI's Win32_OperatingSystem (/etc/os-release, /proc/sys/kernel, /proc/meminfo), Win32_Processor
+// (/proc/cpuinfo, /sys/devices/system/cpu), Win32_ComputerSystem, Win32_PhysicalMemory, Win32_PhysicalMemoryArray
+// (/proc/meminfo) and Win32_SystemEnclosure (/sys/class/dmi/id where the kernel offers it).
+using System.Collections.Generic;
+using System.Globalization;
+using System.IO;
+using System.Linq;
+using System.Text;
+
+namespace System.Management.Providers
+{
+    internal static class Machine
+    {
+        internal static Dictionary<string, string> MemInfo() => WmiClassProvider.ReadFields(WmiClassProvider.ReadText("/proc/meminfo"));
+
+        // one field block per logical processor
+        internal static List<Dictionary<string, string>> CpuInfo() =>
+            (WmiClassProvider.ReadText("/proc/cpuinfo") ?? "").Split(new[] { "\n\n" }, StringSplitOptions.RemoveEmptyEntries)
+                .Select(b => WmiClassProvider.ReadFields(b)).Where(b => b.ContainsKey("processor")).ToList();
+
+        internal static string Get(this Dictionary<string, string> d, string key) => d.TryGetValue(key, out string v) && v.Length > 0 ? v : null;
+
+        internal static uint? UInt(string s) =>
+            s != null && decimal.TryParse(s, NumberStyles.Float, CultureInfo.InvariantCulture, out decimal d) ? (uint?)Math.Round(d) : null;
+
+        internal static string Dmi(string name) => WmiClassProvider.ReadLine("/sys/class/dmi/id/" + name);
+
+        // cache size of the given level in KB (summed over distinct caches of the CPUs of one package)
+        internal static uint? CacheKB(int level)
+        {
+            uint total = 0;
+            bool any = false;
+            var seen = new HashSet<string>();
+            foreach (string cpu in Directory.Exists("/sys/devices/system/cpu") ? Directory.GetDirectories("/sys/devices/system/cpu", "cpu*") : new string[0])
+            {
+                string cacheDir = Path.Combine(cpu, "cache");
+                if (!Directory.Exists(cacheDir)) continue;
+                foreach (string index in Directory.GetDirectories(cacheDir, "index*"))
+                {
+                    if (WmiClassProvider.ReadLine(Path.Combine(index, "level")) != level.ToString(CultureInfo.InvariantCulture)) continue;
+                    string shared = WmiClassProvider.ReadLine(Path.Combine(index, "shared_cpu_list")) + "/" + WmiClassProvider.ReadLine(Path.Combine(index, "type"));
+                    if (!seen.Add(shared)) continue;
+                    string size = WmiClassProvider.ReadLine(Path.Combine(index, "size"));
+                    if (size == null) continue;
+                    uint factor = size.EndsWith("M") ? 1024u : size.EndsWith("K") ? 1u : 0u;
+                    if (factor == 0 || !uint.TryParse(size.TrimEnd('K', 'M'), out uint n)) continue;
+                    total += n * factor;
+                    any = true;
+                }
+            }
+            return any ? total : (uint?)null;
+        }
+    }
+
+    internal sealed class OperatingSystemClass : WmiClassProvider
+    {
+        internal override string Name => "Win32_OperatingSystem";
+
+        internal override string[] Properties => new[]
+        {
+            "Caption", "Name", "Version", "BuildNumber", "BuildType", "CodeSet", "CSDVersion", "CreationClassName",
+            "CurrentTimeZone", "CSName", "OSArchitecture", "LastBootUpTime", "LocalDateTime", "InstallDate",
+            "TotalVisibleMemorySize", "FreePhysicalMemory", "TotalVirtualMemorySize", "FreeVirtualMemory",
+            "NumberOfProcesses", "NumberOfUsers", "SystemDirectory", "WindowsDirectory", "SerialNumber", "Manufacturer",
+            "OSLanguage", "Locale", "CountryCode", "RegisteredUser", "Organization",
+        };
+
+        protected override IEnumerable<Dictionary<string, object>> Read()
+        {
+            var release = ReadFields(ReadText("/etc/os-release"), '=');
+            Func<string, string> rel = k => release.Get(k)?.Trim('"');
+            string caption = rel("PRETTY_NAME") ?? rel("NAME");
+            string kernel = ReadLine("/proc/sys/kernel/osrelease");
+            string kernelVersion = ReadLine("/proc/sys/kernel/version"); // "#1 SMP ..." — '#N' is the kernel's build count
+            string build = kernelVersion != null && kernelVersion.StartsWith("#") ? new string(kernelVersion.Skip(1).TakeWhile(char.IsDigit).ToArray()) : null;
+            var mem = Machine.MemInfo();
+            ulong? total = Kilobytes(mem, "MemTotal"), avail = Kilobytes(mem, "MemAvailable") ?? Kilobytes(mem, "MemFree");
+            ulong? swapTotal = Kilobytes(mem, "SwapTotal"), swapFree = Kilobytes(mem, "SwapFree");
+            DateTime now = DateTime.Now;
+            int processes = Directory.GetDirectories("/proc").Count(d => Path.GetFileName(d).All(char.IsDigit));
+            yield return new Dictionary<string, object>
+            {
+                ["Caption"] = caption,
+                ["Name"] = caption,
+                ["Version"] = kernel,
+                ["BuildNumber"] = string.IsNullOrEmpty(build) ? null : build,
+                ["CodeSet"] = Encoding.Default.CodePage.ToString(CultureInfo.InvariantCulture),
+                ["CreationClassName"] = Name,
+                ["CurrentTimeZone"] = (short)TimeZoneInfo.Local.GetUtcOffset(now).TotalMinutes,
+                ["CSName"] = HostName,
+                ["OSArchitecture"] = Environment.Is64BitOperatingSystem ? "64-bit" : "32-bit",
+                ["LastBootUpTime"] = ManagementDateTimeConverter.ToDmtfDateTime(BootTime()),
+                ["LocalDateTime"] = ManagementDateTimeConverter.ToDmtfDateTime(now),
+                ["TotalVisibleMemorySize"] = total,
+                ["FreePhysicalMemory"] = avail,
+                ["TotalVirtualMemorySize"] = total + swapTotal,
+                ["FreeVirtualMemory"] = avail + swapFree,
+                ["NumberOfProcesses"] = (uint)processes,
+                ["SystemDirectory"] = Environment.SystemDirectory == "" ? null : Environment.SystemDirectory,
+                ["Locale"] = CultureInfo.CurrentCulture.LCID.ToString("X4", CultureInfo.InvariantCulture),
+                ["OSLanguage"] = (uint)CultureInfo.CurrentUICulture.LCID,
+            };
+        }
+    }
+
+    internal sealed class ProcessorClass : WmiClassProvider
+    {
+        internal override string Name => "Win32_Processor";
+
+        internal override string[] Properties => new[]
+        {
+            "DeviceID", "Name", "Caption", "Description", "Manufacturer", "L2CacheSize", "L3CacheSize", "NumberOfCores",
+            "NumberOfLogicalProcessors", "CurrentClockSpeed", "MaxClockSpeed", "AddressWidth", "DataWidth", "ProcessorId",
+            "SocketDesignation", "Family", "Stepping", "Revision", "Architecture", "LoadPercentage", "Status",
+        };
+
+        protected override IEnumerable<Dictionary<string, object>> Read()
+        {
+            // one instance per physical package
+            foreach (var package in Machine.CpuInfo().GroupBy(b => b.Get("physical id") ?? "0").OrderBy(g => g.Key))
+            {
+                var b = package.First();
+                string family = b.Get("cpu family"), model = b.Get("model"), stepping = b.Get("stepping");
+                string max = ReadLine("/sys/devices/system/cpu/cpu" + b.Get("processor") + "/cpufreq/cpuinfo_max_freq");
+                yield return new Dictionary<string, object>
+                {
+                    ["DeviceID"] = "CPU" + package.Key,
+                    ["Name"] = b.Get("model name") ?? b.Get("Processor") ?? b.Get("cpu model"),
+                    ["Caption"] = family == null ? null : "Family " + family + " Model " + model + " Stepping " + stepping,
+                    ["Description"] = family == null ? null : "Family " + family + " Model " + model + " Stepping " + stepping,
+                    ["Manufacturer"] = b.Get("vendor_id") ?? b.Get("CPU implementer"),
+                    ["L2CacheSize"] = Machine.CacheKB(2),
+                    ["L3CacheSize"] = Machine.CacheKB(3),
+                    ["NumberOfCores"] = Machine.UInt(b.Get("cpu cores")) ?? (uint)package.Select(x => x.Get("core id")).Distinct().Count(),
+                    ["NumberOfLogicalProcessors"] = (uint)package.Count(),
+                    ["CurrentClockSpeed"] = Machine.UInt(b.Get("cpu MHz")),
+                    ["MaxClockSpeed"] = max != null ? Machine.UInt(max) / 1000 : Machine.UInt(b.Get("cpu MHz")),
+                    ["AddressWidth"] = (ushort)(IntPtr.Size * 8),
+                    ["DataWidth"] = (ushort)(Environment.Is64BitOperatingSystem ? 64 : 32),
+                    ["Family"] = family == null ? null : (object)(ushort)Machine.UInt(family).Value,
+                    ["Stepping"] = stepping,
+                };
+            }
+        }
+    }
+
+    internal sealed class ComputerSystemClass : WmiClassProvider
+    {
+        internal override string Name => "Win32_ComputerSystem";
+
+        internal override string[] Properties => new[]
+        {
+            "Name", "Caption", "Domain", "Manufacturer", "Model", "TotalPhysicalMemory", "NumberOfProcessors",
+            "NumberOfLogicalProcessors", "UserName", "SystemType", "PartOfDomain", "Workgroup",
+        };
+
+        protected override IEnumerable<Dictionary<string, object>> Read()
+        {
+            var cpus = Machine.CpuInfo();
+            string domain = ReadLine("/proc/sys/kernel/domainname");
+            if (domain == "(none)") domain = null;
+            yield return new Dictionary<string, object>
+            {
+                ["Name"] = HostName,
+                ["Caption"] = HostName,
+                ["Domain"] = domain,
+                ["PartOfDomain"] = domain != null,
+                ["Manufacturer"] = Machine.Dmi("sys_vendor"),
+                ["Model"] = Machine.Dmi("product_name"),
+                ["TotalPhysicalMemory"] = Kilobytes(Machine.MemInfo(), "MemTotal") * 1024,
+                ["NumberOfProcessors"] = (uint)Math.Max(1, cpus.Select(b => b.Get("physical id") ?? "0").Distinct().Count()),
+                ["NumberOfLogicalProcessors"] = (uint)Environment.ProcessorCount,
+                ["UserName"] = Environment.UserName,
+            };
+        }
+    }
+
+    // The kernel tells the installed total, not the modules: one instance holding it.
+    internal sealed class PhysicalMemoryClass : WmiClassProvider
+    {
+        internal override string Name => "Win32_PhysicalMemory";
+
+        internal override string[] Properties => new[] { "Capacity", "BankLabel", "DeviceLocator", "Manufacturer", "PartNumber", "SerialNumber", "Speed" };
+
+        protected override IEnumerable<Dictionary<string, object>> Read()
+        {
+            ulong? total = Kilobytes(Machine.MemInfo(), "MemTotal");
+            if (total == null) yield break;
+            yield return new Dictionary<string, object> { ["Capacity"] = total.Value * 1024 };
+        }
+    }
+
+    internal sealed class PhysicalMemoryArrayClass : WmiClassProvider
+    {
+        internal override string Name => "Win32_PhysicalMemoryArray";
+
+        internal override string[] Properties => new[] { "MemoryErrorCorrection", "MemoryDevices", "MaxCapacity", "NumberOfDevices" };
+
+        protected override IEnumerable<Dictionary<string, object>> Read()
+        {
+            if (Kilobytes(Machine.MemInfo(), "MemTotal") == null) yield break;
+            // the count of memory controllers the kernel lists, where it lists them (EDAC)
+            string[] controllers = Directory.Exists("/sys/devices/system/edac/mc") ? Directory.GetDirectories("/sys/devices/system/edac/mc", "mc*") : new string[0];
+            object devices = null;
+            if (controllers.Length > 0)
+                devices = (uint)controllers.Sum(mc => Directory.GetDirectories(mc).Count(d => Path.GetFileName(d).StartsWith("dimm") || Path.GetFileName(d).StartsWith("rank")));
+            yield return new Dictionary<string, object>
+            {
+                ["NumberOfDevices"] = devices,
+                ["MemoryDevices"] = devices == null ? null : (object)(ushort)(uint)devices,
+            };
+        }
+    }
+
+    internal sealed class SystemEnclosureClass : WmiClassProvider
+    {
+        internal override string Name => "Win32_SystemEnclosure";
+
+        internal override string[] Properties => new[]
+        {
+            "Manufacturer", "Model", "Version", "SerialNumber", "SMBIOSBIOSVersion", "Name", "ReleaseDate", "BIOSVersion",
+            "ChassisTypes", "SMBIOSAssetTag",
+        };
+
+        protected override IEnumerable<Dictionary<string, object>> Read()
+        {
+            string date = Machine.Dmi("bios_date"); // MM/DD/YYYY
+            string releaseDate = null;
+            if (date != null && DateTime.TryParseExact(date, "MM/dd/yyyy", CultureInfo.InvariantCulture, DateTimeStyles.None, out DateTime d))
+                releaseDate = d.ToString("yyyyMMdd", CultureInfo.InvariantCulture) + "000000.000000+000";
+            string chassis = Machine.Dmi("chassis_type");
+            yield return new Dictionary<string, object>
+            {
+                ["Manufacturer"] = Machine.Dmi("chassis_vendor") ?? Machine.Dmi("sys_vendor"),
+                ["Model"] = Machine.Dmi("product_name"),
+                ["Version"] = Machine.Dmi("chassis_version"),
+                ["SerialNumber"] = Machine.Dmi("chassis_serial"),
+                ["SMBIOSAssetTag"] = Machine.Dmi("chassis_asset_tag"),
+                ["Name"] = Machine.Dmi("board_name"),
+                ["SMBIOSBIOSVersion"] = Machine.Dmi("bios_version"),
+                ["BIOSVersion"] = Machine.Dmi("bios_version"),
+                ["ReleaseDate"] = releaseDate,
+                ["ChassisTypes"] = chassis != null && ushort.TryParse(chassis, out ushort t) ? new[] { t } : null,
+            };
+        }
+    }
+}

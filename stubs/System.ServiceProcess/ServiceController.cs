@@ -1,0 +1,159 @@
+// Stands in for System.ServiceProcess.ServiceController and its enums (Mono's throws NotImplementedException).
+// No service manager runs here: the services are those kept in the registry under
+// HKLM\SYSTEM\CurrentControlSet\Services\<name> (DisplayName, Start, ImagePath, Type), and a service's state is the
+// DWORD value "Status" there (a ServiceControllerStatus number; Stopped when absent), which Start/Stop change.
+using System.ComponentModel;
+using System.Globalization;
+using System.Linq;
+using System.Threading;
+using Microsoft.Win32;
+
+namespace System.ServiceProcess
+{
+    public enum ServiceControllerStatus
+    {
+        Stopped = 1,
+        StartPending = 2,
+        StopPending = 3,
+        Running = 4,
+        ContinuePending = 5,
+        PausePending = 6,
+        Paused = 7,
+    }
+
+    public enum ServiceStartMode
+    {
+        Boot = 0,
+        System = 1,
+        Automatic = 2,
+        Manual = 3,
+        Disabled = 4,
+    }
+
+    [Flags]
+    public enum ServiceType
+    {
+        KernelDriver = 1,
+        FileSystemDriver = 2,
+        Adapter = 4,
+        RecognizerDriver = 8,
+        Win32OwnProcess = 16,
+        Win32ShareProcess = 32,
+        InteractiveProcess = 256,
+    }
+
+    public class TimeoutException : SystemException
+    {
+        public TimeoutException(string message) : base(message) { }
+    }
+
+    public class ServiceController : Component
+    {
+        private const string ServicesKey = @"SYSTEM\CurrentControlSet\Services";
+
+        public ServiceController(string name)
+        {
+            if (string.IsNullOrEmpty(name)) throw new ArgumentException("Invalid service name", nameof(name));
+            ServiceName = name;
+        }
+
+        public string ServiceName { get; }
+
+        // the Win32 services (own or shared process) kept in the registry
+        public static ServiceController[] GetServices()
+        {
+            using (RegistryKey services = Registry.LocalMachine.OpenSubKey(ServicesKey))
+            {
+                if (services == null) return new ServiceController[0];
+                return services.GetSubKeyNames().Where(name =>
+                {
+                    using (RegistryKey key = services.OpenSubKey(name))
+                    {
+                        if (key == null) return false;
+                        int? type = ToInt(key.GetValue("Type"));
+                        return type == null ? key.GetValue("ImagePath") != null : (type.Value & 0x30) != 0;
+                    }
+                }).OrderBy(n => n, StringComparer.OrdinalIgnoreCase).Select(n => new ServiceController(n)).ToArray();
+            }
+        }
+
+        private RegistryKey Open(bool writable)
+        {
+            RegistryKey key = Registry.LocalMachine.OpenSubKey(ServicesKey + "\\" + ServiceName, writable);
+            if (key == null) throw new InvalidOperationException("Service " + ServiceName + " was not found on computer '.'.");
+            return key;
+        }
+
+        private static int? ToInt(object v)
+        {
+            try { return v == null ? (int?)null : Convert.ToInt32(v, CultureInfo.InvariantCulture); } catch { return null; }
+        }
+
+        public string DisplayName
+        {
+            get { using (RegistryKey key = Open(false)) return key.GetValue("DisplayName") as string ?? ServiceName; }
+        }
+
+        public ServiceControllerStatus Status
+        {
+            get
+            {
+                using (RegistryKey key = Open(false))
+                {
+                    int status = ToInt(key.GetValue("Status")) ?? 1;
+                    return status >= 1 && status <= 7 ? (ServiceControllerStatus)status : ServiceControllerStatus.Stopped;
+                }
+            }
+        }
+
+        public ServiceStartMode StartType
+        {
+            get { using (RegistryKey key = Open(false)) return (ServiceStartMode)(ToInt(key.GetValue("Start")) ?? (int)ServiceStartMode.Manual); }
+        }
+
+        public ServiceType ServiceType
+        {
+            get { using (RegistryKey key = Open(false)) return (ServiceType)(ToInt(key.GetValue("Type")) ?? (int)ServiceType.Win32OwnProcess); }
+        }
+
+        public void Start()
+        {
+            using (RegistryKey key = Open(true))
+            {
+                if (ToInt(key.GetValue("Start")) == (int)ServiceStartMode.Disabled)
+                    throw new InvalidOperationException("Cannot start service " + ServiceName + " on computer '.'.", new Win32Exception(1058));
+                if (Status != ServiceControllerStatus.Stopped)
+                    throw new InvalidOperationException("Cannot start service " + ServiceName + " on computer '.'.", new Win32Exception(1056));
+                key.SetValue("Status", (int)ServiceControllerStatus.Running, RegistryValueKind.DWord);
+            }
+        }
+
+        public void Stop()
+        {
+            using (RegistryKey key = Open(true))
+            {
+                if (Status == ServiceControllerStatus.Stopped)
+                    throw new InvalidOperationException("Cannot stop " + ServiceName + " service on computer '.'.", new Win32Exception(1062));
+                key.SetValue("Status", (int)ServiceControllerStatus.Stopped, RegistryValueKind.DWord);
+            }
+        }
+
+        public void Refresh() { }
+
+        public void WaitForStatus(ServiceControllerStatus desiredStatus) => WaitForStatus(desiredStatus, TimeSpan.MaxValue);
+
+        // returns once the kept status is the one asked for (at once when it already is)
+        public void WaitForStatus(ServiceControllerStatus desiredStatus, TimeSpan timeout)
+        {
+            DateTime start = DateTime.UtcNow;
+            while (Status != desiredStatus)
+            {
+                if (timeout != TimeSpan.MaxValue && DateTime.UtcNow - start > timeout)
+                    throw new TimeoutException("Time out has expired and the operation has not been completed.");
+                Thread.Sleep(250);
+            }
+        }
+
+        public void Close() => Dispose();
+    }
+}
