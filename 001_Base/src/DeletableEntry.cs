@@ -296,6 +296,7 @@ public class DeletableEntry : EventArgs, IListItem ,Interfaces.IBooleanTweaker
     public bool g { get; set; }
     public bool Value { get { return this.Subtitle; } set { this.Subtitle = value; } }
     public string Name { get { return this.filePath; } }
+    public long Size { get { return this.size; } }
     public string Description { get { return this.displayText; } }
 
     public override string ToString()

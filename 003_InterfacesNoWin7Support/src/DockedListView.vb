@@ -230,7 +230,13 @@ Public Class DockedListView
 
 		Dim p = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(Int32)) * Me.Columns.Count)
 
-		Dim ow = SendMessage(Me.Handle, LVM_GETCOLUMNORDERARRAY, New IntPtr(Me.Columns.Count), p)
+		Dim ow As IntPtr
+		Try
+			ow = SendMessage(Me.Handle, LVM_GETCOLUMNORDERARRAY, New IntPtr(Me.Columns.Count), p)
+		Catch ex As Exception When TypeOf ex Is DllNotFoundException OrElse TypeOf ex Is EntryPointNotFoundException
+			Marshal.FreeHGlobal(p) ' no user32 here: the columns' display order says the same
+			Return (From c As ColumnHeader In Me.Columns Order By c.DisplayIndex Select c.Index).ToArray()
+		End Try
 		'Заполняем массив, в случае успешности выполнения
 		If Not ow.Equals(IntPtr.Zero) Then
 			ReDim result(Me.Columns.Count - 1)

@@ -1,15 +1,15 @@
 Imports System.Threading
 
-Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, ITaskItemEvent})
+Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, IListItem})
     Inherits CollapsiblePanel
     Implements Interfaces.IRunable
 
-    Public Event IsBusy As EventHandler
+    Public Event RunStarted As EventHandler
     Public Event RunFinished As EventHandler
 
-    Private taskItems As List(Of ItemRow(Of T))
+    Private taskItems As List(Of ScanView(Of T))
     Private actionButton As DevExpress.XtraEditors.SimpleButton
-    Private selectedItem As ItemRow(Of T)
+    Private selectedItem As ScanView(Of T)
     Private isWired As Boolean
     Private running As Boolean
     Private resultsList As DockedListView
@@ -31,25 +31,25 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, ITaskItemEve
     End Sub
 
     Protected Sub WireUpControls()
-        taskItems = b()
-        actionButton = d()
-        runButton = Me.e()
+        taskItems = GetTweakItems()
+        actionButton = GetSecondaryButton()
+        runButton = Me.GetPrimaryButton()
         Dim index As Integer = 0
-        For Each item As ItemRow(Of T) In taskItems
-            item.a(New EventHandler(Of T)(AddressOf a))
-            item.c(New EventHandler(AddressOf Item_Finished))
-            item.a(New EventHandler(Of TaskItemEventArgs(Of T))(AddressOf Item_ResultsRequested))
-            DirectCast(item.a(), BooleanTweakCheckBox).Tweaker = New BooleanSetting(String.Format(StringDecryptor.DecodeString("", 3), c(), index))
+        For Each item As ScanView(Of T) In taskItems
+            AddHandler item.ItemChanged, AddressOf RefreshTotalSize
+            AddHandler item.Completed, AddressOf Item_Finished
+            AddHandler item.ItemsReported, AddressOf Item_ResultsRequested
+            DirectCast(item.StartControl, BooleanTweakCheckBox).Tweaker = New BooleanSetting(String.Format(StringDecryptor.DecodeString("", 3), GetPageKey(), index))
             index += 1
         Next
         AddHandler runButton.Click, AddressOf RunButton_Click
         AddHandler actionButton.Click, AddressOf ActionButton_Click
         isWired = True
         UpdateActionButton()
-        resultsList = Me.s()
+        resultsList = Me.GetResultsList()
         AddHandler resultsList.ItemCheck, AddressOf ResultsList_ItemCheck
         AddHandler resultsList.MouseClick, AddressOf ResultsList_MouseClick
-        AddHandler t().Click, AddressOf ShowAllButton_Click
+        AddHandler GetShowAllButton().Click, AddressOf ShowAllButton_Click
         SetUpCommand()
     End Sub
 
@@ -71,12 +71,12 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, ITaskItemEve
         End Try
     End Sub
 
-    Private Sub Item_ResultsRequested(sender As Object, e As TaskItemEventArgs(Of T))
-        Me.ShowItemResults(DirectCast(sender, ItemRow(Of T)), e.a)
+    Private Sub Item_ResultsRequested(sender As Object, e As ItemsEventArgs(Of T))
+        Me.ShowItemResults(DirectCast(sender, ScanView(Of T)), e.Items)
     End Sub
 
     Private Sub ActionButton_Click(sender As Object, e As EventArgs)
-        For Each item As ItemRow(Of T) In taskItems
+        For Each item As ScanView(Of T) In taskItems
             item.e()
         Next
     End Sub
@@ -98,7 +98,7 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, ITaskItemEve
         End If
         SyncLock pendingResults
             If pendingResults.Count > 0 Then
-                Dim listItems As ListViewItem() = pendingResults.Select(New Func(Of T, ListViewItem)(AddressOf b)).ToArray()
+                Dim listItems As ListViewItem() = pendingResults.Select(New Func(Of T, ListViewItem)(AddressOf CreateListItem)).ToArray()
                 resultsList.Items.AddRange(listItems)
             End If
             pendingResults.Clear()
@@ -107,7 +107,7 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, ITaskItemEve
     End Sub
 
     Private Sub UpdateActionButton()
-        Dim total As Integer = taskItems.Sum(Function(item) item.c())
+        Dim total As Integer = taskItems.Sum(Function(item) item.Items.Count)
         actionButton.Text = Me.ActionButtonText
         actionButton.Enabled = total > 0
         If total = 0 Then
@@ -120,17 +120,17 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, ITaskItemEve
     End Sub
 
     Private Function HasCheckedItems() As Boolean
-        Return taskItems.Any(Function(item) DirectCast(item.a(), BooleanTweakCheckBox).Checked)
+        Return taskItems.Any(Function(item) DirectCast(item.StartControl, BooleanTweakCheckBox).Checked)
     End Function
 
     Protected Overridable Sub RunTasks()
         If HasCheckedItems() Then
-            For Each key As String In l()
+            For Each key As String In GetDependencies()
                 FlagStore.b(Of DateTime)(key, DateTime.Now)
                 __n4e07408562bedb8b60ce05c1.a(key)
             Next
             runButton.Text = Localizator.SG.Tr(StringDecryptor.DecodeString("", 5), 1359, New Object() {})
-            If f() Then
+            If CanFilter() Then
                 RunWorker(Nothing)
             Else
                 ThreadPool.QueueUserWorkItem(New WaitCallback(AddressOf RunWorker))
@@ -140,34 +140,34 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, ITaskItemEve
     End Sub
 
     Private Sub RunWorker(state As Object)
-        If Not f() Then
-            For Each item As ItemRow(Of T) In taskItems
-                item.a().Enabled = False
+        If Not CanFilter() Then
+            For Each item As ScanView(Of T) In taskItems
+                item.StartControl.Enabled = False
             Next
         End If
-        For Each item As ItemRow(Of T) In taskItems
-            If DirectCast(item.a(), BooleanTweakCheckBox).Checked Then
-                item.a(True)
+        For Each item As ScanView(Of T) In taskItems
+            If DirectCast(item.StartControl, BooleanTweakCheckBox).Checked Then
+                item.Active = True
             End If
         Next
-        For Each item As ItemRow(Of T) In taskItems
+        For Each item As ScanView(Of T) In taskItems
             If Not running Then
                 Exit For
             End If
-            If DirectCast(item.a(), BooleanTweakCheckBox).Checked Then
-                item.b(f())
+            If DirectCast(item.StartControl, BooleanTweakCheckBox).Checked Then
+                item.Begin(CanFilter())
             End If
         Next
-        If Not f() Then
-            For Each item As ItemRow(Of T) In taskItems
-                item.a().Enabled = True
+        If Not CanFilter() Then
+            For Each item As ScanView(Of T) In taskItems
+                item.StartControl.Enabled = True
             Next
         End If
         UpdateActionButton()
     End Sub
 
     Private Sub CheckCompletion()
-        If taskItems.Any(Function(item) item.b()) Then
+        If taskItems.Any(Function(item) item.Active) Then
             Return
         End If
         running = False
@@ -177,14 +177,14 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, ITaskItemEve
 
     Private Sub ResetRunButton()
         runButton.Text = Localizator.SG.Tr(StringDecryptor.DecodeString("", 1), 1297, New Object() {})
-        For Each item As ItemRow(Of T) In taskItems
-            item.a().Enabled = True
+        For Each item As ScanView(Of T) In taskItems
+            item.StartControl.Enabled = True
         Next
     End Sub
 
     Private Sub StopTasks()
-        For Each item As ItemRow(Of T) In taskItems
-            item.g()
+        For Each item As ScanView(Of T) In taskItems
+            item.Resume()
         Next
         ResetRunButton()
         UpdateActionButton()
@@ -192,14 +192,14 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, ITaskItemEve
     End Sub
 
     Protected Overridable Shadows Sub Expand()
-        RaiseEvent IsBusy(Me, EventArgs.Empty)
-        runCommand.Changed = StringDecryptor.DecodeString("", 0)
+        RaiseEvent RunStarted(Me, EventArgs.Empty)
+        runCommand.Name = StringDecryptor.DecodeString("", 0)
         runCommand.Icon = CType(ImageLoader.b(StringDecryptor.DecodeString("", 2)), Image)
         runCommand.RaiseChanged()
     End Sub
 
-    Protected Overridable Sub OnShrinking()
-        runCommand.Changed = StringDecryptor.DecodeString("", 8)
+    Protected Overridable Shadows Sub OnShrinking()
+        runCommand.Name = StringDecryptor.DecodeString("", 8)
         runCommand.Icon = CType(ImageLoader.b(StringDecryptor.DecodeString("", 8)), Image)
         runCommand.RaiseChanged()
         RaiseEvent RunFinished(Me, EventArgs.Empty)
@@ -225,11 +225,11 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, ITaskItemEve
             resultsList.SuspendLayout()
             resultsList.Clear()
             If selectedItem IsNot Nothing Then
-                Dim selectedListItems As ListViewItem() = CreateListItems(selectedItem.e)
+                Dim selectedListItems As ListViewItem() = CreateListItems(selectedItem.Items)
                 resultsList.Items.AddRange(selectedListItems)
             Else
-                For Each item As ItemRow(Of T) In taskItems
-                    Dim itemListItems As ListViewItem() = CreateListItems(item.e)
+                For Each item As ScanView(Of T) In taskItems
+                    Dim itemListItems As ListViewItem() = CreateListItems(item.Items)
                     resultsList.Items.AddRange(itemListItems)
                 Next
             End If
@@ -241,14 +241,14 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, ITaskItemEve
         Dim listItems As ListViewItem() = New ListViewItem(results.Count - 1) {}
         Dim index As Integer = 0
         For Each result As T In results
-            Dim listItem As ListViewItem = b(result)
+            Dim listItem As ListViewItem = CreateListItem(result)
             listItems(index) = listItem
             index += 1
         Next
         Return listItems
     End Function
 
-    Private Sub ShowItemResults(row As ItemRow(Of T), results As List(Of T))
+    Private Sub ShowItemResults(row As ScanView(Of T), results As List(Of T))
         If selectedItem Is row Then
             Return
         End If
@@ -273,7 +273,7 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, ITaskItemEve
             End If
             Dim listItem As ListViewItem = resultsList.SelectedItems(0)
             Dim result As T = DirectCast(listItem.Tag, T)
-            result.d().Show(resultsList, New Point(e.X, e.Y))
+            result.ContextActions.Show(resultsList, New Point(e.X, e.Y))
         End If
     End Sub
 

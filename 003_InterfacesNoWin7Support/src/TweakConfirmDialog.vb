@@ -1,17 +1,17 @@
 Imports DevExpress.XtraEditors.Repository
 
 Public Class TweakConfirmDialog
-    Public Info As InstallInfo
+    Public Info As DiskDrive
 
-    Public Sub New(ByVal details As InstallInfo)
+    Public Sub New(ByVal details As DiskDrive)
         Info = details
         InitializeComponent()
         Me.OkButton.LookAndFeel.SkinName = "Office 2010 Blue"
         Me.TweakBox.Properties.LookAndFeel.SkinName = "Money Twins"
         Me.CancelButton.LookAndFeel.SkinName = "Office 2007 Blue"
-        Me.DescriptionLabel.Text = String.Format(Localizator.SG.Tr("Threat.{0} - is a {1}, identified with a {2}% probability.", 1310), details.GetThreatName(), details.GetThreatType(), details.GetThreatProbability())
-        Me.TweakBox.Tweaker = New BooleanSetting(String.Format("Show file({0}) in the explorer.", details.GetThreatName()))
-        Me.TweakBox.Text = details.GetThreatName()
+        Me.DescriptionLabel.Text = String.Format(Localizator.SG.Tr("Threat.{0} - is a {1}, identified with a {2}% probability.", 1310), details.VolumeLabel, details.FormattedSize, details.FreeSpace)
+        Me.TweakBox.Tweaker = New BooleanSetting(String.Format("Show file({0}) in the explorer.", details.VolumeLabel))
+        Me.TweakBox.Text = details.VolumeLabel
         Me.LocalizeTexts()
     End Sub
 

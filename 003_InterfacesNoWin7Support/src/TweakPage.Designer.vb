@@ -1,5 +1,5 @@
 Partial Class TweakPage
-    Inherits TaskRunnerBase(Of TweakItem)
+    Inherits TaskRunnerBase(Of RegistryFinding)
 
     Private components As System.ComponentModel.IContainer
 
@@ -543,7 +543,7 @@ Partial Class TweakPage
         Me.ListView1.Items.AddRange(New System.Windows.Forms.ListViewItem() {ListViewItem13, ListViewItem14, ListViewItem15, ListViewItem16, ListViewItem17, ListViewItem18, ListViewItem19})
         Me.ListView1.Location = New System.Drawing.Point(6, 64)
         Me.ListView1.Name = "ListView1"
-        Me.ListView1.b = 25
+        Me.ListView1.SmallImageHeight = 25
         Me.ListView1.Size = New System.Drawing.Size(852, 218)
         Me.ListView1.TabIndex = 59
         Me.ListView1.InactiveBackColor = System.Drawing.SystemColors.Control

@@ -2,7 +2,7 @@ Imports Interfaces
 Imports System.IO
 
 Public Class TweakPage
-    Inherits TaskRunnerBase(Of TweakItem)
+    Inherits TaskRunnerBase(Of RegistryFinding)
 
     Public Overrides ReadOnly Property IsBusy() As String
         Get
@@ -12,8 +12,8 @@ Public Class TweakPage
 
     Public Sub New()
         InitializeComponent()
-        ControlsList = New List(Of ItemRow(Of TweakItem))
-        ControlsList.AddRange(New ItemRow(Of TweakItem)() {New ItemRow(Of TweakItem)(RInternetConnection, EInternetConnection, Me.InternetConnectionLabel, New RegistryTweakOption(), Me.DService, Theme.a()), New ItemRow(Of TweakItem)(Me.RBluetooth, Me.EBluetooth, Me.BluetoothLabel, New ServiceTweakOption(), Me.DGroups, Theme.a()), New ItemRow(Of TweakItem)(Me.RAdapters, Me.EAdapter, Me.AdapterLabel, New TaskTweakOption(), Me.DDevicesStarter, Theme.a()), New ItemRow(Of TweakItem)(RRouter, ERouter, RouterLabel, New FeatureTweakOption(), RSystemTo, Theme.a()), New ItemRow(Of TweakItem)(RPrinter, EPrinter, PrinterLabel, New PolicyTweakOption(), RSystemConfiguration, Theme.a()), New ItemRow(Of TweakItem)(RPicture, EPicture, Me.PictureLabel, New StartupTweakOption(), RDevicesStarter, Theme.a()), New ItemRow(Of TweakItem)(RItunes, EItunes, ItunesLabel, New ScheduleTweakOption(), DUsers, Theme.a())})
+        ControlsList = New List(Of ScanView(Of RegistryFinding))
+        ControlsList.AddRange(New ScanView(Of RegistryFinding)() {New ScanView(Of RegistryFinding)(RInternetConnection, EInternetConnection, Me.InternetConnectionLabel, New RegistryScanner(), Me.DService, Theme.a()), New ScanView(Of RegistryFinding)(Me.RBluetooth, Me.EBluetooth, Me.BluetoothLabel, New InvalidValueScanner(), Me.DGroups, Theme.a()), New ScanView(Of RegistryFinding)(Me.RAdapters, Me.EAdapter, Me.AdapterLabel, New RunKeyScanner(), Me.DDevicesStarter, Theme.a()), New ScanView(Of RegistryFinding)(RRouter, ERouter, RouterLabel, New ShellRegistryScanner(), RSystemTo, Theme.a()), New ScanView(Of RegistryFinding)(RPrinter, EPrinter, PrinterLabel, New RegistryCleaner(), RSystemConfiguration, Theme.a()), New ScanView(Of RegistryFinding)(RPicture, EPicture, Me.PictureLabel, New StartupKeyScanner(), RDevicesStarter, Theme.a()), New ScanView(Of RegistryFinding)(RItunes, EItunes, ItunesLabel, New StartupRegistryScanner(), DUsers, Theme.a())})
         MyBase.WireUpControls()
         Initialize()
         ListView1.BackColor = Drawing.SystemColors.ControlLightLight
@@ -84,12 +84,12 @@ Public Class TweakPage
         ListView1.ForeColor = Theme.__n4b227777d4dd1fc61c6f884f
         AddHandler ListView2.ItemCheck, AddressOf ListView2_ItemCheck
         Dim ind = 0
-        For Each ct As ItemRow(Of TweakItem) In ControlsList
-            ListView1.DockControl(ct.a(), 0, ind)
-            ListView1.DockControl(ct.j, 1, ind)
-            ListView1.DockControl(ct.c, 2, ind)
-            ListView1.DockControl(ct.b, 3, ind)
-            ListView1.DockControl(ct.d, 4, ind)
+        For Each ct As ScanView(Of RegistryFinding) In ControlsList
+            ListView1.DockControl(ct.StartControl, 0, ind)
+            ListView1.DockControl(ct.StatusLabel, 1, ind)
+            ListView1.DockControl(ct.CountLabel, 2, ind)
+            ListView1.DockControl(ct.ActionButton, 3, ind)
+            ListView1.DockControl(ct.ExtraButton, 4, ind)
             ind = ind + 1
         Next
     End Sub
@@ -99,9 +99,9 @@ Public Class TweakPage
         CType(item.Tag, IBooleanTweaker).Value = e.NewValue = CheckState.Checked
     End Sub
 
-    Dim ControlsList As List(Of ItemRow(Of TweakItem))
+    Dim ControlsList As List(Of ScanView(Of RegistryFinding))
 
-    Protected Overrides Function GetTweakItems() As List(Of ItemRow(Of TweakItem))
+    Protected Overrides Function GetTweakItems() As List(Of ScanView(Of RegistryFinding))
         Return ControlsList
     End Function
 
@@ -125,8 +125,8 @@ Public Class TweakPage
         Return True
     End Function
 
-    Protected Overrides Function CreateListItem(cont As TweakItem) As ListViewItem
-        Return New ListViewItem(New String() {"", cont.l(), cont.j(), cont.k()}) With {.ToolTipText = cont.Description, .Tag = cont, .Checked = DirectCast(cont, IBooleanTweaker).Value, .Name = GetItemName(cont)}
+    Protected Overrides Function CreateListItem(cont As RegistryFinding) As ListViewItem
+        Return New ListViewItem(New String() {"", cont.Title, cont.ValueName, cont.Data}) With {.ToolTipText = cont.Description, .Tag = cont, .Checked = DirectCast(cont, IBooleanTweaker).Value, .Name = GetItemName(cont)}
     End Function
 
     Private Sub ListView1_Resize(sender As Object, e As EventArgs)
@@ -150,16 +150,16 @@ Public Class TweakPage
         bRemoveAll.Enabled = True
     End Sub
 
-    Protected Overrides Function Notifier() As DockedListView
+    Protected Overrides Function GetResultsList() As DockedListView
         Return ListView2
     End Function
 
-    Protected Overrides Function OnExpanded() As ProgramsLauncherButton
+    Protected Overrides Function GetShowAllButton() As Control
         Return bRemove
     End Function
 
-    Protected Overrides Function GetItemName(cont As TweakItem) As String
-        Return cont.k() & cont.l() & cont.n()
+    Protected Overrides Function GetItemName(cont As RegistryFinding) As String
+        Return cont.Data & cont.Title & cont.Problem
     End Function
 
     Private Sub cRestorePoint_Click(sender As Object, e As EventArgs)

@@ -1,7 +1,7 @@
 Imports DevExpress.XtraEditors
 
 Partial Public Class TweaksPage
-    Inherits TaskRunnerBase(Of TweakItem2)
+    Inherits TaskRunnerBase(Of DeletableEntry)
 
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing AndAlso (Not ev_hndle Is Nothing) Then
@@ -146,7 +146,7 @@ Partial Public Class TweaksPage
         Me.lvCurSettings.Items.AddRange(New System.Windows.Forms.ListViewItem() {lvitem_all_tweaks, lvitem1, lvitem2, lvitem3, lvitem4, lvitem5, lvitem6})
         Me.lvCurSettings.Location = New System.Drawing.Point(6, 64)
         Me.lvCurSettings.Name = "lvCurSettings"
-        Me.lvCurSettings.b = 25
+        Me.lvCurSettings.SmallImageHeight = 25
         Me.lvCurSettings.Size = New System.Drawing.Size(852, 218)
         Me.lvCurSettings.TabIndex = 65
         Me.lvCurSettings.InactiveBackColor = System.Drawing.SystemColors.Control

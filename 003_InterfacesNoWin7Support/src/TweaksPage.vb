@@ -20,19 +20,19 @@ Partial Public Class TweaksPage
         AddHandler swBackupDefaults.Click, AddressOf open_details
 
         StyleButtons()
-        Wins = InstallInfo.f()
+        Wins = DiskDrive.GetDisks()
         CurSettings()
 
         lvCurSettings.BackColor = SystemColors.ControlLightLight
 
-        _tweaklist = New List(Of ItemRow(Of TweakItem2))()
+        _tweaklist = New List(Of ScanView(Of DeletableEntry))()
         Dim x As Integer = 0
         For Each twk As TweakConfirmDialog In _tpanel
             If Not twk.Info Is Nothing Then
-                Dim p As New ItemRow(Of TweakItem2)(twk.TweakBox, twk.CancelButton, twk.HintLabel, CType((New ItemSource(twk.Info.a())), IItemSource(Of TweakItem2)), twk.OkButton, Theme.a())
-                p.i = twk
+                Dim p As New ScanView(Of DeletableEntry)(twk.TweakBox, twk.CancelButton, twk.HintLabel, New FileScanner(twk.Info.RootPath), twk.OkButton, Theme.a())
+                p.Tag = twk
                 _tweaklist.Add(p)
-                lvCurSettings.DockControl(p.c, 4, x)
+                lvCurSettings.DockControl(p.CountLabel, 4, x)
                 x += 1
             End If
         Next
@@ -109,7 +109,7 @@ Partial Public Class TweaksPage
 
         For i As Integer = 0 To Wins.Length - 1
             _tpanel(i) = New TweakConfirmDialog(Wins(i))
-            lvi(i) = New ListViewItem(New String() {"", Wins(i).d(), Wins(i).b() & "", "", "", "", "", ""})
+            lvi(i) = New ListViewItem(New String() {"", Wins(i).VolumeLabel, Wins(i).FormattedSize & "", "", "", "", "", ""})
         Next
         lvCurSettings.Items.AddRange(lvi)
 
@@ -123,23 +123,23 @@ Partial Public Class TweaksPage
 
     End Sub
 
-    Protected Overrides Function GetRows() As List(Of ItemRow(Of TweakItem2))
+    Protected Overrides Function GetTweakItems() As List(Of ScanView(Of DeletableEntry))
         Return _tweaklist
     End Function
 
-    Protected Overrides Function GetKey() As String
+    Protected Overrides Function GetPageKey() As String
         Return ""
     End Function
 
-    Protected Overrides Function GetPrimaryButton() As SimpleButton
+    Protected Overrides Function GetSecondaryButton() As SimpleButton
         Return swOpenLogFolder
     End Function
 
-    Protected Overrides Function GetSecondaryButton() As SimpleButton
+    Protected Overrides Function GetPrimaryButton() As SimpleButton
         Return swBackup
     End Function
 
-    Protected Overrides Function GetRequiredKeys() As IEnumerable(Of String)
+    Protected Overrides Function GetDependencies() As IEnumerable(Of String)
         Return New String() {"@4"}
     End Function
 
@@ -148,32 +148,32 @@ Partial Public Class TweaksPage
         MyBase.RunTasks()
     End Sub
 
-    Protected Overrides Function CanEdit() As Boolean
+    Protected Overrides Function CanFilter() As Boolean
         Return True
     End Function
 
-    Protected Overrides Sub RefreshTotalSize(ByVal a As Object, ByVal t As TweakItem2)
+    Protected Overrides Sub RefreshTotalSize(ByVal a As Object, ByVal t As DeletableEntry)
 
         If InvokeRequired Then
             Invoke(New MethodInvoker(Sub() RefreshTotalSize(a, t)))
             Return
         Else
             SyncLock lvTweaks
-                Dim p As ItemRow(Of TweakItem2) = CType(a, ItemRow(Of TweakItem2))
-                Dim ct As TweakConfirmDialog = CType(p.i, TweakConfirmDialog)
-                ct.FooterLabel.Text = String.Format("{0} MB", p.e.Sum(Function(x) x.b) / 1000000)
+                Dim p As ScanView(Of DeletableEntry) = CType(a, ScanView(Of DeletableEntry))
+                Dim ct As TweakConfirmDialog = CType(p.Tag, TweakConfirmDialog)
+                ct.FooterLabel.Text = String.Format("{0} MB", p.Items.Sum(Function(x) x.Size) / 1000000)
             End SyncLock
         End If
         MyBase.RefreshTotalSize(a, t)
     End Sub
 
-    Protected Overrides Function CreateListViewItem(ByVal twk As TweakItem2) As ListViewItem
-        Dim st As String = String.Format("{0:N2} KB", twk.b / 1000.0)
-        Dim lvitm = New ListViewItem(New String() {"", twk.b(), st, twk.c, twk.a})
+    Protected Overrides Function CreateListItem(ByVal twk As DeletableEntry) As ListViewItem
+        Dim st As String = String.Format("{0:N2} KB", twk.Size / 1000.0)
+        Dim lvitm = New ListViewItem(New String() {"", twk.FullPath, st, twk.Description, twk.FileName})
         lvitm.ToolTipText = twk.Description
         lvitm.Tag = twk
         lvitm.Checked = twk.Value
-        lvitm.Name = Me.GetDisplayName(twk)
+        lvitm.Name = Me.GetItemName(twk)
 
         Return lvitm
     End Function
@@ -196,16 +196,16 @@ Partial Public Class TweaksPage
     End Sub
 #End Region
 
-    Protected Overrides Function Notifier() As DockedListView
+    Protected Overrides Function GetResultsList() As DockedListView
         Return lvTweaks
     End Function
 
-    Protected Overrides Function OnExpanded() As ProgramsLauncherButton
+    Protected Overrides Function GetShowAllButton() As Control
         Return lvTweakSettings
     End Function
 
-    Protected Overrides Function GetDisplayName(twk As TweakItem2) As String
-        Return twk.a
+    Protected Overrides Function GetItemName(twk As DeletableEntry) As String
+        Return twk.FullPath
     End Function
 
 #Region "Sort"
@@ -234,9 +234,9 @@ Partial Public Class TweaksPage
 
 #End Region
 
-    Private _tweaklist As List(Of ItemRow(Of TweakItem2))
+    Private _tweaklist As List(Of ScanView(Of DeletableEntry))
 
-    Private Wins As InstallInfo()
+    Private Wins As DiskDrive()
 
     Private _tpanel As TweakConfirmDialog()
 
