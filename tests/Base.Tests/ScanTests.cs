@@ -174,6 +174,12 @@ public class ScanTests
 	}
 
 	[Fact]
+	public void FreeSpaceOfADriveIsKnown()
+	{
+		Assert.True(new DiskDrive("", "", 0, Path.GetPathRoot(DataDir)).FreeSpace > 0);
+	}
+
+	[Fact]
 	public void DeleteRemovesAFileAndAFolderWithItsFiles()
 	{
 		string dir = Directory.CreateDirectory(Path.Combine(DataDir, "del" + Guid.NewGuid().ToString("N"))).FullName;
