@@ -81,6 +81,15 @@ Namespace Interfaces
     <AttributeUsage(AttributeTargets.Class, Inherited:=True)>
     Public NotInheritable Class WaitFormUser
         Inherits Attribute
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(message As String)
+            Me.Message = message
+        End Sub
+
+        Public ReadOnly Property Message As String
     End Class
 
 End Namespace

@@ -55,6 +55,10 @@ Public NotInheritable Class FlagStore
     Public Shared Sub b(Of T)(name As String, value As T)
         SetValue(Of T)(name, value)
     End Sub
+
+    Public Shared Sub Save(Of T)(name As String, value As T)
+        SetValue(Of T)(name, value)
+    End Sub
 End Class
 
 Public NotInheritable Class FeatureFlags

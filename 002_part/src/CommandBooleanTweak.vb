@@ -9,17 +9,17 @@ Imports Utils
 Public Class CommandBooleanTweak
     Implements IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements IBooleanTweaker.Name
         Get
             Return SG.Tr(StringTable.Decode("╚", 3), 2329)
         End Get
     End Property
-    Public ReadOnly Property Description As String Implements IBooleanTweaker.Details
+    Public ReadOnly Property Description As String Implements IBooleanTweaker.Description
         Get
             Return SG.Tr(StringTable.Decode("╚═", 6), 2330)
         End Get
     End Property
-    Public Property IsEnabled As Boolean Implements IBooleanTweaker.State
+    Public Property IsEnabled As Boolean Implements IBooleanTweaker.Value
         Get
             Return False
         End Get

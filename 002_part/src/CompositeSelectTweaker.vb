@@ -18,14 +18,14 @@ Public Class CompositeSelectTweaker
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Interfaces.ISelectTweaker.TweakToolTip
+    Public ReadOnly Property Description() As String Implements Interfaces.ISelectTweaker.Description
         Get
             Return Localizator.SG.Tr("", 2393) + Localizator.SG.Tr("", 2394)
 
         End Get
     End Property
 
-    Public ReadOnly Property Tweakers() As Interfaces.IBooleanTweaker() Implements Interfaces.ISelectTweaker.Tweaks
+    Public ReadOnly Property Tweakers() As Interfaces.IBooleanTweaker() Implements Interfaces.ISelectTweaker.Values
         Get
             Return _boolObjs
 
@@ -47,7 +47,7 @@ Public Class CompositeSelectTweaker
             _tooltip = tooltip
         End Sub
 
-        Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.Parameter
+        Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.Value
             Get
                 Dim current As UInteger = 0
                 Try
@@ -74,7 +74,7 @@ Public Class CompositeSelectTweaker
             End Get
         End Property
 
-        Public ReadOnly Property Tooltip() As String Implements Interfaces.IBooleanTweaker.TweakToolTip
+        Public ReadOnly Property Tooltip() As String Implements Interfaces.IBooleanTweaker.Description
             Get
                 Return _tooltip
             End Get

@@ -9,17 +9,17 @@ Imports Utils
 Public Class CurrentUserFlagTweak
     Implements IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements IBooleanTweaker.Name
         Get
             Return StringTable.Decode("╥", 1)
         End Get
     End Property
-    Public ReadOnly Property Description As String Implements IBooleanTweaker.Details
+    Public ReadOnly Property Description As String Implements IBooleanTweaker.Description
         Get
             Return StringTable.Decode("╥╗", 7)
         End Get
     End Property
-    Public Property IsEnabled As Boolean Implements IBooleanTweaker.State
+    Public Property IsEnabled As Boolean Implements IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.CurrentUser, StringTable.Decode("╥╓", 4), StringTable.Decode("╥╘", 5), 0, True)
         End Get

@@ -9,12 +9,12 @@ Imports Utils
 Public Class CurrentUserTimeoutTweak
     Implements IIntervalSelecter
 
-    Public ReadOnly Property Title As String Implements IIntervalSelecter.Caption
+    Public ReadOnly Property Title As String Implements IIntervalSelecter.Name
         Get
             Return SG.Tr(StringTable.Decode("╟", 8), 2327)
         End Get
     End Property
-    Public ReadOnly Property Description As String Implements IIntervalSelecter.Details
+    Public ReadOnly Property Description As String Implements IIntervalSelecter.Description
         Get
             Return SG.Tr(StringTable.Decode("╠", 4), 2328)
         End Get
@@ -27,17 +27,17 @@ Public Class CurrentUserTimeoutTweak
             RegistryTweakHelpers.SetValueCreatingKey(Registry.CurrentUser, StringTable.Decode("╥╗", 7), StringTable.Decode("╥▀", 7), value, RegistryValueKind.String)
         End Set
     End Property
-    Public ReadOnly Property Maximum As Integer Implements IIntervalSelecter.Maximum
+    Public ReadOnly Property Maximum As Integer Implements IIntervalSelecter.MaxVal
         Get
             Return 20000
         End Get
     End Property
-    Public ReadOnly Property Minimum As Integer Implements IIntervalSelecter.Minimum
+    Public ReadOnly Property Minimum As Integer Implements IIntervalSelecter.MinVal
         Get
             Return 2000
         End Get
     End Property
-    Public ReadOnly Property [Step] As Integer Implements IIntervalSelecter.Step_
+    Public ReadOnly Property [Step] As Integer Implements IIntervalSelecter.Step
         Get
             Return 2000
         End Get

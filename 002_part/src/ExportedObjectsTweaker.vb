@@ -8,17 +8,17 @@ Public Class RegistryToggleOne
 
 #Region "Public properties"
 
-    ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Caption
+    ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Name
         Get
             Return SG.Tr("StartMenu\RotateClockwiseButton", 2263)
         End Get
     End Property
-    ReadOnly Property HelpUrl() As String Implements IBooleanTweaker.LinkID
+    ReadOnly Property HelpUrl() As String Implements IBooleanTweaker.Description
         Get
             Return Nothing
         End Get
     End Property
-    Property Enabled() As Boolean Implements IBooleanTweaker.IsSet
+    Property Enabled() As Boolean Implements IBooleanTweaker.Value
         Get
             _rootKey = Registry.CurrentUser
             Return DwordFlags.IsFlagSet("", "")
@@ -43,17 +43,17 @@ Public Class VistaRegistryToggle
 
 #Region "Public properties"
 
-    ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Caption
+    ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Name
         Get
             Return SG.Tr("StartMenu\CounterClockwiseButton", 2264)
         End Get
     End Property
-    ReadOnly Property HelpUrl() As String Implements IBooleanTweaker.LinkID
+    ReadOnly Property HelpUrl() As String Implements IBooleanTweaker.Description
         Get
             Return Nothing
         End Get
     End Property
-    Property Enabled() As Boolean Implements IBooleanTweaker.IsSet
+    Property Enabled() As Boolean Implements IBooleanTweaker.Value
         Get
             _rootKey = Registry.CurrentUser
             Return DwordFlags.IsFlagSet("", "")
@@ -77,17 +77,17 @@ Public Class RegistryToggleThree
 
 #Region "Public properties"
 
-    ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Caption
+    ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Name
         Get
             Return SG.Tr("Taskbar\TotalLayout2ArticlesPane", 2055)
         End Get
     End Property
-    ReadOnly Property HelpUrl() As String Implements IBooleanTweaker.LinkID
+    ReadOnly Property HelpUrl() As String Implements IBooleanTweaker.Description
         Get
             Return Nothing
         End Get
     End Property
-    Property Enabled() As Boolean Implements IBooleanTweaker.IsSet
+    Property Enabled() As Boolean Implements IBooleanTweaker.Value
         Get
             _rootKey = Registry.CurrentUser
             Return DwordFlags.IsFlagSet("", "")
@@ -110,17 +110,17 @@ Public Class RegistryToggleFour
     Implements IBooleanTweaker
 
 #Region "Public properties"
-    ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Caption
+    ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Name
         Get
             Return SG.Tr("Taskbar\RemoveGlassini", 2265)
         End Get
     End Property
-    ReadOnly Property HelpUrl() As String Implements IBooleanTweaker.LinkID
+    ReadOnly Property HelpUrl() As String Implements IBooleanTweaker.Description
         Get
             Return Nothing
         End Get
     End Property
-    Property Enabled() As Boolean Implements IBooleanTweaker.IsSet
+    Property Enabled() As Boolean Implements IBooleanTweaker.Value
         Get
             _rootKey = Registry.CurrentUser
             Return DwordFlags.IsFlagSet("", "")
@@ -146,17 +146,17 @@ Public Class RegistryToggleFive
     Implements IBooleanTweaker
 
 #Region "Publilc properties"
-    ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Caption
+    ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Name
         Get
             Return SG.Tr("StartMenu\SwitchStartMenu", 2266)
         End Get
     End Property
-    ReadOnly Property HelpUrl() As String Implements IBooleanTweaker.LinkID
+    ReadOnly Property HelpUrl() As String Implements IBooleanTweaker.Description
         Get
             Return Nothing
         End Get
     End Property
-    Property Enabled() As Boolean Implements IBooleanTweaker.IsSet
+    Property Enabled() As Boolean Implements IBooleanTweaker.Value
         Get
             _rootKey = Registry.CurrentUser
             Return DwordFlags.IsFlagSet("", "")
@@ -181,17 +181,17 @@ Public Class RegistryToggleSix
     Implements IBooleanTweaker
 
 #Region "Public properties"
-    ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Caption
+    ReadOnly Property DisplayName() As String Implements IBooleanTweaker.Name
         Get
             Return SG.Tr("TaskBar\EmptyBStartButton", 2267)
         End Get
     End Property
-    ReadOnly Property HelpUrl() As String Implements IBooleanTweaker.LinkID
+    ReadOnly Property HelpUrl() As String Implements IBooleanTweaker.Description
         Get
             Return Nothing
         End Get
     End Property
-    Property Enabled() As Boolean Implements IBooleanTweaker.IsSet
+    Property Enabled() As Boolean Implements IBooleanTweaker.Value
         Get
             _rootKey = Registry.CurrentUser
             Return DwordFlags.IsFlagSet("", "")

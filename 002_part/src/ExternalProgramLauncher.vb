@@ -9,12 +9,12 @@ Imports Utils
 Public Class ExternalProgramLauncher
     Implements IProgramsLauncher
 
-    Public ReadOnly Property Title As String Implements IProgramsLauncher.Exe
+    Public ReadOnly Property Title As String Implements IProgramsLauncher.Caption
         Get
             Return StringTable.Decode("╝╞", 0)
         End Get
     End Property
-    Public ReadOnly Property Description As String Implements IProgramsLauncher.Caption
+    Public ReadOnly Property Description As String Implements IProgramsLauncher.Description
         Get
             Return StringTable.Decode("╝╟", 7)
         End Get

@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 Public Class RegistryToggleOne2
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr(StringTable.a("", 0), 1803, New Object() {})
         End Get
@@ -15,7 +15,7 @@ Public Class RegistryToggleOne2
         End Get
     End Property
 
-    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Enabled
+    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.CurrentUser, StringTable.a("", 1), StringTable.a("", 5), 0, True)
         End Get
@@ -35,7 +35,7 @@ End Class
 Public Class RegistryToggleTwo
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr(StringTable.a("", 5), 2354, New Object() {})
         End Get
@@ -47,7 +47,7 @@ Public Class RegistryToggleTwo
         End Get
     End Property
 
-    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Enabled
+    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.CurrentUser, StringTable.a("", 3), StringTable.a("", 1), 0, True)
         End Get
@@ -65,7 +65,7 @@ End Class
 Public Class RegistryToggleThree2
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr(StringTable.a("", 8), 2355, New Object() {})
         End Get
@@ -77,7 +77,7 @@ Public Class RegistryToggleThree2
         End Get
     End Property
 
-    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Enabled
+    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.CurrentUser, StringTable.a("", 4), StringTable.a("", 2), 0, True)
         End Get
@@ -95,7 +95,7 @@ End Class
 Public Class RegistryToggleFour2
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr(StringTable.a("", 3), 2356, New Object() {})
         End Get
@@ -107,7 +107,7 @@ Public Class RegistryToggleFour2
         End Get
     End Property
 
-    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Enabled
+    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.CurrentUser, StringTable.a("", 0), StringTable.a("", 7), 0, True)
         End Get
@@ -125,7 +125,7 @@ End Class
 Public Class RegistryToggleFive2
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr(StringTable.a("", 0), 2357, New Object() {})
         End Get
@@ -137,7 +137,7 @@ Public Class RegistryToggleFive2
         End Get
     End Property
 
-    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Enabled
+    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.CurrentUser, StringTable.a("", 1), StringTable.a("", 6), 0, True)
         End Get
@@ -155,7 +155,7 @@ End Class
 Public Class RegistryToggleSix2
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr(StringTable.a("", 6), 2358, New Object() {})
         End Get
@@ -167,7 +167,7 @@ Public Class RegistryToggleSix2
         End Get
     End Property
 
-    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Enabled
+    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.CurrentUser, StringTable.a("", 1), StringTable.a("", 4), 0, True)
         End Get
@@ -185,7 +185,7 @@ End Class
 Public Class RegistryToggleSeven
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr(StringTable.a("", 4), 2359, New Object() {})
         End Get
@@ -197,7 +197,7 @@ Public Class RegistryToggleSeven
         End Get
     End Property
 
-    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Enabled
+    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.LocalMachine, StringTable.a("", 8), StringTable.a("", 8), 1, False)
         End Get
@@ -215,7 +215,7 @@ End Class
 Public Class RegistryToggleEight
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr(StringTable.a("", 2), 2360, New Object() {})
         End Get
@@ -227,7 +227,7 @@ Public Class RegistryToggleEight
         End Get
     End Property
 
-    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Enabled
+    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.CurrentUser, StringTable.a("", 7), StringTable.a("", 7), 0, True)
         End Get
@@ -245,7 +245,7 @@ End Class
 Public Class RegistryToggleNine
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr(StringTable.a("", 3), 2361, New Object() {})
         End Get
@@ -257,7 +257,7 @@ Public Class RegistryToggleNine
         End Get
     End Property
 
-    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Enabled
+    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.CurrentUser, StringTable.a("", 7), StringTable.a("", 3), 0, True)
         End Get
@@ -275,7 +275,7 @@ End Class
 Public Class RegistryToggleTen
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr(StringTable.a("", 2), 2362, New Object() {})
         End Get
@@ -287,7 +287,7 @@ Public Class RegistryToggleTen
         End Get
     End Property
 
-    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Enabled
+    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.CurrentUser, StringTable.a("", 3), StringTable.a("", 2), 0, True)
         End Get
@@ -305,7 +305,7 @@ End Class
 Public Class RegistryToggleEleven
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr(StringTable.a("", 3), 2363, New Object() {})
         End Get
@@ -317,7 +317,7 @@ Public Class RegistryToggleEleven
         End Get
     End Property
 
-    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Enabled
+    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.CurrentUser, StringTable.a("", 7), StringTable.a("", 0), 0, True)
         End Get
@@ -335,7 +335,7 @@ End Class
 Public Class RegistryToggleTwelve
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr(StringTable.a("", 1), 2364, New Object() {})
         End Get
@@ -347,7 +347,7 @@ Public Class RegistryToggleTwelve
         End Get
     End Property
 
-    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Enabled
+    Public Property Enabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.LocalMachine, StringTable.a("", 8), StringTable.a("", 7), 0, False)
         End Get

@@ -8,13 +8,13 @@ Public Class InvertedMachineFlagTweaker
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Interfaces.IBooleanTweaker.TweakToolTip
+    Public ReadOnly Property Description() As String Implements Interfaces.IBooleanTweaker.Description
         Get
             Return Nothing
         End Get
     End Property
 
-    Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.Parameter
+    Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             _rootKey = Microsoft.Win32.Registry.LocalMachine
             Dim iVal As Integer = IntValues.ReadInt("", "")

@@ -9,17 +9,17 @@ Imports Utils
 Public Class LocalMachineDwordFlagTweak
     Implements IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements IBooleanTweaker.Name
         Get
             Return SG.Tr(StringTable.Decode("╚░", 7), 2334)
         End Get
     End Property
-    Public ReadOnly Property Description As String Implements IBooleanTweaker.Details
+    Public ReadOnly Property Description As String Implements IBooleanTweaker.Description
         Get
             Return SG.Tr(StringTable.Decode("╘", 0), 2335)
         End Get
     End Property
-    Public Property IsEnabled As Boolean Implements IBooleanTweaker.State
+    Public Property IsEnabled As Boolean Implements IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.LocalMachine, StringTable.Decode("╛╗", 1), StringTable.Decode("╚▀", 4), 0, True)
         End Get

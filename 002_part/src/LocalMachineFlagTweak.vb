@@ -8,17 +8,17 @@ Imports Utils
 Public Class LocalMachineFlagTweak
     Implements IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements IBooleanTweaker.Name
         Get
             Return SG.Tr(StringTable.Decode("╜", 1), 2324)
         End Get
     End Property
-    Public ReadOnly Property Description As String Implements IBooleanTweaker.Details
+    Public ReadOnly Property Description As String Implements IBooleanTweaker.Description
         Get
             Return SG.Tr(StringTable.Decode("╜╒", 0), 2325)
         End Get
     End Property
-    Public Property IsEnabled As Boolean Implements IBooleanTweaker.State
+    Public Property IsEnabled As Boolean Implements IBooleanTweaker.Value
         Get
             Return RegistryTweakHelpers.HasExpectedValue(Registry.LocalMachine, StringTable.Decode("╝╗", 8), StringTable.Decode("╜╘", 5), 0, True)
         End Get

@@ -9,17 +9,17 @@ Imports Utils
 Public Class LocalMachineStartModeTweak
     Implements IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements IBooleanTweaker.Name
         Get
             Return SG.Tr(StringTable.Decode("╚═", 6), 2331)
         End Get
     End Property
-    Public ReadOnly Property Description As String Implements IBooleanTweaker.Details
+    Public ReadOnly Property Description As String Implements IBooleanTweaker.Description
         Get
             Return SG.Tr(StringTable.Decode("╚", 3), 2332)
         End Get
     End Property
-    Public Property IsEnabled As Boolean Implements IBooleanTweaker.State
+    Public Property IsEnabled As Boolean Implements IBooleanTweaker.Value
         Get
             Select Case Convert.ToInt32(RegistryTweakHelpers.ReadValue(Registry.LocalMachine, StringTable.Decode("╜", 6), StringTable.Decode("╚╛", 4), 0))
                 Case 4

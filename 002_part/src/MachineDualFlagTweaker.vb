@@ -8,12 +8,12 @@ Public Class MachineDualFlagTweaker
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Interfaces.IBooleanTweaker.TweakToolTip
+    Public ReadOnly Property Description() As String Implements Interfaces.IBooleanTweaker.Description
         Get
             Return Localizator.SG.Tr("", 2402)
         End Get
     End Property
-    Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.Parameter
+    Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             _rootKey = Microsoft.Win32.Registry.LocalMachine
             Return DwordFlags.HasZeroValue(True, "", "UserPreferencesMask")

@@ -9,13 +9,13 @@ Public Class MachineIntervalSelecter
 
     End Property
 
-    Public ReadOnly Property Description() As String Implements Interfaces.IIntervalSelecter.TweakToolTip
+    Public ReadOnly Property Description() As String Implements Interfaces.IIntervalSelecter.Description
         Get
             Return Nothing
         End Get
     End Property
 
-    Public Property Interval() As Integer Implements Interfaces.IIntervalSelecter.Parameter
+    Public Property Interval() As Integer Implements Interfaces.IIntervalSelecter.Value
         Get
             _rootKey = Microsoft.Win32.Registry.LocalMachine
             Dim sVal As String = TextValues.ReadText("", "WaitToKillServiceTimeout")
@@ -32,18 +32,18 @@ Public Class MachineIntervalSelecter
 
         End Set
     End Property
-    Public ReadOnly Property MaximumValue() As Integer Implements Interfaces.IIntervalSelecter.MaxInterval
+    Public ReadOnly Property MaximumValue() As Integer Implements Interfaces.IIntervalSelecter.MaxVal
         Get
             Return 20000
         End Get
     End Property
-    Public ReadOnly Property MinimumValue() As Integer Implements Interfaces.IIntervalSelecter.MinInterval
+    Public ReadOnly Property MinimumValue() As Integer Implements Interfaces.IIntervalSelecter.MinVal
         Get
             Return 2000
 
         End Get
     End Property
-    Public ReadOnly Property StepSize() As Integer Implements Interfaces.IIntervalSelecter.DefaultInterval
+    Public ReadOnly Property StepSize() As Integer Implements Interfaces.IIntervalSelecter.Step
         Get
             Return 2000
 

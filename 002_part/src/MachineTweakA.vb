@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 Public Class MachineTweakA
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Name As String Implements Interfaces.ITweaker.Title
+    Public ReadOnly Property Name As String Implements Interfaces.ITweaker.Name
         Get
             Return Localizator.SG.Tr(R.R235, 2340)
         End Get

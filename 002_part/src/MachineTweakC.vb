@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 Public Class MachineTweakC
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Name As String Implements Interfaces.ITweaker.Title
+    Public ReadOnly Property Name As String Implements Interfaces.ITweaker.Name
         Get
             Return Localizator.SG.Tr(R.R231, 2344)
         End Get

@@ -2,7 +2,7 @@ Imports Microsoft.Win32
 
 Public Class MachineTweakD
     Implements Interfaces.IBooleanTweaker
-    Public ReadOnly Property Name() As String Implements Interfaces.ITweaker.Title
+    Public ReadOnly Property Name() As String Implements Interfaces.ITweaker.Name
         Get
             Return Localizator.SG.Tr(R.R472, 2348)
         End Get

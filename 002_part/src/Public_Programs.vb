@@ -9,7 +9,7 @@ Imports Microsoft.Win32
 <Interfaces.VistaOnly>
 Public Class FirstRegistryTweak : Inherits RegistryHelper : Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr("Disable Multimedia Keys", 2254)
         End Get
@@ -34,7 +34,7 @@ End Class
 
 Public Class SecondRegistryTweak : Inherits RegistryHelper : Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Duo.w
         End Get
@@ -59,7 +59,7 @@ End Class
 
 Public Class ThirdRegistryTweak : Inherits RegistryHelper : Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr("Safety Warning When Opening Files", 2576)
         End Get
@@ -85,7 +85,7 @@ End Class
 <Interfaces.VistaOnly>
 Public Class FourthRegistryTweak : Inherits RegistryHelper : Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr("Enable Num Lock", 2255)
         End Get
@@ -110,7 +110,7 @@ End Class
 
 Public Class FifthRegistryTweak : Inherits RegistryHelper : Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr("Show Seconds in the System Tray", 2256)
         End Get
@@ -135,7 +135,7 @@ End Class
 
 Public Class SixthRegistryTweak : Inherits RegistryHelper : Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr("Show Status Bar in Windows Explorer", 2257)
         End Get
@@ -160,7 +160,7 @@ End Class
 
 Public Class SeventhRegistryTweak : Inherits RegistryHelper : Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr("Disable Active Setup", 2258)
         End Get
@@ -185,7 +185,7 @@ End Class
 
 Public Class EighthRegistryTweak : Inherits RegistryHelper : Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr("Allow Users to Me Alone Cache AutoPlay", 2259)
         End Get
@@ -210,7 +210,7 @@ End Class
 
 Public Class NinthRegistryTweak : Inherits RegistryHelper : Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr("Disable Context Menu Zone Checks", 2261)
         End Get

@@ -58,7 +58,7 @@ Public Class ClassesRootStringTweaker
 		End Get
 	End Property
 
-	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Exists
+	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Value
 		Get
 			Return StringTable.a("", 8) = Convert.ToString(RegistryTweakHelpers.ReadValue(ClassesRoot, StringTable.a("", 7), "", 0))
 		End Get
@@ -97,7 +97,7 @@ Public Class CurrentUserDwordTweaker
 		End Get
 	End Property
 
-	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Exists
+	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Value
 		Get
 			Return RegistryTweakHelpers.HasExpectedValue(CurrentUser, StringTable.a("", 2), StringTable.a("", 7), 0, True)
 		End Get
@@ -136,7 +136,7 @@ Public Class FileExistsTweaker
 		End Get
 	End Property
 
-	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Exists
+	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Value
 		Get
 			Return Not File.Exists(Environment.ExpandEnvironmentVariables(StringTable.a("", 2)) & StringTable.a("", 7))
 		End Get
@@ -175,7 +175,7 @@ Public Class ExplorerDwordTweaker
 		End Get
 	End Property
 
-	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Exists
+	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Value
 		Get
 			Return RegistryTweakHelpers.HasExpectedValue(CurrentUser, StringTable.a("", 0), StringTable.a("", 7), 0, True)
 		End Get
@@ -214,7 +214,7 @@ Public Class ClassesRootDefaultTweaker
 		End Get
 	End Property
 
-	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Exists
+	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Value
 		Get
 			Return StringTable.a("", 6) = Convert.ToString(RegistryTweakHelpers.ReadValue(ClassesRoot, StringTable.a("", 4), "", 0))
 		End Get
@@ -253,7 +253,7 @@ Public Class LocalMachineDwordTweaker
 		End Get
 	End Property
 
-	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Exists
+	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Value
 		Get
 			Return RegistryTweakHelpers.HasExpectedValue(LocalMachine, StringTable.a("", 4), StringTable.a("", 3), 0, True)
 		End Get
@@ -292,7 +292,7 @@ Public Class LocalMachineFlagTweaker
 		End Get
 	End Property
 
-	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Exists
+	Public Property Enabled() As Boolean Implements INT.IBooleanTweaker.Value
 		Get
 			Return RegistryTweakHelpers.HasExpectedValue(LocalMachine, StringTable.a("", 2), StringTable.a("", 7), 0, True)
 		End Get

@@ -3,7 +3,7 @@ Imports Localizator
 Partial Public Class RegistryFeatureTweak : Inherits RegistryHelper
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property DisplayName As String Implements Interfaces.IBooleanTweaker.Caption
+    Public ReadOnly Property DisplayName As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return SG.Tr(StringTable.a("", 8), &H963)
         End Get
@@ -15,7 +15,7 @@ Partial Public Class RegistryFeatureTweak : Inherits RegistryHelper
         End Get
     End Property
 
-    Public Property IsEnabled As Boolean Implements Interfaces.IBooleanTweaker.Checked
+    Public Property IsEnabled As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             GetCommonValues()
             GetDifferentValues()

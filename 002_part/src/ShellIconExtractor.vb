@@ -11,7 +11,6 @@ Public NotInheritable Class ShellIconExtractor
         <MarshalAs(UnmanagedType.LPStr)> Public _typeName As String
 
         Sub New(ByVal [default] As Boolean)
-            Me = New ShellFileInfo()
             _hIcon = IntPtr.Zero
             _iconIndex = 0
             _attributes = 0

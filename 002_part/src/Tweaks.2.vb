@@ -674,7 +674,7 @@ Public Class VisualEffectsSelector
     Private _tweaks() As IBooleanTweaker = {New PresetDefault, New PresetBalanced, _
                  New PresetThumbnails, New PresetSmoothFonts, New PresetAllEffects}
 
-    Public ReadOnly Property Presets() As IBooleanTweaker() Implements ISimpleTweaker.SubTweaks
+    Public ReadOnly Property Presets() As IBooleanTweaker() Implements ISimpleTweaker.Values
         Get
             Return _tweaks
         End Get
@@ -738,7 +738,7 @@ Public Class ExplorerFlagSelector
         End Get
     End Property
 
-    Public ReadOnly Property Options() As IBooleanTweaker() Implements ISimpleTweaker.SubTweaks
+    Public ReadOnly Property Options() As IBooleanTweaker() Implements ISimpleTweaker.Values
         Get
             Return _tweaks
         End Get

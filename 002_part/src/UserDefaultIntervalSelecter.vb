@@ -8,12 +8,12 @@ Public Class UserDefaultIntervalSelecter
 
     End Property
 
-    Public ReadOnly Property Description() As String Implements Interfaces.IIntervalSelecter.TweakToolTip
+    Public ReadOnly Property Description() As String Implements Interfaces.IIntervalSelecter.Description
         Get
             Return Nothing
         End Get
     End Property
-    Public Property Interval() As Integer Implements Interfaces.IIntervalSelecter.Parameter
+    Public Property Interval() As Integer Implements Interfaces.IIntervalSelecter.Value
         Get
             Dim sVal As String
 
@@ -35,18 +35,18 @@ Public Class UserDefaultIntervalSelecter
         End Set
     End Property
 
-    Public ReadOnly Property MaximumValue() As Integer Implements Interfaces.IIntervalSelecter.MaxInterval
+    Public ReadOnly Property MaximumValue() As Integer Implements Interfaces.IIntervalSelecter.MaxVal
         Get
             Return 21000
         End Get
     End Property
-    Public ReadOnly Property MinimumValue() As Integer Implements Interfaces.IIntervalSelecter.MinInterval
+    Public ReadOnly Property MinimumValue() As Integer Implements Interfaces.IIntervalSelecter.MinVal
         Get
             Return 1000
 
         End Get
     End Property
-    Public ReadOnly Property StepSize() As Integer Implements Interfaces.IIntervalSelecter.DefaultInterval
+    Public ReadOnly Property StepSize() As Integer Implements Interfaces.IIntervalSelecter.Step
         Get
             Return 2000
 

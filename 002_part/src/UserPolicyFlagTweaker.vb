@@ -10,14 +10,14 @@ Public Class UserPolicyFlagTweaker
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Interfaces.IBooleanTweaker.TweakToolTip
+    Public ReadOnly Property Description() As String Implements Interfaces.IBooleanTweaker.Description
         Get
             Return Localizator.SG.Tr("", 2415)
 
         End Get
     End Property
 
-    Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.Parameter
+    Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             _rootKey = Microsoft.Win32.Registry.CurrentUser
             Return DwordFlags.IsFlagSet("", "")

@@ -9,12 +9,12 @@ Public Class UserRegistryFlagTweaker
         End Get
     End Property
 
-    Public ReadOnly Property Description() As String Implements Interfaces.IBooleanTweaker.TweakToolTip
+    Public ReadOnly Property Description() As String Implements Interfaces.IBooleanTweaker.Description
         Get
             Return Localizator.SG.Tr("", 2396)
         End Get
     End Property
-    Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.Parameter
+    Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Dim sVal As String
 

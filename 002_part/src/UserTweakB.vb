@@ -3,7 +3,7 @@ Imports Microsoft.Win32
 Public Class UserTweakB
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Name As String Implements Interfaces.ITweaker.Title
+    Public ReadOnly Property Name As String Implements Interfaces.ITweaker.Name
         Get
             Return Localizator.SG.Tr(R.R1444, 2350)
         End Get

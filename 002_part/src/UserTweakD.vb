@@ -1,7 +1,7 @@
 Public Class UserTweakD
     Implements Interfaces.IBooleanTweaker
 
-    Public ReadOnly Property Name As String Implements Interfaces.ITweaker.Title
+    Public ReadOnly Property Name As String Implements Interfaces.ITweaker.Name
         Get
             Return Localizator.SG.Tr(R.R241, 2352)
         End Get

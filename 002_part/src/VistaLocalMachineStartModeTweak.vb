@@ -10,17 +10,17 @@ Imports Utils
 Public Class VistaLocalMachineStartModeTweak
     Implements IBooleanTweaker
 
-    Public ReadOnly Property Title As String Implements IBooleanTweaker.Caption
+    Public ReadOnly Property Title As String Implements IBooleanTweaker.Name
         Get
             Return SG.Tr(SG.Tr(StringTable.Decode("╘", 0), 2333), 2333)
         End Get
     End Property
-    Public ReadOnly Property Description As String Implements IBooleanTweaker.Details
+    Public ReadOnly Property Description As String Implements IBooleanTweaker.Description
         Get
             Return SG.Tr(SG.Tr(StringTable.Decode("╝╗", 5), 2333), 2333)
         End Get
     End Property
-    Public Property IsEnabled As Boolean Implements IBooleanTweaker.State
+    Public Property IsEnabled As Boolean Implements IBooleanTweaker.Value
         Get
             Select Case Convert.ToInt32(RegistryTweakHelpers.ReadValue(Registry.LocalMachine, StringTable.Decode("╘", 0), StringTable.Decode("╚", 6), 0))
                 Case 4
