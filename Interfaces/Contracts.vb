@@ -77,6 +77,12 @@ Namespace Interfaces
         End Function
     End Class
 
+    ' A screen that does not work on Windows 7; it is disabled there.
+    <AttributeUsage(AttributeTargets.Class, Inherited:=True)>
+    Public NotInheritable Class NoWin7SupportAttribute
+        Inherits Attribute
+    End Class
+
     ' A launcher whose Launch runs inside the wait dialog.
     <AttributeUsage(AttributeTargets.Class, Inherited:=True)>
     Public NotInheritable Class WaitFormUser

@@ -59,7 +59,7 @@ Public Class CollapsiblePanel
 		AddHandler Me.Load, AddressOf CollapsiblePanel_Load
 
 		If Not Theme.s Then Exit Sub
-		Dim useWin7Res As Boolean = Attribute.IsDefined(Me.GetType, GetType(Interfaces.NoWin7Support))
+		Dim useWin7Res As Boolean = Attribute.IsDefined(Me.GetType, GetType(Interfaces.NoWin7SupportAttribute))
 		If useWin7Res Then
 			Me.Enabled = False
 		End If

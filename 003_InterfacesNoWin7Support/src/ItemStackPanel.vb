@@ -50,7 +50,7 @@ Public Class ItemStackPanel
 
     End Sub
 
-    Private Sub ApplyTranslations()
+    Public Sub ApplyTranslations() Implements IListHost.ApplyLocalization
 
         Label2.Text = Localizator.SG.Tr(StringDecryptor.DecodeString("", 2), 1190)
     End Sub
@@ -149,13 +149,13 @@ Public Class ItemStackPanel
         Next
 
         For Each panel As CollapsiblePanel In m_Panels
-            AddHandler panel.Shrinking, AddressOf HandlePanelShrinking
-            AddHandler panel.Growing, AddressOf HandlePanelGrowing
+            AddHandler panel.Resized, AddressOf HandlePanelShrinking
+            AddHandler panel.Toggled, AddressOf HandlePanelGrowing
         Next
 
         For Each panel As CollapsiblePanel In m_Panels
-            AddHandler panel.Grown, AddressOf HandlePanelGrown
-            AddHandler panel.Shrunk, AddressOf HandlePanelShrunk
+            AddHandler panel.Closed, AddressOf HandlePanelGrown
+            AddHandler panel.Opened, AddressOf HandlePanelShrunk
         Next
 
     End Sub

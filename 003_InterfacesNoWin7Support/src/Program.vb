@@ -3,6 +3,6 @@ Friend Module Program
     Public Sub Main()
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
-        Application.Run(New Form())
+        Application.Run(New TeaForm())
     End Sub
 End Module
