@@ -22,6 +22,14 @@ Public NotInheritable Class ErrorLogger
         Write("Error", ex)
     End Sub
 
+    Public Shared Sub a(text As String)
+        WriteText("Info", text)
+    End Sub
+
+    Public Shared Sub Log(text As String)
+        WriteText("Info", text)
+    End Sub
+
     Public Shared Sub a(ex As Exception, silent As Boolean)
         Write("Error", ex)
     End Sub
@@ -81,9 +89,13 @@ Public NotInheritable Class ErrorLogger
 
     Private Shared Sub Write(level As String, ex As Exception)
         If ex Is Nothing Then Return
+        WriteText(level, ex.ToString())
+    End Sub
+
+    Private Shared Sub WriteText(level As String, text As String)
         SyncLock SyncRoot
             Try
-                File.AppendAllText(LogFile, String.Format("{0:u} {1}: {2}{3}", DateTime.Now, level, ex, Environment.NewLine))
+                File.AppendAllText(LogFile, String.Format("{0:u} {1}: {2}{3}", DateTime.Now, level, text, Environment.NewLine))
             Catch ioEx As IOException
             Catch accessEx As UnauthorizedAccessException
             End Try

@@ -6,7 +6,7 @@ Public Class BooleanTweak
     Implements Interfaces.IBooleanTweaker
 
 #Region "Properties"
-    Public ReadOnly Property Title() As String Implements Interfaces.IBooleanTweaker.Title
+    Public ReadOnly Property Title() As String Implements Interfaces.IBooleanTweaker.Name
         Get
             Return Localizator.SG.Tr("Tweaks.8", 1374)
         End Get
@@ -18,7 +18,7 @@ Public Class BooleanTweak
         End Get
     End Property
 
-    Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.IsEnabled
+    Public Property IsEnabled() As Boolean Implements Interfaces.IBooleanTweaker.Value
         Get
             Return FlagStore.a(Of Boolean)(_settingKey, False)
         End Get

@@ -71,7 +71,7 @@ Public Class MarqueeProgressBar
         If Me.DesignMode Then
             Return
         End If
-        Dim imgwidth As Integer = m_Image.Width
+        Dim imgwidth As Integer = If(m_Image Is Nothing, m_FrameWidth, m_Image.Width)
 
         While Me.m_Running AndAlso Not Me.IsDisposed
             If Not Me._HideDeterminate Then

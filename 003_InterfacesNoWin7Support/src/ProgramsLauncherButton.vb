@@ -30,7 +30,7 @@ Public NotInheritable Class ProgramsLauncherButton
 
             Enabled = Not VistaOnlyAttribute.IsVistaOnly(_launcher)
 
-            Text = _launcher.Name
+            Text = _launcher.Caption
             _tip.SetToolTip(Me, _launcher.Description)
             If TypeOf _launcher Is IProgramsLauncherIcon AndAlso CType(_launcher, IProgramsLauncherIcon).Icon IsNot Nothing Then
                 Image = CType(_launcher, IProgramsLauncherIcon).Icon.ToBitmap

@@ -2,11 +2,11 @@ Public Class TweaksPage2
     Inherits ControlGroup
     Sub New()
         MyBase.New(Localizator.SG.Tr(StringDecryptor.DecodeString("", 3), 1850), New Control() {
-                TweakControlFactory.CreateBooleanControl(New BooleanTweakOne),
-                TweakControlFactory.CreateBooleanControl(New BooleanTweakTwo),
-                TweakControlFactory.CreateBooleanControl(New BooleanTweakThree),
-                TweakControlFactory.CreateSelectControl(New SelectTweakOne),
-                TweakControlFactory.CreateSelectControl(New SelectTweakTwo)
+                TweakControlFactory.CreateBooleanControl(New UserFlagOneTweak),
+                TweakControlFactory.CreateBooleanControl(New UserFlagTwoTweak),
+                TweakControlFactory.CreateBooleanControl(New UserFlagThreeTweak),
+                TweakControlFactory.CreateSelectControl(New VisualEffectsSelector),
+                TweakControlFactory.CreateSelectControl(New ExplorerFlagSelector)
                           }
                )
     End Sub
