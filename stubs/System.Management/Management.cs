@@ -8,7 +8,7 @@ using System.Management.Providers;
 
 namespace System.Management
 {
-    public enum ManagementStatus
+    internal enum ManagementStatus
     {
         Failed = unchecked((int)0x80041001),
         NotFound = unchecked((int)0x80041002),
@@ -21,15 +21,14 @@ namespace System.Management
 
     public class ManagementException : SystemException
     {
-        public ManagementException(ManagementStatus code, string message) : base(message) { ErrorCode = code; }
-        public ManagementStatus ErrorCode { get; }
+        internal ManagementException(ManagementStatus code, string message) : base(message) { ErrorCode = code; }
+        internal ManagementStatus ErrorCode { get; }
     }
 
     public class ManagementScope
     {
-        public ManagementScope() : this(null) { }
         public ManagementScope(string path) { Path = new ManagementPath(path); }
-        public ManagementPath Path { get; }
+        internal ManagementPath Path { get; }
         // "\\.\root\cimv2", "root\WMI", "" (default namespace) → "root\cimv2" / "root\WMI"
         internal string NamespaceName
         {
@@ -46,11 +45,10 @@ namespace System.Management
 
     public class ManagementPath
     {
-        public ManagementPath() : this(null) { }
         public ManagementPath(string path) { Path = path ?? ""; }
-        public string Path { get; set; }
+        internal string Path { get; }
         // the class part of "\\server\namespace:Class" or "Class" or "Class.Key=..."
-        public string ClassName
+        internal string ClassName
         {
             get
             {
@@ -62,7 +60,6 @@ namespace System.Management
                 return (dot >= 0 ? p.Substring(0, dot) : p).Trim();
             }
         }
-        public override string ToString() => Path;
     }
 
     public class ObjectGetOptions { }
@@ -71,10 +68,8 @@ namespace System.Management
 
     public class ObjectQuery
     {
-        public ObjectQuery() : this(null) { }
         public ObjectQuery(string query) { QueryString = query ?? ""; }
-        public string QueryString { get; set; }
-        public override string ToString() => QueryString;
+        internal string QueryString { get; }
     }
 
     public class ManagementBaseObject
@@ -109,9 +104,6 @@ namespace System.Management
             }
         }
 
-        public object GetPropertyValue(string propertyName) => this[propertyName];
-
-        public string ClassName => className;
     }
 
     public class ManagementObject : ManagementBaseObject
@@ -170,8 +162,8 @@ namespace System.Management
 
         public ManagementClass(ManagementScope scope, ManagementPath path, ObjectGetOptions options) : base(path?.ClassName ?? "", null)
         {
-            this.scope = scope ?? new ManagementScope();
-            this.path = path ?? new ManagementPath();
+            this.scope = scope ?? new ManagementScope(null);
+            this.path = path ?? new ManagementPath(null);
         }
 
         internal override WmiClassProvider Provider
@@ -188,7 +180,7 @@ namespace System.Management
         public ManagementObjectCollection GetInstances() => new ManagementObjectCollection(() => Provider.GetInstances(null, null));
     }
 
-    public class ManagementObjectCollection : IEnumerable, IDisposable
+    public class ManagementObjectCollection : IEnumerable
     {
         private readonly Func<List<ManagementObject>> run;
         private List<ManagementObject> items;
@@ -197,26 +189,20 @@ namespace System.Management
 
         private List<ManagementObject> Items => items ?? (items = run());
 
-        public int Count => Items.Count;
-
         public IEnumerator GetEnumerator() => Items.GetEnumerator();
-
-        public void Dispose() { }
     }
 
-    public class ManagementObjectSearcher : IDisposable
+    public class ManagementObjectSearcher
     {
-        public ManagementObjectSearcher() : this(new ManagementScope(), new ObjectQuery()) { }
-        public ManagementObjectSearcher(string queryString) : this(new ManagementScope(), new ObjectQuery(queryString)) { }
-        public ManagementObjectSearcher(string scope, string queryString) : this(new ManagementScope(scope), new ObjectQuery(queryString)) { }
+        private readonly ManagementScope Scope;
+        private readonly ObjectQuery Query;
+
+        public ManagementObjectSearcher(string queryString) : this(null, new ObjectQuery(queryString)) { }
         public ManagementObjectSearcher(ManagementScope scope, ObjectQuery query)
         {
-            Scope = scope ?? new ManagementScope();
-            Query = query ?? new ObjectQuery();
+            Scope = scope ?? new ManagementScope(null);
+            Query = query ?? new ObjectQuery(null);
         }
-
-        public ManagementScope Scope { get; set; }
-        public ObjectQuery Query { get; set; }
 
         // A blank, malformed or unknown query fails when the result is enumerated, as WMI does.
         public ManagementObjectCollection Get()
@@ -225,7 +211,5 @@ namespace System.Management
             string text = Query.QueryString;
             return new ManagementObjectCollection(() => Wql.Run(ns, text));
         }
-
-        public void Dispose() { }
     }
 }

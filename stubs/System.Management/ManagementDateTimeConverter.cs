@@ -1,5 +1,5 @@
 // Stands in for System.Management.ManagementDateTimeConverter: WMI (DMTF) date-time strings
-// "yyyyMMddHHmmss.ffffff+UUU" (UUU = minutes from UTC) to and from DateTime.
+// "yyyyMMddHHmmss.ffffff+UUU" (UUU = minutes from UTC) to DateTime (and, for the providers, back).
 using System.Globalization;
 
 namespace System.Management
@@ -16,7 +16,7 @@ namespace System.Management
             return DateTime.SpecifyKind(stamp.AddMinutes(-offset), DateTimeKind.Utc).ToLocalTime();
         }
 
-        public static string ToDmtfDateTime(DateTime date)
+        internal static string ToDmtfDateTime(DateTime date)
         {
             DateTime local = date.Kind == DateTimeKind.Utc ? date.ToLocalTime() : date;
             int offset = (int)TimeZoneInfo.Local.GetUtcOffset(local).TotalMinutes;

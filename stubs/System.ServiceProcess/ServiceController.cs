@@ -42,11 +42,6 @@ namespace System.ServiceProcess
         InteractiveProcess = 256,
     }
 
-    public class TimeoutException : SystemException
-    {
-        public TimeoutException(string message) : base(message) { }
-    }
-
     public class ServiceController : Component
     {
         private const string ServicesKey = @"SYSTEM\CurrentControlSet\Services";
@@ -138,22 +133,10 @@ namespace System.ServiceProcess
             }
         }
 
-        public void Refresh() { }
-
-        public void WaitForStatus(ServiceControllerStatus desiredStatus) => WaitForStatus(desiredStatus, TimeSpan.MaxValue);
-
         // returns once the kept status is the one asked for (at once when it already is)
-        public void WaitForStatus(ServiceControllerStatus desiredStatus, TimeSpan timeout)
+        public void WaitForStatus(ServiceControllerStatus desiredStatus)
         {
-            DateTime start = DateTime.UtcNow;
-            while (Status != desiredStatus)
-            {
-                if (timeout != TimeSpan.MaxValue && DateTime.UtcNow - start > timeout)
-                    throw new TimeoutException("Time out has expired and the operation has not been completed.");
-                Thread.Sleep(250);
-            }
+            while (Status != desiredStatus) Thread.Sleep(250);
         }
-
-        public void Close() => Dispose();
     }
 }
