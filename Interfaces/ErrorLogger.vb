@@ -46,8 +46,9 @@ Public NotInheritable Class ErrorLogger
         Write("Error", ex)
     End Sub
 
+    ' The wait dialog hands a job's error to it on the main window's thread: it is logged and shown.
     Public Shared Sub AddException(ex As Exception)
-        Write("Error", ex)
+        Show(ex)
     End Sub
 
     Public Shared Sub LogError(ex As Exception)

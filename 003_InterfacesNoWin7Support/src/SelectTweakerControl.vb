@@ -125,7 +125,7 @@ Public NotInheritable Class SelectTweakerControl
     End Function
 
     Public Sub Restore() Implements IRestorable.Restore
-        _firstTweaker.Value = True
+        If _firstTweaker IsNot Nothing Then _firstTweaker.Value = True
         _modified = False
     End Sub
 
