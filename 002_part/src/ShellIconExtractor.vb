@@ -109,6 +109,7 @@ Public NotInheritable Class ShellIconExtractor
     Public Enum IconSize As Integer
         Large = 0       '   The large icon
         Small = 1       '   The small icon
+        LARGE_ICON = 0
     End Enum
 
     Public Shared Function GetFileIcon(ByVal fileName As String, _
