@@ -96,7 +96,7 @@ namespace DevExpress.XtraBars
         public string Caption
         {
             get => caption;
-            set { caption = value ?? ""; foreach (var v in Views) v.Text = caption; }
+            set { caption = value ?? ""; foreach (var v in Views) { v.Text = caption; v.ToolTipText = caption; } }
         }
 
         public Image Glyph

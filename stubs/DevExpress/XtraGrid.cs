@@ -63,6 +63,14 @@ namespace DevExpress.XtraGrid
 
         internal void Fill() => (mainView as GridView)?.Populate();
 
+        // The grid picks its first row when it is first shown; a row selected before that is selected again then.
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            if (mainView is GridView v && v.PendingRow >= 0)
+                BeginInvoke(new MethodInvoker(() => { var r = v.PendingRow; v.PendingRow = -1; if (r >= 0) v.SelectRow(r); }));
+        }
+
         public void BeginInit() { }
         public void EndInit() { Fill(); }
     }
@@ -403,10 +411,13 @@ namespace DevExpress.XtraGrid.Views.Grid
             return sel;
         }
 
+        internal int PendingRow = -1;
+
         public void SelectRow(int rowHandle)
         {
             var g = GridControl;
             if (g == null || rowHandle < 0 || rowHandle >= g.Rows.Count) return;
+            if (!g.IsHandleCreated) PendingRow = rowHandle;
             g.ClearSelection();
             var row = g.Rows[rowHandle];
             row.Selected = true;
