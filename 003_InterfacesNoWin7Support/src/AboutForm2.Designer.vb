@@ -70,7 +70,7 @@ Partial Public Class AboutForm2
         'AboutForm2
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        MyBase.Caption = SG.Tr(SG.Tr(StringDecryptor.DecodeString("", 8), 1751), 1751)
+        MyBase.pnl_Text = SG.Tr(SG.Tr(StringDecryptor.DecodeString("", 8), 1751), 1751)
         Me.Controls.Add(Me.ListBox1)
         Me.Controls.Add(Me.LinkLabelRunningProcess)
         Me.Controls.Add(Me.LinkLabelMunu)

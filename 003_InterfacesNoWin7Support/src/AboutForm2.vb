@@ -11,7 +11,7 @@ Partial Public Class AboutForm2
         _headerLabel.Text = SG.Tr(SG.Tr("Оборудование", 1751), 1751)
         LinkLabelRunningProcess.Text = SG.Tr("Обновить", 1589)
         LinkLabelDisplay.Text = SG.Tr(StringDecryptor.DecodeString("", 8), 1298)
-        MyBase.Caption = SG.Tr(SG.Tr("Оборудование", 1751), 1751)
+        MyBase.pnl_Text = SG.Tr(SG.Tr("Оборудование", 1751), 1751)
     End Sub 'ApplyLocalizedText
 
 End Class

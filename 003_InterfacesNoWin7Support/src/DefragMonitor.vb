@@ -75,8 +75,8 @@ Public Class DefragMonitor
         m_Item = Nothing
         m_Data = Nothing
         Me.Tasks = arr
-        System.Threading.ThreadPool.QueueUserWorkItem(AddressOf Do_thread)
         m_Working = True
+        System.Threading.ThreadPool.QueueUserWorkItem(AddressOf Do_thread)
     End Sub
 
     Private Sub Do_thread(state As Object)

@@ -3,6 +3,14 @@ Partial Public Class DetailsPanel
 
     Private ReadOnly HARDWARE_INFO_SMART_VALUE As Integer
 
+    ' The details of the source's first disk, filled on each change of the source.
+    Public Sub New(ByVal source As DataSource)
+        InitializeComponent()
+        ApplyLocalization()
+        InitCommands()
+        source.a(AddressOf OnCommandClicked)
+    End Sub
+
     #Region "Commands"
 
     Private Sub InitCommands()

@@ -198,11 +198,11 @@ Partial Public Class RunPanel
 
 	Private Sub HookMonitorEvents()
 		AddHandler monitor.ClearScreen, AddressOf RunPanel.Monitor_ClearScreen
-		AddHandler monitor.ShowAnalyze, AddressOf RunPanel.Monitor_ShowAnalyze
+		AddHandler monitor.Analyze, AddressOf RunPanel.Monitor_ShowAnalyze
 		AddHandler monitor.ShowDebug, AddressOf RunPanel.Monitor_ShowDebug
 		AddHandler monitor.ShowMove, AddressOf Me.Monitor_ShowMove
 		AddHandler monitor.ShowStatus, AddressOf RunPanel.Monitor_ShowStatus
-		AddHandler monitor.Finished, AddressOf Monitor_Finished
+		AddHandler monitor.DefragDone, AddressOf Monitor_Finished
 		AddHandler monitor.DrawCluster, AddressOf Me.Monitor_DrawCluster
 		AddHandler monitor.TaskStarted, AddressOf Monitor_TaskStarted
 		AddHandler monitor.TaskCompleted, AddressOf Me.Monitor_TaskCompleted
@@ -237,7 +237,7 @@ Partial Public Class RunPanel
 		btnAnalyze.Enabled = True
 		RaiseEvent RunFinished(Me, EventArgs.Empty)
 		ResetDisplay()
-		If chkAfterFinish.Checked AndAlso Not monitor.Aborted Then
+		If chkAfterFinish.Checked AndAlso Not monitor.StopRequested Then
 			Dim tasks As DefragTask() = monitor.Tasks
 			If tasks.Any(Function(task) Not (task.Mode = RunState.Idle)) Then
 				Dim countdown As New CountdownForm()
@@ -348,4 +348,47 @@ Partial Public Class RunPanel
 	Private Function CanExecuteAnalyze() As Boolean
 		Return isRunning AndAlso Me.analyzeCommand.IsEnabled
 	End Function
+
+	' One row per volume, keyed by its path (Monitor_TaskStarted finds the row by it): its check box (column 0),
+	' path, size, the fragmented-file count (4), pass progress (5), status (6) and total progress (7).
+	Private Sub PopulateTasks()
+		Dim count As Integer = If(volumes Is Nothing, 0, volumes.Length)
+		checkBoxes = New BooleanTweakCheckBox(count - 1) {}
+		For index As Integer = 0 To count - 1
+			Dim path As String = volumes(index).GetPath()
+			Dim size As String = String.Format("{0:0.0} GB", volumes(index).GetTotalSpace() / 1073741824.0)
+			Me.lvTasks.Items.Add(New ListViewItem(New String() {"", path, size, "", "", "", "", ""}) With {.Name = path})
+			checkBoxes(index) = New BooleanTweakCheckBox()
+			Me.lvTasks.DockControl(checkBoxes(index), 0, index)
+			Me.lvTasks.DockControl(New ProgressBarControl(), 5, index)
+			Me.lvTasks.DockControl(New Label() With {.TextAlign = ContentAlignment.MiddleCenter}, 6, index)
+			Me.lvTasks.DockControl(New ProgressBarControl(), 7, index)
+		Next
+	End Sub
+
+	Private lastCompleted As DefragTask
+
+	' The running pass (monitor.CurrentData) in the current row: its progress, the row's share of the whole run
+	' (the volume's passes done), its status and fragmented files; the item being worked on.
+	Private Sub UpdateProgress()
+		Dim data As HDDObserver.Implementation.DF.DefragData = monitor.CurrentData
+		Dim tasks As DefragTask() = monitor.Tasks
+		If data Is Nothing OrElse tasks Is Nothing OrElse tasks.Length = 0 OrElse currentRow < 0 Then Return
+		Dim running As DefragTask = tasks(Math.Min(Array.IndexOf(tasks, lastCompleted) + 1, tasks.Length - 1))
+		Dim passes As List(Of DefragTask) = tasks.Where(Function(task) task.Path = running.Path).ToList()
+		PassProgress = data.Progress
+		TotalProgress = (passes.IndexOf(running) * 100 + data.Progress) \ passes.Count
+		StatusText = GetStatusText(data.Phase)
+		Me.lvTasks.Items(currentRow).SubItems(4).Text = data.FragmentedFiles.ToString()
+		lblCurrentItem.Text = monitor.CurrentPath
+	End Sub
+
+	Private Sub Monitor_TaskCompleted(ByVal sender As Object, ByVal e As TaskEventArgs)
+		If Me.InvokeRequired Then
+			Me.Invoke(New MethodInvoker(Sub() Monitor_TaskCompleted(sender, e)))
+			Return
+		End If
+		UpdateProgress()
+		lastCompleted = e.Task
+	End Sub
 End Class

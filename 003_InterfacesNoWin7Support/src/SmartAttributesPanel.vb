@@ -107,7 +107,7 @@ Public Class SmartAttributesPanel
         Me.ReliabilityScale.Value = Me._smartReader.Reliability
         lbReliability.Text = CInt(Fix(Me._smartReader.Reliability)).ToString() & "%"
 
-        Me.TemperatureScaleDown.Value = CSng(Me._smartReader.Temperature)
+        Me.TemperatureScaleUp.Value = CSng(Me._smartReader.Temperature)
         lbTempC2.Text = String.Format("{0}°C, {1}°F", Me._smartReader.Temperature, Me._smartReader.Temperature * 9 / 5 + 32)
     End Sub
 
@@ -115,7 +115,7 @@ Public Class SmartAttributesPanel
         Dim refreshItem As CommandItem = New CommandItem("", StringResources.Refresh, Sub() Me.LoadGenaralInformation(True), Function() False) With {.Icon = CType(ImageLoader.GetImage("RefreshImage"), Image)}
         Dim items As CommandItem() = New CommandItem(2) {}
         items(0) = refreshItem
-        Me.Actions = items
+        Me.Commands = items
     End Sub
 
     Private Sub LoadLocalization()
@@ -165,6 +165,7 @@ Public Class SmartAttributesPanel
     End Sub
 
     Private Sub ShowDetailedInfoForPropertySelectedRow()
+        If Me.SmartGridView1.GetSelectedRows().Length = 0 Then Return
         CharacteristicsLabel.Text = SG.Tr(StringResources.CommonGeneral, 1321) + Me.SmartGridView1.GetRowCellDisplayText(DirectCast(Me.SmartGridView1.GetSelectedRows().GetValue(0), Integer), Me.SmartGridView1.Columns(StringResources.Empty))
         CharacteristicsLabel.Text += StringResources.DoubleColon
         Dim data As String = Me.SmartGridView1.GetRowCellDisplayText(DirectCast(Me.SmartGridView1.GetSelectedRows().GetValue(0), Integer), Me.SmartGridView1.Columns(StringResources.Id))
@@ -177,7 +178,7 @@ Public Class SmartAttributesPanel
 
 		For Each detail As Integer In DetailedTable
 			If detail = id Then
-				Return DetailsNames(index)
+				Return If(index < DetailsNames.Length, DetailsNames(index), Nothing)
 			End If
 
 			index += 1

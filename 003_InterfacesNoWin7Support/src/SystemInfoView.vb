@@ -17,7 +17,7 @@ Partial Public Class SystemInfoView
         grpMemory.LookAndFeel.SkinName = "Dark Side"
         grpSystem.LookAndFeel.SkinName = "Dark Side"
         dockController.LookAndFeel.SkinName = "DevExpress Dark Style"
-        MyBase.o = False
+        MyBase.IsFullWidth = False
         MyBase.c = Localizator.SG.Tr("", 1481)
         SetCaptions()
     End Sub
@@ -63,7 +63,7 @@ Partial Public Class SystemInfoView
 
     Private Sub LoadSystemInfo()
         Try
-            Dim mo As New Management.ManagementScope("Root\WMI")
+            Dim mo As New Management.ManagementScope("Root\CIMV2")
             Dim q As New Management.ObjectQuery("SELECT * FROM Win32_SystemEnclosure")
             Dim win32Query As New Management.ManagementObjectSearcher(mo, q)
             Dim info As Management.ManagementObjectCollection = win32Query.Get
@@ -76,7 +76,7 @@ Partial Public Class SystemInfoView
                 txtSmbiosVersion.Text = Convert.ToString(obj.Item("SMBIOSBIOSVersion"))
                 txtName.Text = Convert.ToString(obj.Item("Name"))
                 Dim bt As String = CType(obj.Item("ReleaseDate"), String)
-                bt = bt.Substring(0, 4) & "-" & bt.Substring(4, 2) & "-" & bt.Substring(6, 2)
+                If Not String.IsNullOrEmpty(bt) Then bt = bt.Substring(0, 4) & "-" & bt.Substring(4, 2) & "-" & bt.Substring(6, 2)
                 txtReleaseDate.Text = bt
                 txtRevision.Text = Convert.ToString(obj.Item("version"))
                 txtBiosVersion.Text = Convert.ToString(obj.Item("BIOSVersion"))

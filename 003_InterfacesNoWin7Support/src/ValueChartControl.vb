@@ -32,7 +32,7 @@ Public Class ValueChartControl
         If DesignMode Then Exit Sub
 
         If rotorImage Is Nothing Then
-            rotorImage = ImageLoader.image_from_resource_NONE_SIZE(StringDecryptor.DecodeString("graph_chart\rotor.png", 6))
+            rotorImage = If(ImageLoader.image_from_resource_NONE_SIZE(StringDecryptor.DecodeString("graph_chart\rotor.png", 6)), New Bitmap(40, 160))
             imageW = rotorImage.Width
             imageH = rotorImage.Height
         End If
@@ -40,12 +40,12 @@ Public Class ValueChartControl
 
         Dim defaultFont1 = New Font(FontFamily.GenericSansSerif, 7)
         Dim gr = e.Graphics
-        Dim bFahrenheit = FlagStore.GetValue(Of Boolean)(StringDecryptor.DecodeString("нужно_показывать_датчики_в_фаренгейтах_вместо_цельсия", 3), False)
+        Dim bFahrenheit = FlagStore.GetValue(Of Boolean)(StringDecryptor.DecodeString("нужно_показывать_датчики_в_фаренгейтах_вместо_цельсия", 7), False)
         For i As Integer = 0 To commonInfo.Rotors().Length - 1
             Dim p = New Point(30 + slotwidth * i, 40)
             Dim temp As Integer = commonInfo.GetTemp()
             Dim rotortemp As Single = commonInfo.Rotors()(i).GetTemp()
-            If maxTemp < rotortemp Then maxTemp = rotortemp - rotortemp Mod 500.0F + 500.0F
+            If maxTemp <= rotortemp Then maxTemp = rotortemp - rotortemp Mod 500.0F + 500.0F
             gr.DrawImage(rotorImage, p)
             Dim brush = New SolidBrush(Color.Black)
             Dim graybrush = New SolidBrush(Color.Gray)
@@ -59,7 +59,7 @@ Public Class ValueChartControl
                 If bFahrenheit Then temprigh = CtoF(commonInfo.Rotors()(i).Sensor().CurrentTemperature()) & StringDecryptor.DecodeString("", 8) Else temprigh = CInt(Fix(commonInfo.Rotors()(i).Sensor().CurrentTemperature())) & StringDecryptor.DecodeString("", 1)
                 templeft += StringDecryptor.DecodeString("/", 3) & temprigh
             End If
-            Dim fsize As Integer = TextMeasure.MeasureWidth(defaultFont1, templeft)
+            Dim fsize As Integer = TextMeasure.GetTextWidth(defaultFont1, templeft)
             gr.DrawString(templeft, defaultFont1, brush, p.X + 20 - fsize \ 2, p.Y - 23)
 
             Dim dtext, dtext2 As String
@@ -69,7 +69,7 @@ Public Class ValueChartControl
             For j As Integer = 0 To 5
                 dtext = (j * maxTemp / 5.0F).ToString()
                 If j = 0 Then dtext += SG.Tr(StringDecryptor.DecodeString("Цельсий", 2), 1386)
-                wsize = TextMeasure.MeasureWidth(defaultFont1, dtext)
+                wsize = TextMeasure.GetTextWidth(defaultFont1, dtext)
                 gr.DrawString(dtext, defaultFont1, graybrush, p.X - wsize, imageH + p.Y - hsp * j - 5)
             Next
 
