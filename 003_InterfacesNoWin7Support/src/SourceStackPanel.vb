@@ -4,6 +4,7 @@ Public Class SourceStackPanel
     Private ReadOnly m_Source As DataSource
     Private ReadOnly m_Items() As CollapsiblePanel
     Public Sub New(ByVal source As DataSource)
+        MyBase.New()
         Title = Localizator.SG.Tr(StringDecryptor.DecodeString("", 3), 1043)
 
         m_Source = source

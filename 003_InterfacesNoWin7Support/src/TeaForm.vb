@@ -49,6 +49,9 @@ Public Class TeaForm
         ' issue 4: process manager
         ' issue 5: startup manager, system items, file types, services
         ' issue 6: system information, disk health, sensors, defrag
+        AddPage("System information", HardwarePages.SystemInformation())
+        AddPage("Disk health", HardwarePages.DiskHealth())
+        AddPage("Sensors", HardwarePages.Sensors())
         ' issue 7: about, activation, alerts
     End Sub
 
