@@ -72,7 +72,7 @@ Public Class TweaksTests
             Dim command As New CommandItem("Run", "runs", Sub() ran += 1, Function() canRun)
             panel.Commands = New CommandItem() {Nothing, command}
             form.AddPage("second", panel)
-            form.ShowPage(1)
+            form.ShowPage(form.Pages.Length - 1)
             Assert.Equal(1, form.ToolbarItems.Count)
             Dim button = DirectCast(form.ToolbarItems(0), ToolStripButton)
             Assert.Equal("Run", button.Text)
