@@ -88,6 +88,10 @@ Public NotInheritable Class ErrorLogger
         Show(ex)
     End Sub
 
+    Public Shared Sub ShowError2(ex As Exception)
+        Show(ex)
+    End Sub
+
     Private Shared Sub Write(level As String, ex As Exception)
         If ex Is Nothing Then Return
         WriteText(level, ex.ToString())

@@ -27,12 +27,11 @@ Public NotInheritable Class HashCalculator
 
     Private Shared Function FirstValue(query As String, name As String) As String
         Try
-            Using searcher As New ManagementObjectSearcher(query)
-                For Each item As ManagementObject In searcher.Get()
-                    Dim value As String = Convert.ToString(item(name))
-                    If Not String.IsNullOrWhiteSpace(value) Then Return value.Trim()
-                Next
-            End Using
+            Dim searcher As New ManagementObjectSearcher(query)
+            For Each item As ManagementObject In searcher.Get()
+                Dim value As String = Convert.ToString(item(name))
+                If Not String.IsNullOrWhiteSpace(value) Then Return value.Trim()
+            Next
         Catch ex As Exception
             ErrorLogger.Log(ex)
         End Try
