@@ -21,7 +21,7 @@ Public Class ValidatorTests
                 Dim fileRule As New FilePathValidator(file, "no such file")
                 Dim choiceRule As New ComboBoxValidator(choice, "choose one")
                 Dim group As New ValidationGroup()
-                For Each rule As ValidatorBase In New ValidatorBase() {required, fileRule, choiceRule}
+                For Each rule As ValidatorBase In New ValidatorBase() {required, fileRule, New PatternValidator(code, "bad code"), choiceRule}
                     group.AddValidator(rule)
                 Next
                 group.AddControl(ok)
@@ -49,6 +49,108 @@ Public Class ValidatorTests
             End Using
         Finally
             File.Delete(existing)
+        End Try
+    End Sub
+End Class
+
+Public Class ReminderTests
+    Private Shared Function BarOf(panel As ReminderPanel, key As String) As MessageBar
+        Return panel.Controls.OfType(Of MessageBar)().Single(Function(bar) bar.Item.a = key)
+    End Function
+
+    <Fact>
+    Public Sub AlertsAreQueuedHiddenRestoredAndDismissed()
+        Dim dismissedFile As String = Path.GetTempFileName()
+        Dim acted As Integer = 0
+        Try
+            Using panel As New ReminderPanel()
+                Dim handle As IntPtr = panel.Handle
+                panel.QueueItem(New AlertItem("disk", AlertKind.Warning, "Disk", "Full"))
+                panel.QueueItem(New AlertItem("tweaks", AlertKind.Optimization, "Tweaks", "Old", "Open", Sub() acted += 1))
+                Assert.Equal(2, panel.ActiveCount)
+                Dim showHidden As Button = panel.Controls.OfType(Of Button)().Single()
+                Assert.False(showHidden.Enabled)
+
+                ' The close button hides the alert; its key is kept between runs.
+                BarOf(panel, "disk").CloseButton.PerformClick()
+                Assert.Equal(1, panel.ActiveCount)
+                Assert.True(showHidden.Enabled)
+                panel.SaveDismissed(dismissedFile)
+                Assert.Equal(New String() {"disk"}, File.ReadAllLines(dismissedFile))
+
+                ' The action runs and dismisses the alert.
+                BarOf(panel, "tweaks").ActionButton.PerformClick()
+                Assert.Equal(1, acted)
+                Assert.Equal(0, panel.ActiveCount)
+            End Using
+
+            Using panel As New ReminderPanel()
+                Dim handle As IntPtr = panel.Handle
+                panel.LoadDismissed(dismissedFile)
+                panel.QueueItem(New AlertItem("disk", AlertKind.Warning, "Disk", "Full"))
+                Assert.Equal(0, panel.ActiveCount)
+                ' "Show hidden" brings the hidden alerts back.
+                panel.Controls.OfType(Of Button)().Single().PerformClick()
+                Assert.Equal(1, panel.ActiveCount)
+            End Using
+        Finally
+            File.Delete(dismissedFile)
+        End Try
+    End Sub
+End Class
+
+Public Class ActivationTests
+    <Fact>
+    Public Sub MadeUpKeyIsRefusedAndTheProgramStaysUnlicensed()
+        Dim keyPath As String = FlagStore.KeyPath
+        FlagStore.KeyPath = "Software\SuiteTests\" & Guid.NewGuid().ToString("N")
+        Dim logStart As Long = If(File.Exists(ErrorLogger.LogFile), New FileInfo(ErrorLogger.LogFile).Length, 0L)
+        Dim changed As Boolean = False
+        Dim onChange As EventHandler = Sub(s, e) changed = True
+        AddHandler LicenseActivator.RegKeyChanged, onChange
+        Dim boxes As Integer = 0, clicks As Integer = 0, clicked As Integer = 0
+        Dim timer As New Timer() With {.Interval = 300}
+        AddHandler timer.Tick, Sub()
+                                   Dim forms = Application.OpenForms.Cast(Of Form)().ToList()
+                                   Dim dialog = forms.OfType(Of ActivationForm)().FirstOrDefault()
+                                   Dim box = forms.FirstOrDefault(Function(f) f IsNot dialog AndAlso f.Modal)
+                                   If box IsNot Nothing Then
+                                       boxes += 1
+                                       box.Close()
+                                   ElseIf dialog IsNot Nothing AndAlso clicks = clicked Then
+                                       Dim find = Function(name As String) dialog.Controls.Find(name, True)(0)
+                                       If clicks = 1 Then
+                                           find("tbName").Text = "Test User"
+                                           find("tbKey").Text = "ABCD-EFGH-1234-5678"
+                                       ElseIf clicks = 2 Then
+                                           dialog.Close()
+                                           Return
+                                       End If
+                                       clicks += 1
+                                       ' Clicked from the message loop, so that the timer goes on closing the message boxes.
+                                       dialog.BeginInvoke(New MethodInvoker(Sub()
+                                                                                DirectCast(find("btnOK"), Button).PerformClick()
+                                                                                clicked += 1
+                                                                            End Sub))
+                                   End If
+                               End Sub
+        Try
+            timer.Start()
+            ' First an empty name (the code's own message), then a made-up key (the refusal).
+            Assert.Equal(DialogResult.Cancel, ActivationForm.ShowActivation())
+            Assert.Equal(2, boxes)
+            Assert.False(LicenseActivator.IsLicensed)
+            Assert.False(changed)
+            Assert.Null(FlagStore.GetValue(Of String)("License_Key", Nothing))
+            Using log As New FileStream(ErrorLogger.LogFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+                log.Seek(logStart, SeekOrigin.Begin)
+                Assert.Contains("activation server is not available", New StreamReader(log).ReadToEnd())
+            End Using
+        Finally
+            timer.Dispose()
+            RemoveHandler LicenseActivator.RegKeyChanged, onChange
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(FlagStore.KeyPath, False)
+            FlagStore.KeyPath = keyPath
         End Try
     End Sub
 End Class
