@@ -120,10 +120,6 @@ Friend Module ProcessTools
                 spValidInfo = WIndowsPath()(0) & spValidInfo
             End If
 
-            If InStr(spValidInfo, "program files") = 0 Then
-                spValidInfo = spValidInfo & "program files"
-            End If
-
             Return spValidInfo
 
         Catch ex As Exception
@@ -196,7 +192,7 @@ Friend Module ProcessTools
         System.Diagnostics.Process.GetProcesses()
         System.Windows.Forms.Application.DoEvents()
 
-        Dim mcProcessClass As New ManagementClass("Win32")
+        Dim mcProcessClass As New ManagementClass("Win32_Process")
 
         For Each oManagementObject As ManagementObject In mcProcessClass.GetInstances
 
@@ -250,7 +246,7 @@ Friend Module ProcessTools
 
             '5 Path&Company
             Try
-                arSingleProcessInfo(5) = oManagementObject("Description")
+                arSingleProcessInfo(5) = If(arSingleProcessInfo(10), oManagementObject("Description"))
             Catch
             End Try
 
@@ -322,7 +318,7 @@ Friend Module ProcessTools
 
                 If spSuspiciousArray(5) IsNot Nothing Then
 
-                    ico = IconExtractor.GetFileIcon(spSuspiciousArray(5), IconExtractor.IconSize.Small, "")
+                    ico = ShellIconExtractor.GetFileIcon(spSuspiciousArray(5), ShellIconExtractor.IconSize.Small, "")
 
                     If ico IsNot Nothing Then
                         ImgList.Images.Add(ico)
@@ -372,7 +368,7 @@ Friend Module ProcessTools
 
     Sub LoadIconToPictureBox(ByVal owner As Windows.Forms.PictureBox, ByVal filename As String)
         Try
-            owner.Image = IconExtractor.GetFileIcon(filename, IconExtractor.IconSize.Large, "").ToBitmap
+            owner.Image = ShellIconExtractor.GetFileIcon(filename, ShellIconExtractor.IconSize.Large, "").ToBitmap
         Catch
             owner.Image = Nothing
         End Try

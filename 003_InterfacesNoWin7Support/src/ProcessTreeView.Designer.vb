@@ -165,7 +165,7 @@ Partial Class ProcessTreeView
         Me.colDisplayName.AppearanceHeader.Options.UseForeColor = True
         Me.colDisplayName.AppearanceHeader.Options.UseTextOptions = True
         Me.colDisplayName.Caption = "Device.txt_diskModel"
-        Me.colDisplayName.FieldName = "Device.txt_display_name"
+        Me.colDisplayName.FieldName = "ProcessName"
         Me.colDisplayName.MinWidth = 33
         Me.colDisplayName.Name = "Device.txt_display_name"
         Me.colDisplayName.UnboundType = DevExpress.XtraTreeList.Data.UnboundColumnType.[String]
@@ -187,7 +187,7 @@ Partial Class ProcessTreeView
         '
         Me.colPath.AppearanceHeader.Options.UseForeColor = True
         Me.colPath.Caption = "TreeListColumn3"
-        Me.colPath.FieldName = "Text"
+        Me.colPath.FieldName = "Owner"
         Me.colPath.Name = "Text"
         Me.colPath.Visible = True
         Me.colPath.VisibleIndex = 2
@@ -206,7 +206,7 @@ Partial Class ProcessTreeView
         'colDescription
         '
         Me.colDescription.Caption = "ID.txt_description"
-        Me.colDescription.FieldName = "Text"
+        Me.colDescription.FieldName = "WorkingSet"
         Me.colDescription.Name = "PID"
         Me.colDescription.Visible = True
         Me.colDescription.VisibleIndex = 4
@@ -215,7 +215,7 @@ Partial Class ProcessTreeView
         'colSignature
         '
         Me.colSignature.Caption = "TreeListColumn7"
-        Me.colSignature.FieldName = "Defragmentatión"
+        Me.colSignature.FieldName = "Text"
         Me.colSignature.Name = "Defragmentatión"
         Me.colSignature.Visible = True
         Me.colSignature.VisibleIndex = 5
@@ -233,7 +233,7 @@ Partial Class ProcessTreeView
         'colState
         '
         Me.colState.Caption = "Tweaks"
-        Me.colState.FieldName = "Defragmentatión"
+        Me.colState.FieldName = "CreationDate"
         Me.colState.Name = "Defragmentatión"
         Me.colState.Visible = True
         Me.colState.VisibleIndex = 7
@@ -242,7 +242,7 @@ Partial Class ProcessTreeView
         'colLocation
         '
         Me.colLocation.Caption = "TreeListColumn10"
-        Me.colLocation.FieldName = "System.txt_win_path"
+        Me.colLocation.FieldName = "Trojan's.txt_device_vendor"
         Me.colLocation.Name = "System.txt_win_path"
         Me.colLocation.Visible = True
         Me.colLocation.VisibleIndex = 8
@@ -251,7 +251,7 @@ Partial Class ProcessTreeView
         'colHash
         '
         Me.colHash.Caption = "TreeListColumn11"
-        Me.colHash.FieldName = "PID"
+        Me.colHash.FieldName = "Hide Comments"
         Me.colHash.Name = "PID"
         Me.colHash.Visible = True
         Me.colHash.VisibleIndex = 9

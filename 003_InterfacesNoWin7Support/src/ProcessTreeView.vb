@@ -167,16 +167,16 @@ Partial Public Class ProcessTreeView
         Try
             If e.Node Is Me.ProcessTree.FocusedNode Then Exit Sub
             If e.Node("Text").ToString Is Nothing Then Exit Sub
-            If e.Node("Defragmentatión").ToString = Localizator.SG.Tr("Not Signed", 1663, New Object() {}) Then
+            If e.Node("Hide Comments").ToString = Localizator.SG.Tr("Not Signed", 1663, New Object() {}) Then
                 e.Appearance.ForeColor = Color.Blue
                 Exit Sub
             ElseIf e.Node("Scaners").ToString = "" Then
                 e.Appearance.ForeColor = Color.Navy
                 Exit Sub
-            ElseIf e.Node("Tweaks").ToString = Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Hidden", 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}) Then
+            ElseIf e.Node("Hide Comments").ToString = Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Hidden", 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}) Then
                 e.Appearance.ForeColor = Color.Maroon
                 Exit Sub
-            ElseIf e.Node("Scaners").ToString = Localizator.SG.Tr(Localizator.SG.Tr("Suspicious", 1733, New Object() {}), 1733, New Object() {}) Then
+            ElseIf e.Node("Hide Comments").ToString = Localizator.SG.Tr(Localizator.SG.Tr("Suspicious", 1733, New Object() {}), 1733, New Object() {}) Then
                 e.Appearance.ForeColor = Color.Red
                 Exit Sub
                 'Выделение строки процесса обозначающего коренной процесс записей
@@ -236,7 +236,7 @@ Partial Public Class ProcessTreeView
 
         For Each treeListNode In ProcessTools.TreeNodes
             Try
-                Process.GetProcessById(CInt(treeListNode.GetValue("PID"))).Kill()
+                Process.GetProcessById(CInt(treeListNode.GetValue("Defragmentatión"))).Kill()
                 Application.DoEvents()
             Catch ex As Exception
                 ErrorLogger.b(ex)
@@ -249,14 +249,14 @@ Partial Public Class ProcessTreeView
         Dim managementObject As ManagementObject
 
         For Each managementObject In managementObjectCollection
-            values.Add(managementObject.Item("SessionId").ToString())
+            values.Add(managementObject.Item("ProcessId").ToString())
         Next managementObject
         Dim flag As Boolean = False
         For Each treeListNode In ProcessTools.TreeNodes
             Try
                 For Each str As String In values
                     Try
-                        If str = treeListNode.GetValue("Process") Then
+                        If str = treeListNode.GetValue("Defragmentatión") Then
                             flag = True
                         End If
                     Catch ex As Exception
@@ -326,29 +326,29 @@ Partial Public Class ProcessTreeView
             Me.ProcessTree.MakeNodeVisible(node)
             Application.DoEvents()
             If ProcessTreeView.IsKnownSystemFile(CStr(node.GetValue("Text")), CStr(node.GetValue("Defragmentatión"))) Then
-                node.SetValue("Trojan's.txt_trojan_autoruns_info.txt_vk_field", "")
+                node.SetValue("Hide Comments", "")
             Else
                 If Not node.GetValue("Scaners") <> "" Then
-                    node.SetValue("Text", Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Clear", 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}))
+                    node.SetValue("Hide Comments", Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Clear", 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}))
                 Else
                     Dim text As String = ProcessTreeView.GetSignatureStatus(CStr(node.GetValue("Text")), CStr(node.GetValue("Trojan's.txt_device_vendor")))
                     If text.ToLower.Contains("hidden") Then
-                        node.SetValue("Scaners", "Not Signed")
+                        node.SetValue("Hide Comments", "Not Signed")
                     Else
                         If Not String.IsNullOrEmpty(TryCast(node.GetValue("Text"), String)) AndAlso node.GetValue("Hide Comments").ToString.ToLower.Contains("suspicious") Then
                             node.SetValue("Hide Comments", Localizator.SG.Tr(Localizator.SG.Tr("Hidden", 1733, New Object() {}), 1733, New Object() {}))
                         Else
                             If text <> "" Then
-                                node.SetValue("Trojan's.txt_trojan_autoruns_info.txt_vk_field", text)
+                                node.SetValue("Hide Comments", text)
                             Else
-                                node.SetValue("Defragmentatión", Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Not Signed", 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}))
+                                node.SetValue("Hide Comments", Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Not Signed", 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}))
                             End If
                         End If
                     End If
                 End If
             End If
         Catch ex As Exception
-            node.SetValue("Scaners", Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Not Signed", 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}))
+            node.SetValue("Hide Comments", Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Not Signed", 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}), 1732, New Object() {}))
         End Try
 
         Try
@@ -437,39 +437,39 @@ Partial Public Class ProcessTreeView
     End Sub
 
     Private Sub btnPriorityAboveNormal_ItemClick(sender As Object, e As ItemClickEventArgs)
-        Me.ProcessTree.FocusedNode.SetValue("Text", Localizator.SG.Tr(Localizator.SG.Tr("Search", 1715, New Object() {}), 1715, New Object() {}))
+        Me.ProcessTree.FocusedNode.SetValue("Device.txt_display_name", Localizator.SG.Tr(Localizator.SG.Tr("Idle", 1715, New Object() {}), 1715, New Object() {}))
         Dim processId As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("Defragmentatión"))
-        ProcessTools.SetProcessPriority(processId, Localizator.SG.Tr(Localizator.SG.Tr("Search", 1715, New Object() {}), 1715, New Object() {}))
+        ProcessTools.SetProcessPriority(processId, Localizator.SG.Tr(Localizator.SG.Tr("Idle", 1715, New Object() {}), 1715, New Object() {}))
     End Sub
 
     Private Sub btnPriorityBelowNormal_ItemClick(sender As Object, e As ItemClickEventArgs)
-        Me.ProcessTree.FocusedNode.SetValue("Scaners", Localizator.SG.Tr(Localizator.SG.Tr("Suspicious", 1719, New Object() {}), 1719, New Object() {}))
-        Dim processId As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("Tweaks"))
-        ProcessTools.SetProcessPriority(processId, Localizator.SG.Tr(Localizator.SG.Tr("Suspicious", 1719, New Object() {}), 1719, New Object() {}))
+        Me.ProcessTree.FocusedNode.SetValue("Device.txt_display_name", Localizator.SG.Tr(Localizator.SG.Tr("High", 1719, New Object() {}), 1719, New Object() {}))
+        Dim processId As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("Defragmentatión"))
+        ProcessTools.SetProcessPriority(processId, Localizator.SG.Tr(Localizator.SG.Tr("High", 1719, New Object() {}), 1719, New Object() {}))
     End Sub
 
     Private Sub btnPriorityIdle_ItemClick(sender As Object, e As ItemClickEventArgs)
-        Me.ProcessTree.FocusedNode.SetValue("Scaners", Localizator.SG.Tr(Localizator.SG.Tr("Scan on Demand", 1720, New Object() {}), 1720, New Object() {}))
-        Dim processId As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("Device.txt_display_name"))
-        ProcessTools.SetProcessPriority(processId, Localizator.SG.Tr(Localizator.SG.Tr("Scan on Demand", 1720, New Object() {}), 1720, New Object() {}))
+        Me.ProcessTree.FocusedNode.SetValue("Device.txt_display_name", Localizator.SG.Tr(Localizator.SG.Tr("Realtime", 1720, New Object() {}), 1720, New Object() {}))
+        Dim processId As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("Defragmentatión"))
+        ProcessTools.SetProcessPriority(processId, Localizator.SG.Tr(Localizator.SG.Tr("Realtime", 1720, New Object() {}), 1720, New Object() {}))
     End Sub
 
     Private Sub btnPriorityRealtime_ItemClick(sender As Object, e As ItemClickEventArgs)
-        Me.ProcessTree.FocusedNode.SetValue("Scaners", Localizator.SG.Tr(Localizator.SG.Tr("Demand to delete", 1717, New Object() {}), 1717, New Object() {}))
-        Dim processId As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("Device.txt_display_name"))
-        ProcessTools.SetProcessPriority(processId, Localizator.SG.Tr(Localizator.SG.Tr("Demand to delete", 1717, New Object() {}), 1717, New Object() {}))
+        Me.ProcessTree.FocusedNode.SetValue("Device.txt_display_name", Localizator.SG.Tr(Localizator.SG.Tr("Normal", 1717, New Object() {}), 1717, New Object() {}))
+        Dim processId As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("Defragmentatión"))
+        ProcessTools.SetProcessPriority(processId, Localizator.SG.Tr(Localizator.SG.Tr("Normal", 1717, New Object() {}), 1717, New Object() {}))
     End Sub
 
     Private Sub btnPriorityHigh_ItemClick(sender As Object, e As ItemClickEventArgs)
-        Me.ProcessTree.FocusedNode.SetValue("Scaners", Localizator.SG.Tr(Localizator.SG.Tr("More than once", 1716, New Object() {}), 1716, New Object() {}))
+        Me.ProcessTree.FocusedNode.SetValue("Device.txt_display_name", Localizator.SG.Tr(Localizator.SG.Tr("Below Normal", 1716, New Object() {}), 1716, New Object() {}))
         Dim processId As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("Defragmentatión"))
-        ProcessTools.SetProcessPriority(processId, Localizator.SG.Tr(Localizator.SG.Tr("More than once", 1716, New Object() {}), 1716, New Object() {}))
+        ProcessTools.SetProcessPriority(processId, Localizator.SG.Tr(Localizator.SG.Tr("Below Normal", 1716, New Object() {}), 1716, New Object() {}))
     End Sub
 
     Private Sub btnPriorityLow_ItemClick(sender As Object, e As ItemClickEventArgs)
-        Me.ProcessTree.FocusedNode.SetValue("Hide Comments", Localizator.SG.Tr(Localizator.SG.Tr("Found", 1718, New Object() {}), 1718, New Object() {}))
-        Dim processId As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("Local"))
-        ProcessTools.SetProcessPriority(processId, Localizator.SG.Tr(Localizator.SG.Tr("Found", 1718, New Object() {}), 1718, New Object() {}))
+        Me.ProcessTree.FocusedNode.SetValue("Device.txt_display_name", Localizator.SG.Tr(Localizator.SG.Tr("Above Normal", 1718, New Object() {}), 1718, New Object() {}))
+        Dim processId As Integer = CInt(Me.ProcessTree.FocusedNode.GetValue("Defragmentatión"))
+        ProcessTools.SetProcessPriority(processId, Localizator.SG.Tr(Localizator.SG.Tr("Above Normal", 1718, New Object() {}), 1718, New Object() {}))
     End Sub
 
     Private Sub btnDeleteSelected_ItemClick(sender As Object, e As ItemClickEventArgs)
@@ -478,6 +478,26 @@ Partial Public Class ProcessTreeView
 
     Private Sub btnDeleteAll_ItemClick(sender As Object, e As ItemClickEventArgs)
         Me.DeleteFiles(True)
+    End Sub
+
+    ' Deletes the file of the focused process, or (all) the files of every marked process, once the user agrees.
+    Private Sub DeleteFiles(all As Boolean)
+        Dim files As New List(Of String)
+        Dim nodes As New ArrayList(ProcessTools.TreeNodes)
+        If Not all Then nodes = New ArrayList From {Me.ProcessTree.FocusedNode}
+        For Each node As TreeListNode In nodes
+            Dim path As String = If(node Is Nothing, Nothing, CStr(node.GetValue("Text")))
+            If File.Exists(path) AndAlso Not files.Contains(path) Then files.Add(path)
+        Next
+        If files.Count = 0 Then Exit Sub
+        If MessageBox.Show(String.Join(Environment.NewLine, files.ToArray()), Localizator.SG.Tr("Delete File", 1721, New Object() {}), MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Exit Sub
+        For Each path As String In files
+            Try
+                File.Delete(path)
+            Catch ex As Exception
+                ErrorLogger.b(ex)
+            End Try
+        Next
     End Sub
 
     Private Sub KillFlagged_ItemClick(sender As Object, e As ItemClickEventArgs)

@@ -139,7 +139,7 @@ Partial Public Class ProcessViewerForm
             Application.DoEvents()
             LColumns.EnsureVisible()
             Application.DoEvents()
-            Dim tmp As String = ProcessTreeView.RunProcessQuery(LColumns.SubItems(1).Text, LColumns.SubItems(2).Text)
+            Dim tmp As String = ProcessTreeView.GetSignatureStatus(LColumns.SubItems(1).Text, LColumns.SubItems(2).Text)
             If tmp.ToLower.Contains("не визначений") Then
                 LColumns.SubItems(3).Text = ""
             Else
@@ -189,13 +189,13 @@ Partial Public Class ProcessViewerForm
                 End Try
 
                 Try
-                    Me.IDProcess = treenode.Nodes(j).GetValue("ProcessPID")
+                    Me.IDProcess = treenode.Nodes(j).GetValue("Defragmentatión")
                 Catch
                     Me.IDProcess = ""
                 End Try
 
                 Try
-                    Me.PathName = treenode.Nodes(j).GetValue("FilePath")
+                    Me.PathName = treenode.Nodes(j).GetValue("Text")
                 Catch
                     Me.PathName = ""
                 End Try
@@ -565,7 +565,7 @@ Partial Public Class ProcessViewerForm
 
                 Try
 
-                    Me.IDProcess = NewMain.ProcessTree.Nodes.Item(i).GetValue("ProcessPID")
+                    Me.IDProcess = NewMain.ProcessTree.Nodes.Item(i).GetValue("Defragmentatión")
 
 
                 Catch
@@ -574,7 +574,7 @@ Partial Public Class ProcessViewerForm
 
                 Try
 
-                    Me.PathName = NewMain.ProcessTree.Nodes.Item(i).GetValue("FilePath")
+                    Me.PathName = NewMain.ProcessTree.Nodes.Item(i).GetValue("Text")
 
                 Catch
                     Me.PathName = ""
