@@ -318,7 +318,7 @@ Friend Module ProcessTools
 
                 If spSuspiciousArray(5) IsNot Nothing Then
 
-                    ico = ShellIconExtractor.GetFileIcon(spSuspiciousArray(5), ShellIconExtractor.IconSize.Small, "")
+                    ico = IconExtractor.GetFileIcon(spSuspiciousArray(5), IconExtractor.IconSize.Small, "")
 
                     If ico IsNot Nothing Then
                         ImgList.Images.Add(ico)
@@ -368,7 +368,7 @@ Friend Module ProcessTools
 
     Sub LoadIconToPictureBox(ByVal owner As Windows.Forms.PictureBox, ByVal filename As String)
         Try
-            owner.Image = ShellIconExtractor.GetFileIcon(filename, ShellIconExtractor.IconSize.Large, "").ToBitmap
+            owner.Image = IconExtractor.GetFileIcon(filename, IconExtractor.IconSize.Large, "").ToBitmap
         Catch
             owner.Image = Nothing
         End Try
