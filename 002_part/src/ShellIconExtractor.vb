@@ -11,7 +11,6 @@ Public NotInheritable Class ShellIconExtractor
         <MarshalAs(UnmanagedType.LPStr)> Public _typeName As String
 
         Sub New(ByVal [default] As Boolean)
-            Me = New ShellFileInfo()
             _hIcon = IntPtr.Zero
             _iconIndex = 0
             _attributes = 0
@@ -110,6 +109,7 @@ Public NotInheritable Class ShellIconExtractor
     Public Enum IconSize As Integer
         Large = 0       '   The large icon
         Small = 1       '   The small icon
+        LARGE_ICON = 0
     End Enum
 
     Public Shared Function GetFileIcon(ByVal fileName As String, _
