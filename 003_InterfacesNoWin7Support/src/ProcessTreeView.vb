@@ -42,7 +42,7 @@ Partial Public Class ProcessTreeView
         Me.UpdateCaptions()
     End Sub
 
-    Private Sub UpdateCaptions()
+    Private Sub UpdateCaptions() Implements IListHost.ApplyLocalization
         Me.colDisplayName.Caption = Localizator.SG.Tr("Model", 1714, New Object() {})
         Me.colProcess.Caption = Localizator.SG.Tr("Process", 1734, New Object() {})
         Me.colPath.Caption = Localizator.SG.Tr("Path", 1735, New Object() {})
@@ -125,7 +125,7 @@ Partial Public Class ProcessTreeView
         End If
     End Sub
 
-    Public Sub RefreshTree()
+    Public Sub RefreshTree() Implements IListHost.Load
         Me._nodeImages.ColorDepth = ColorDepth.Depth32Bit
         Me.Cursor = Cursors.WaitCursor
         Me.ProcessTree.ClearNodes()

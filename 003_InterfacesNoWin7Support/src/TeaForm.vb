@@ -47,6 +47,7 @@ Public Class TeaForm
         AddPage("Tweaks", TweaksPages.Create())
         ' issue 3: registry scan and disk cleanup
         ' issue 4: process manager
+        AddPage("processes", New ProcessTreeView())
         ' issue 5: startup manager, system items, file types, services
         ' issue 6: system information, disk health, sensors, defrag
         ' issue 7: about, activation, alerts
