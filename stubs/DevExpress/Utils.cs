@@ -7,11 +7,11 @@ using System.Windows.Forms;
 
 namespace DevExpress.Utils
 {
-    public enum DefaultBoolean { True, False, Default }
+    public enum DefaultBoolean { Default, True }
 
-    public enum HorzAlignment { Default, Near, Center, Far }
+    public enum HorzAlignment { Default, Center, Far }
 
-    public enum WordWrap { Default, Wrap, NoWrap }
+    public enum WordWrap { Default, NoWrap }
 
     /// <summary>Which parts of an <see cref="AppearanceObject"/> are in force.</summary>
     public class AppearanceOptions
@@ -127,8 +127,7 @@ namespace DevExpress.Utils
             if (HasForeColor) s.ForeColor = foreColor;
             if (HasFont) s.Font = font;
             if (HasAlignment) s.Alignment = TextOptions.ToGridAlignment();
-            if (TextOptions.WordWrap == WordWrap.Wrap) s.WrapMode = DataGridViewTriState.True;
-            else if (TextOptions.WordWrap == WordWrap.NoWrap) s.WrapMode = DataGridViewTriState.False;
+            if (TextOptions.WordWrap == WordWrap.NoWrap) s.WrapMode = DataGridViewTriState.False;
         }
     }
 

@@ -10,7 +10,7 @@ using DevExpress.LookAndFeel;
 
 namespace DevExpress.XtraBars
 {
-    public enum BarDockStyle { None, Left, Top, Right, Bottom }
+    public enum BarDockStyle { None, Top }
 
     public enum BarItemPaintStyle { Standard, CaptionGlyph }
 
@@ -352,14 +352,7 @@ namespace DevExpress.XtraBars
         {
             var strip = bar.Strip;
             strip.Tag = bar;
-            DockStyle edge;
-            switch (bar.DockStyle)
-            {
-                case BarDockStyle.Left: edge = DockStyle.Left; break;
-                case BarDockStyle.Right: edge = DockStyle.Right; break;
-                case BarDockStyle.Bottom: edge = DockStyle.Bottom; break;
-                default: edge = DockStyle.Top; break;
-            }
+            var edge = DockStyle.Top;
             Control host = DockControls.FirstOrDefault(d => d.Dock == edge);
             if (host == null)
             {

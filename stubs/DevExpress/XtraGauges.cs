@@ -78,7 +78,7 @@ namespace DevExpress.XtraGauges.Core.Model
 {
     public enum BackgroundLayerShapeType { CircularHalf_Type2, CircularHalf_Type3, Rectangular_Type9, Rectangular_Type12 }
     public enum EffectLayerShapeType { CircularHalf_Type3 }
-    public enum LabelOrientation { LeftToRight, TowardsCenter }
+    public enum LabelOrientation { TowardsCenter }
     public enum LevelShapeSetType { Bar_Type1 }
     public enum NeedleShapeType { Awl_Type4 }
     public enum StateIndicatorShapeType { StateIndicator_Type2, StateIndicator_Type4, StateIndicator_Type5, StateIndicator_Type8 }

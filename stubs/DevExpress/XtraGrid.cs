@@ -148,8 +148,6 @@ namespace DevExpress.XtraGrid.Columns
         /// <summary>The column with this field name; Nothing when there is none.</summary>
         public GridColumn this[string fieldName] => list.FirstOrDefault(c => c.FieldName == fieldName);
 
-        public GridColumn this[int index] => list[index];
-
         public IEnumerator<GridColumn> GetEnumerator() => list.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => list.GetEnumerator();
     }
@@ -203,7 +201,7 @@ namespace DevExpress.XtraGrid.Views.Base
 
 namespace DevExpress.XtraGrid.Views.Grid
 {
-    public enum DrawFocusRectStyle { CellFocus, RowFocus, None }
+    public enum DrawFocusRectStyle { RowFocus, None }
 
     public class GridOptionsCustomization
     {
@@ -425,7 +423,7 @@ namespace DevExpress.XtraGrid.Views.Grid
             if (first != null) try { g.CurrentCell = first; } catch (InvalidOperationException) { }
         }
 
-        public object GetRowCellValue(int rowHandle, GridColumn column)
+        internal object GetRowCellValue(int rowHandle, GridColumn column)
         {
             if (column == null || rowHandle < 0 || rowHandle >= rows.Count) return null;
             return rows[rowHandle].TryGetValue(column, out var v) ? v : null;

@@ -138,11 +138,7 @@ namespace DevExpress.XtraTreeList
             set { selectImageList = value; SmallImageList = value as ImageList; }
         }
 
-        public TreeListNode FocusedNode
-        {
-            get => focused;
-            set => SetFocused(value, true);
-        }
+        public TreeListNode FocusedNode => focused;
 
         /// <summary>Adds a node whose cells take the given values column by column; parentNodeId -1 puts it at the top level.</summary>
         public TreeListNode AppendNode(object nodeData, int parentNodeId, int imageIndex, int selectImageIndex, int stateImageIndex)
@@ -167,7 +163,7 @@ namespace DevExpress.XtraTreeList
         {
             Nodes.Clear();
             byId.Clear();
-            SetFocused(null, false);
+            SetFocused(null);
             MarkDirty();
         }
 
@@ -225,7 +221,7 @@ namespace DevExpress.XtraTreeList
             foreach (var n in new[] { node }.Concat(All(node.Nodes)))
             {
                 byId.Remove(n.Id);
-                if (n == focused) SetFocused(null, false);
+                if (n == focused) SetFocused(null);
             }
             MarkDirty();
         }
@@ -338,12 +334,11 @@ namespace DevExpress.XtraTreeList
             }
         }
 
-        void SetFocused(TreeListNode node, bool select)
+        void SetFocused(TreeListNode node)
         {
             if (node == focused) return;
             var old = focused;
             focused = node;
-            if (select && node != null) { MakeNodeVisible(node); if (node.View != null) { node.View.Selected = true; node.View.Focused = true; } }
             FocusedNodeChanged?.Invoke(this, new FocusedNodeChangedEventArgs(old, node));
             // The focused row is drawn without the custom cell colours, the others with them.
             if (old?.View != null) PaintRow(old);
@@ -354,7 +349,7 @@ namespace DevExpress.XtraTreeList
         {
             base.OnSelectedIndexChanged(e);
             if (rebuilding) return;
-            if (SelectedItems.Count > 0) SetFocused(SelectedItems[0].Tag as TreeListNode, false);
+            if (SelectedItems.Count > 0) SetFocused(SelectedItems[0].Tag as TreeListNode);
         }
 
         void Toggle(TreeListNode node, bool? expand = null)
