@@ -43,8 +43,16 @@ Public Class ProcessManagerTests
         Return Nothing
     End Function
 
+    ' Focuses a node as a click on its row does.
+    Private Sub Focus(node As TreeListNode)
+        For Each row As ListViewItem In _page.ProcessTree.Items
+            row.Selected = row.Tag Is node
+        Next
+        Assert.Same(node, _page.ProcessTree.FocusedNode)
+    End Sub
+
     Private Sub FocusChild()
-        _page.ProcessTree.FocusedNode = ChildNode()
+        Focus(ChildNode())
     End Sub
 
     ' Answers the next modal box (a confirmation) with the given result.
@@ -112,7 +120,7 @@ Public Class ProcessManagerTests
             _page.RefreshTree()
             FocusChild()
             Run(_page, "btnMarkNode_ItemClick", Nothing, Nothing)
-            _page.ProcessTree.FocusedNode = _page.ProcessTree.Nodes.Cast(Of TreeListNode)().First(Function(n) CStr(n.GetValue("Defragmentatión")) = spared.Id.ToString())
+            Focus(_page.ProcessTree.Nodes.Cast(Of TreeListNode)().First(Function(n) CStr(n.GetValue("Defragmentatión")) = spared.Id.ToString()))
             Run(_page, "btnMarkNode_ItemClick", Nothing, Nothing)
             Using list As New ProcessListForm()
                 list.Show()
