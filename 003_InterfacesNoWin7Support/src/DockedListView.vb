@@ -230,17 +230,13 @@ Public Class DockedListView
 
 		Dim p = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(Int32)) * Me.Columns.Count)
 
-		Dim ow As IntPtr
-		Try
-			ow = SendMessage(Me.Handle, LVM_GETCOLUMNORDERARRAY, New IntPtr(Me.Columns.Count), p)
-		Catch ex As Exception When TypeOf ex Is DllNotFoundException OrElse TypeOf ex Is EntryPointNotFoundException
-			Marshal.FreeHGlobal(p) ' no user32 here: the columns' display order says the same
-			Return (From c As ColumnHeader In Me.Columns Order By c.DisplayIndex Select c.Index).ToArray()
-		End Try
+		Dim ow = SendMessage(Me.Handle, LVM_GETCOLUMNORDERARRAY, New IntPtr(Me.Columns.Count), p)
 		'Заполняем массив, в случае успешности выполнения
 		If Not ow.Equals(IntPtr.Zero) Then
 			ReDim result(Me.Columns.Count - 1)
 			Marshal.Copy(p, result, 0, Me.Columns.Count)
+		Else ' no answer to the list-view message (Mono's WinForms gives 0): the columns' display order says the same
+			result = (From c As ColumnHeader In Me.Columns Order By c.DisplayIndex Select c.Index).ToArray()
 		End If
 		Marshal.FreeHGlobal(p)
 

@@ -127,7 +127,7 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, IListItem})
         If HasCheckedItems() Then
             For Each key As String In GetDependencies()
                 FlagStore.b(Of DateTime)(key, DateTime.Now)
-                __n4e07408562bedb8b60ce05c1.a(key)
+                UsageCounter.Increment(key)
             Next
             runButton.Text = Localizator.SG.Tr(StringDecryptor.DecodeString("", 5), 1359, New Object() {})
             If CanFilter() Then
@@ -172,6 +172,7 @@ Partial Public MustInherit Class TaskRunnerBase(Of T As {EventArgs, IListItem})
         End If
         running = False
         ResetRunButton()
+        UpdateActionButton() ' the rows ran in the background: only now do they hold their results
         Me.OnShrinking()
     End Sub
 

@@ -46,6 +46,8 @@ Public Class TeaForm
         ' issue 2: tweaks
         AddPage("Tweaks", TweaksPages.Create())
         ' issue 3: registry scan and disk cleanup
+        AddPage("Registry scan", New TweakPage())
+        AddPage("Disk cleanup", New TweaksPage())
         ' issue 4: process manager
         ' issue 5: startup manager, system items, file types, services
         ' issue 6: system information, disk health, sensors, defrag

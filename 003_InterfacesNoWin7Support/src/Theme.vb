@@ -65,6 +65,9 @@ Public NotInheritable Class Theme
         End Get
     End Property
 
+    ' the remembered values that a disk-cleanup run starts afresh (TweaksPage.RunTasks)
+    Public Shared ReadOnly colProfile As New ProfileValues()
+
     ' the folder the scan rows keep their lists in
     Public Shared Function a() As String
         Return FlagStore.DataFolder

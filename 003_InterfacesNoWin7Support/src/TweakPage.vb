@@ -17,8 +17,8 @@ Public Class TweakPage
         MyBase.WireUpControls()
         Initialize()
         ListView1.BackColor = Drawing.SystemColors.ControlLightLight
-        cRestorePoint.Launcher = New ProgramLauncher2(Theme.__n7902699be42c8a8e46fbbb45, "Defender")
-        bRemoveAll.Launcher = New ExternalProgramLauncher(Theme.__ne7f6c011776e8db7cd330b54, "Temp")
+        cRestorePoint.Launcher = New RegistryBackupLauncher(Theme.__n7902699be42c8a8e46fbbb45, "Defender")
+        bRemoveAll.Launcher = New FileRunLauncher(Theme.__ne7f6c011776e8db7cd330b54, "Temp")
         If Not Directory.Exists(Theme.__ne7f6c011776e8db7cd330b54) Then
             Directory.CreateDirectory(Theme.__ne7f6c011776e8db7cd330b54)
         End If

@@ -93,7 +93,7 @@ Partial Public Class TweaksPage
     End Sub
 
     Private Shared Sub OpenInfo()
-        Dim fr As Form = New OptionsDialog()
+        Dim fr As Form = New TweakOptionsForm()
         fr.ShowDialog()
     End Sub
 

@@ -174,6 +174,16 @@ public class ScanTests
 	}
 
 	[Fact]
+	public void ContextMenuActionsRunWithoutTheDesktopTools()
+	{
+		string file = Path.Combine(DataDir, "menu" + Guid.NewGuid().ToString("N") + ".tmp");
+		File.WriteAllText(file, "1");
+		foreach (MenuItem item in ((IListItem) new DeletableEntry(true, file, 1, "", "")).ContextActions.MenuItems)
+			item.PerformClick();
+		Assert.Equal(file, Clipboard.GetText());
+	}
+
+	[Fact]
 	public void FreeSpaceOfADriveIsKnown()
 	{
 		Assert.True(new DiskDrive("", "", 0, Path.GetPathRoot(DataDir)).FreeSpace > 0);

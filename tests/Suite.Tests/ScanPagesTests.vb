@@ -1,0 +1,102 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports Microsoft.Win32
+Imports Interfaces.NoWin7Support
+
+' Issue 3: the registry-scan and disk-cleanup pages as the main window holds them.
+Public Class ScanPagesTests
+
+    Private Shared Function Field(Of T)(owner As Object, name As String) As T
+        Dim type As Type = owner.GetType()
+        Dim info As FieldInfo = Nothing
+        While info Is Nothing AndAlso type IsNot Nothing
+            info = type.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static)
+            type = type.BaseType
+        End While
+        Return CType(info.GetValue(owner), T)
+    End Function
+
+    Private Shared Function PanelOf(Of T As Control)(form As TeaForm) As T
+        For Each page As Control In form.Pages
+            Dim stack = TryCast(page, ItemStackPanel)
+            If stack Is Nothing Then Continue For
+            For Each panel As Control In stack.Panels
+                If TypeOf panel Is T Then Return DirectCast(panel, T)
+            Next
+        Next
+        Return Nothing
+    End Function
+
+    ' The rows scan on threads of their own and report through the window: pump its messages meanwhile.
+    Private Shared Function WaitFor(condition As Func(Of Boolean)) As Boolean
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
+        While Not condition() AndAlso DateTime.Now < deadline
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+        Return condition()
+    End Function
+
+    <Fact>
+    Public Sub RegistryScanRowListsItsFindingAndApplyRemovesOnlyTheTickedOne()
+        ' Mono's registry gives key names in lower case; the scanner reports an HKCU\Software key without values.
+        Dim name As String = "scanpage" & Guid.NewGuid().ToString("N")
+        Registry.CurrentUser.CreateSubKey("Software\" & name & "\empty").Close()
+        Try
+            Using form As New TeaForm()
+                form.Show()
+                form.ShowPageOf(GetType(TweakPage))
+                Dim page As TweakPage = PanelOf(Of TweakPage)(form)
+                Dim row As ScanView(Of RegistryFinding) = Field(Of List(Of ScanView(Of RegistryFinding)))(page, "ControlsList")(6)
+                DirectCast(row.StartControl, CheckBox).Checked = True
+                page.StartRun()
+                Dim results As DockedListView = Field(Of DockedListView)(page, "ListView2")
+                Dim ours As Func(Of ListViewItem, Boolean) = Function(i) DirectCast(i.Tag, RegistryFinding).Hive = name
+                Assert.True(WaitFor(Function() Not row.Active AndAlso results.Items.Cast(Of ListViewItem)().Any(ours)))
+                Assert.Equal("SOFTWARE\" & name, results.Items.Cast(Of ListViewItem)().First(ours).SubItems(1).Text.Substring(name.Length + 1)) ' hive text: the key's own name
+
+                For Each item As ListViewItem In results.Items
+                    item.Checked = ours(item)
+                Next
+                Field(Of DevExpress.XtraEditors.SimpleButton)(page, "bImportList").PerformClick()
+                Assert.Null(Registry.CurrentUser.OpenSubKey("Software\" & name))
+                Assert.False(results.Items.Cast(Of ListViewItem)().Any(ours))
+            End Using
+        Finally
+            Registry.CurrentUser.DeleteSubKeyTree("Software\" & name, False)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DiskCleanupHasOneRowPerDriveAndScansIt()
+        ' DiskDrive's WMI query text is hidden, so the machine lists no drive: the page is given one for a folder.
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "scanpage" & Guid.NewGuid().ToString("N"))).FullName
+        DiskDrive.GetDisks()
+        Dim drives = CType(GetType(DiskDrive).GetField("disks", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), List(Of DiskDrive))
+        Dim drive As New DiskDrive("scan test", "", 1, folder)
+        drives.Add(drive)
+        Try
+            Using form As New TeaForm()
+                form.Show()
+                form.ShowPageOf(GetType(TweaksPage))
+                Dim page As TweaksPage = PanelOf(Of TweaksPage)(form)
+                Dim rows As List(Of ScanView(Of DeletableEntry)) = Field(Of List(Of ScanView(Of DeletableEntry)))(page, "_tweaklist")
+                Dim row As ScanView(Of DeletableEntry) = rows.Single(Function(r) DirectCast(r.Tag, TweakConfirmDialog).Info Is drive)
+                Assert.Contains(Field(Of DockedListView)(page, "lvCurSettings").Items.Cast(Of ListViewItem)(), Function(i) i.SubItems(1).Text = "scan test")
+                For Each other In rows
+                    DirectCast(other.StartControl, CheckBox).Checked = other Is row
+                Next
+                Dim completed As Boolean = False
+                AddHandler row.Completed, Sub() completed = True
+                page.StartRun()
+                Assert.True(WaitFor(Function() completed AndAlso Not row.Active))
+                Assert.True(row.StartControl.Enabled)
+            End Using
+        Finally
+            drives.Remove(drive)
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+End Class
