@@ -48,18 +48,20 @@ Public Class ScanPagesTests
                 form.Show()
                 form.ShowPageOf(GetType(TweakPage))
                 Dim page As TweakPage = PanelOf(Of TweakPage)(form)
-                Dim row As ScanView(Of RegistryFinding) = Field(Of List(Of ScanView(Of RegistryFinding)))(page, "ControlsList")(6)
+                Dim rows As List(Of ScanView(Of RegistryFinding)) = Field(Of List(Of ScanView(Of RegistryFinding)))(page, "ControlsList")
+                Dim row As ScanView(Of RegistryFinding) = rows(6)
                 DirectCast(row.StartControl, CheckBox).Checked = True
                 page.StartRun()
                 Dim results As DockedListView = Field(Of DockedListView)(page, "ListView2")
                 Dim ours As Func(Of ListViewItem, Boolean) = Function(i) DirectCast(i.Tag, RegistryFinding).Hive = name
-                Assert.True(WaitFor(Function() Not row.Active AndAlso results.Items.Cast(Of ListViewItem)().Any(ours)))
+                Dim apply As DevExpress.XtraEditors.SimpleButton = Field(Of DevExpress.XtraEditors.SimpleButton)(page, "bImportList")
+                Assert.True(WaitFor(Function() rows.All(Function(r) Not r.Active) AndAlso apply.Enabled AndAlso results.Items.Cast(Of ListViewItem)().Any(ours)))
                 Assert.Equal("SOFTWARE\" & name, results.Items.Cast(Of ListViewItem)().First(ours).SubItems(1).Text.Substring(name.Length + 1)) ' hive text: the key's own name
 
                 For Each item As ListViewItem In results.Items
                     item.Checked = ours(item)
                 Next
-                Field(Of DevExpress.XtraEditors.SimpleButton)(page, "bImportList").PerformClick()
+                apply.PerformClick()
                 Assert.Null(Registry.CurrentUser.OpenSubKey("Software\" & name))
                 Assert.False(results.Items.Cast(Of ListViewItem)().Any(ours))
             End Using
