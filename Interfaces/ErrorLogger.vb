@@ -46,9 +46,8 @@ Public NotInheritable Class ErrorLogger
         Write("Error", ex)
     End Sub
 
-    ' The wait dialog hands a job's error to it on the main window's thread: it is logged and shown.
     Public Shared Sub AddException(ex As Exception)
-        Show(ex)
+        Write("Error", ex)
     End Sub
 
     Public Shared Sub LogError(ex As Exception)

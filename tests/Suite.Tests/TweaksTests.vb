@@ -10,12 +10,12 @@ Public Class TweaksTests
 
     ' Runs the action; every message box it opens is counted and closed.
     Private Shared Function ClosingMessageBoxes(action As Action) As Integer
-        Dim count As Integer = 0
+        Dim seen As New HashSet(Of Form)()
         Using timer As New Timer() With {.Interval = 100}
             AddHandler timer.Tick, Sub()
                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                                            If f.GetType().Name = "MessageBoxForm" Then
-                                               count += 1
+                                               seen.Add(f)
                                                f.Close()
                                            End If
                                        Next
@@ -23,7 +23,7 @@ Public Class TweaksTests
             timer.Start()
             action()
         End Using
-        Return count
+        Return seen.Count
     End Function
 
     Private Shared Function Find(Of T As Control)(root As Control) As List(Of T)
@@ -165,10 +165,12 @@ Public Class TweaksTests
             Application.DoEvents()
             Dim buttons = Find(Of ProgramsLauncherButton)(form.Pages(0))
             ' RegistryBackupLauncher carries WaitFormUser: it runs inside the wait dialog; its command is hidden, so it fails.
+            ' The wait dialog logs the error and tells the user (LNG.WAIT_FORM_IMPOSSIBLE: its text is hidden), then the
+            ' button shows its closing note.
             Dim backup = buttons.Single(Function(b) b.Text = "Backup Windows Registry")
             Dim logged As Long = If(File.Exists(ErrorLogger.LogFile), New FileInfo(ErrorLogger.LogFile).Length, 0)
             Dim shown As Integer = ClosingMessageBoxes(Sub() backup.PerformClick())
-            Assert.True(shown >= 2, "the error and the closing note are shown")
+            Assert.Equal(2, shown)
             Assert.True(New FileInfo(ErrorLogger.LogFile).Length > logged)
             Assert.True(Application.OpenForms.OfType(Of WaitDialog)().Count() = 0)
             ' ExternalProgramLauncher runs directly; its program can't be started here.
