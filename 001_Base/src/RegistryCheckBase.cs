@@ -92,7 +92,7 @@ public class RegistryFinding : EventArgs, IListItem, Interfaces.IBooleanTweaker
 	public string Name { get { return Title; } }
 	public string Description { get { return Problem; } }
 
-	public string Title { get { return string.IsNullOrEmpty(Hive) ? Key : Hive + "\\" + Key; } }
+	public string Title { get { return RootOf(Hive) == null ? Key : Hive + "\\" + Key; } } // some scanners give a vendor name as the hive
 	public string Subtitle { get { return Problem; } }
 	public string FileName { get { return Title + "\\" + ValueName; } }
 	public bool IsSelectable { get { return true; } }

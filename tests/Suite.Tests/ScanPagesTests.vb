@@ -56,7 +56,7 @@ Public Class ScanPagesTests
                 Dim ours As Func(Of ListViewItem, Boolean) = Function(i) DirectCast(i.Tag, RegistryFinding).Hive = name
                 Dim apply As DevExpress.XtraEditors.SimpleButton = Field(Of DevExpress.XtraEditors.SimpleButton)(page, "bImportList")
                 Assert.True(WaitFor(Function() rows.All(Function(r) Not r.Active) AndAlso apply.Enabled AndAlso results.Items.Cast(Of ListViewItem)().Any(ours)))
-                Assert.Equal("SOFTWARE\" & name, results.Items.Cast(Of ListViewItem)().First(ours).SubItems(1).Text.Substring(name.Length + 1)) ' hive text: the key's own name
+                Assert.Equal("SOFTWARE\" & name, results.Items.Cast(Of ListViewItem)().First(ours).SubItems(1).Text)
 
                 For Each item As ListViewItem In results.Items
                     item.Checked = ours(item)
