@@ -49,8 +49,13 @@ Public Module TweaksPages
         Return Array.ConvertAll(tweakers, Function(t) TweakControlFactory.CreateBooleanControl(t))
     End Function
 
+    ' The buttons get room for their text: Mono draws no caption in a button shorter than the font needs.
     Private Function Launchers(ParamArray items As IProgramsLauncher()) As Control()
-        Return Array.ConvertAll(items, Function(l) TweakControlFactory.CreateLauncherButton(l))
+        Return Array.ConvertAll(items, Function(l)
+                                           Dim button As Control = TweakControlFactory.CreateLauncherButton(l)
+                                           button.Height = 30
+                                           Return button
+                                       End Function)
     End Function
 
     ' RegistryBackupLauncher puts its dated files right after this prefix: the program's backup folder.
