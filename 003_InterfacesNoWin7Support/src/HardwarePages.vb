@@ -29,9 +29,12 @@ Public NotInheritable Class HardwarePages
         Return New Control() {New SystemInfoView(), New AboutForm2()}
     End Function
 
-    ' The details of the first disk with its chart.
+    ' A SMART panel per disk, then the details of the first disk with its chart.
     Public Shared Function DiskHealth() As Control()
         Dim panels As New List(Of Control)()
+        For device As Integer = 0 To Reader.DeviceCount - 1
+            panels.Add(New SmartAttributesPanel(Reader, device))
+        Next
         panels.Add(New DetailsPanel(Source))
         Return panels.ToArray()
     End Function
