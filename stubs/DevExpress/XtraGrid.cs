@@ -63,6 +63,14 @@ namespace DevExpress.XtraGrid
 
         internal void Fill() => (mainView as GridView)?.Populate();
 
+        // The grid picks its first row when it is first shown; a row selected before that is selected again then.
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            if (mainView is GridView v && v.PendingRow >= 0)
+                BeginInvoke(new MethodInvoker(() => { var r = v.PendingRow; v.PendingRow = -1; if (r >= 0) v.SelectRow(r); }));
+        }
+
         public void BeginInit() { }
         public void EndInit() { Fill(); }
     }
@@ -140,8 +148,6 @@ namespace DevExpress.XtraGrid.Columns
         /// <summary>The column with this field name; Nothing when there is none.</summary>
         public GridColumn this[string fieldName] => list.FirstOrDefault(c => c.FieldName == fieldName);
 
-        public GridColumn this[int index] => list[index];
-
         public IEnumerator<GridColumn> GetEnumerator() => list.GetEnumerator();
         IEnumerator IEnumerable.GetEnumerator() => list.GetEnumerator();
     }
@@ -195,7 +201,7 @@ namespace DevExpress.XtraGrid.Views.Base
 
 namespace DevExpress.XtraGrid.Views.Grid
 {
-    public enum DrawFocusRectStyle { CellFocus, RowFocus, None }
+    public enum DrawFocusRectStyle { RowFocus, None }
 
     public class GridOptionsCustomization
     {
@@ -403,10 +409,13 @@ namespace DevExpress.XtraGrid.Views.Grid
             return sel;
         }
 
+        internal int PendingRow = -1;
+
         public void SelectRow(int rowHandle)
         {
             var g = GridControl;
             if (g == null || rowHandle < 0 || rowHandle >= g.Rows.Count) return;
+            if (!g.IsHandleCreated) PendingRow = rowHandle;
             g.ClearSelection();
             var row = g.Rows[rowHandle];
             row.Selected = true;
@@ -414,7 +423,7 @@ namespace DevExpress.XtraGrid.Views.Grid
             if (first != null) try { g.CurrentCell = first; } catch (InvalidOperationException) { }
         }
 
-        public object GetRowCellValue(int rowHandle, GridColumn column)
+        internal object GetRowCellValue(int rowHandle, GridColumn column)
         {
             if (column == null || rowHandle < 0 || rowHandle >= rows.Count) return null;
             return rows[rowHandle].TryGetValue(column, out var v) ? v : null;
