@@ -7,13 +7,13 @@ Public Module TweaksPages
 
     Public Function Create() As CollapsiblePanel()
         Return New CollapsiblePanel() {
-            New ControlGroup("Settings", 2, Booleans(
+            New ControlGroup("User and machine settings", 2, Booleans(
                 New UserTweakA(), New UserTweakB(), New UserTweakC(), New UserTweakD(), New UserTweakE(),
                 New MachineTweakA(), New MachineTweakB(), New MachineTweakC(), New MachineTweakD(), New ClassesRootTweak())),
             New ControlGroup("Services and commands", 2, Booleans(
                 New CommandBooleanTweak(), New CurrentUserFlagTweak(), New LocalMachineFlagTweak(), New LocalMachineDwordFlagTweak(),
                 New LocalMachineStartModeTweak(), New VistaLocalMachineModeTweak(), New VistaLocalMachineStartModeTweak())),
-            New ControlGroup("Policies", 2, Booleans(
+            New ControlGroup("Policies and flags", 2, Booleans(
                 New UserPolicyFlagTweaker(), New MachineBinaryFlagTweaker(), New MachineServiceFlagTweaker(), New UserBinaryFlagTweaker(),
                 New MachinePolicyFlagTweaker(), New InvertedMachineFlagTweaker(), New MachineDualFlagTweaker(), New MachineNumericFlagTweaker(),
                 New UserRegistryFlagTweaker(), New FlagToggleTweak(), New PolicyToggleTweak(), New RegistryFeatureTweak(), New FlagFileTweak())),
