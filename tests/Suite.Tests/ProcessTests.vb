@@ -14,13 +14,13 @@ Public Class ProcessManagerTests
     Private ReadOnly _page As ProcessTreeView
 
     Public Sub New()
+        ProcessTools.TreeNodes.Clear()
+        _page = New ProcessTreeView()
+        _page.CreateControl()
         Directory.CreateDirectory(_folder)
         _exe = Path.Combine(_folder, "sleeper" & Guid.NewGuid().ToString("N").Substring(0, 6))
         File.Copy("/bin/sleep", _exe)
         _child = Process.Start(_exe, "600")
-        ProcessTools.TreeNodes.Clear()
-        _page = New ProcessTreeView()
-        _page.CreateControl()
         _page.RefreshTree()
     End Sub
 
