@@ -150,7 +150,13 @@ Public Class TeaForm
 
 #Region " Toolbar "
 
+    Private ReadOnly _commandHandlers As New List(Of KeyValuePair(Of CommandItem, EventHandler))()
+
     Private Sub BuildToolbar(page As Control)
+        For Each pair As KeyValuePair(Of CommandItem, EventHandler) In _commandHandlers
+            RemoveHandler pair.Key.Changed, pair.Value
+        Next
+        _commandHandlers.Clear()
         _toolbar.Items.Clear()
         For Each panel As Control In PanelsOf(page)
             Dim collapsible = TryCast(panel, CollapsiblePanel)
@@ -159,7 +165,9 @@ Public Class TeaForm
                 If command Is Nothing Then Continue For
                 Dim button As New ToolStripButton(command.Name, command.Icon) With {.ToolTipText = command.Description, .Tag = command}
                 AddHandler button.Click, Sub(s, a) RunCommand(DirectCast(DirectCast(s, ToolStripButton).Tag, CommandItem))
-                AddHandler command.Changed, Sub(s, a) UpdateButton(button)
+                Dim handler As EventHandler = Sub(s, a) UpdateButton(button)
+                AddHandler command.Changed, handler
+                _commandHandlers.Add(New KeyValuePair(Of CommandItem, EventHandler)(command, handler))
                 UpdateButton(button)
                 _toolbar.Items.Add(button)
             Next
