@@ -49,6 +49,7 @@ Public Class TeaForm
         AddPage("Registry scan", New TweakPage())
         AddPage("Disk cleanup", New TweaksPage())
         ' issue 4: process manager
+        AddPage("processes", New ProcessTreeView())
         ' issue 5: startup manager, system items, file types, services
         ' issue 6: system information, disk health, sensors, defrag
         AddPage("System information", HardwarePages.SystemInformation())
