@@ -52,7 +52,7 @@ Friend Class ShellNotifier
 
 #End Region
     Public Shared Sub NotifyAssociationChanged()
-        SHChangeNotify(ShellChangeEvent.AssociationChanged, ShellChangeFlags.NoneFlag, IntPtr.Zero, IntPtr.Zero)
+        Shell32.SHChangeNotify(ShellChangeEvent.AssociationChanged, ShellChangeFlags.NoneFlag, IntPtr.Zero, IntPtr.Zero)
     End Sub
 
 End Class
