@@ -175,9 +175,9 @@ Partial Public Class ItemListForm
         End If
         Dim H As ListViewItem = New ListViewItem(columns)
         If (columns(3) <> "") Then
-            icon2 = IconExtractor.b(columns(3), Convert.ToInt32(columns(4)))
+            icon2 = ShellIconExtractor.ExtractIcon(columns(3), Convert.ToInt32(columns(4)))
         Else
-            icon2 = IconExtractor.b(Description, Convert.ToInt32(State))
+            icon2 = ShellIconExtractor.ExtractIcon(Description, Convert.ToInt32(State))
         End If
 
         If Not icon2 Is Nothing Then
@@ -203,14 +203,14 @@ Partial Public Class ItemListForm
             Dim Integer_1 As Integer = Convert.ToInt32(selectedItems_int)
             Dim Build As StringBuilder = New StringBuilder(selectedItems, 500)
 
-            Dim Return_ As Integer = IconExtractor.a(Me.Handle, Build, Build.Capacity, Integer_1)
+            Dim Return_ As Integer = ShellIconExtractor.ParseIconLocation(Me.Handle, Build, Build.Capacity, Integer_1)
             Dim text As String = Build.ToString
             selectedItems = Build.ToString
 
             With ListView_Main_List
                 If Not Return_ = 0 Then
 
-                    Dim icon2 As Icon = IconExtractor.b(selectedItems, Integer_1)
+                    Dim icon2 As Icon = ShellIconExtractor.ExtractIcon(selectedItems, Integer_1)
 
 
                     If .SelectedItems(0).SubItems(3).Text = "" Then
@@ -321,7 +321,7 @@ Partial Public Class ItemListForm
     End Sub
 
     Private Sub DR(item As ListViewItem, images As ImageList)
-        Dim Icon2 As Icon = IconExtractor.b(item.SubItems(5).Text, Convert.ToInt32(item.SubItems(6).Text))
+        Dim Icon2 As Icon = ShellIconExtractor.ExtractIcon(item.SubItems(5).Text, Convert.ToInt32(item.SubItems(6).Text))
 
 
         images.Images.Add(Icon2)

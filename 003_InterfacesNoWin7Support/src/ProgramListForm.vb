@@ -164,7 +164,7 @@ Partial Public Class ProgramListForm
                 End Try
                 Dim im As Image = Nothing
                 Try
-                    Dim fileIcon = IconExtractor.a(sname, IconExtractor.IconSize.LARGE_ICON, "")
+                    Dim fileIcon = ShellIconExtractor.GetFileIcon(sname, ShellIconExtractor.IconSize.Large, "")
                     im = fileIcon.ToBitmap()
                 Catch ex As Exception
                     ErrorLogger.a(ex)
@@ -193,7 +193,7 @@ Partial Public Class ProgramListForm
             If (ConfirmDialog.b(String.Format(Localizator.SG.Tr("Are you sure you want to remove a row with a File \ registry path: {0}?", 1216), rowName)) = DialogResult.Yes) Then
                 Try
                     Me.Cursor = Cursors.WaitCursor
-                    model.a(data)
+                    model.DeleteEntry(data)
                 Catch ex As System.Exception
                     ErrorLogger.b(ex)
                 Finally
@@ -220,7 +220,7 @@ Partial Public Class ProgramListForm
             table.Clear()
             Me.Cursor = Cursors.WaitCursor
 
-            model.c()
+            model.Scan()
             lRow = 0
             Dim row As ListViewItem
 

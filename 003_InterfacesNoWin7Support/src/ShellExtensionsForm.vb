@@ -89,9 +89,9 @@ Public Class ShellExtensionsForm
             Me.lvDpb.SelectedItems(0).SubItems(2).Text = Me.lvDpb.SelectedItems(0).SubItems(4).Text
             Me.lvDpb.SelectedItems(0).SubItems(4).Text = ""
             Dim strscr As String = Me.lvDpb.SelectedItems(0).SubItems(2).Text
-            Dim path As String = IconExtractor.a(strscr)(0)
-            Dim iIndex As Integer = CInt(IconExtractor.a(strscr)(1))
-            Dim ICONS As Icon = IconExtractor.b(path, iIndex)
+            Dim path As String = ShellIconExtractor.SplitIconLocation(strscr)(0)
+            Dim iIndex As Integer = CInt(ShellIconExtractor.SplitIconLocation(strscr)(1))
+            Dim ICONS As Icon = ShellIconExtractor.ExtractIcon(path, iIndex)
             Me.ImageList1.Images.Add(ICONS)
             Application.DoEvents()
             Me.lvDpb.SelectedItems(0).ImageIndex = -1
@@ -100,7 +100,7 @@ Public Class ShellExtensionsForm
             Me.lvDpb.SelectedItems(0).ForeColor = Color.Black
 
             CheckItems(Nothing, Nothing)
-            io.b()
+            ShellNotifier.NotifyAssociationChanged()
         Catch ex As Exception
             ErrorLogger.b(ex)
         End Try

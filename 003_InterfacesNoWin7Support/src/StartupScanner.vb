@@ -14,7 +14,7 @@ Public Class StartupScanner
     Dim newEntryCount As Int16 = 0
     Dim knownEntries As String() = StoredEntries
     Dim systemNames() As String = New String(1) {StringDecryptor.DecodeString("", 2), StringDecryptor.DecodeString("", 6)}
-    Dim shortcut As ShortcutReader
+    Dim shortcut As ShortcutFile
 
     Private ReadOnly Property StoredEntries() As String()
         Get
@@ -73,9 +73,9 @@ Public Class StartupScanner
             CallByName(location, StringDecryptor.DecodeString("", 1), CallType.Method, name, value)
         Catch ex As Exception
             If Not Directory.Exists(CStr(location)) Then Directory.CreateDirectory(CStr(location))
-            shortcut = New ShortcutReader(CStr(location & Path.DirectorySeparatorChar & name & StringDecryptor.DecodeString("", 6)))
-            shortcut.d(value)
-            shortcut.j()
+            shortcut = New ShortcutFile(CStr(location & Path.DirectorySeparatorChar & name & StringDecryptor.DecodeString("", 6)))
+            shortcut.TargetPath = value
+            shortcut.Save2()
             ErrorLogger.a(ex)
         End Try
     End Sub
@@ -387,7 +387,7 @@ Public Class StartupScanner
 
             Dim item As New ListViewItem(itemColumns)
             If itemColumns(5) <> "" Then
-                Dim entryIcon As Icon = IconExtractor.a(itemColumns(5), IconExtractor.IconSize.Small, "")
+                Dim entryIcon As Icon = ShellIconExtractor.GetFileIcon(itemColumns(5), ShellIconExtractor.IconSize.Small, "")
                 Icons.Add(entryIcon)
             Else
                 Icons.Add(Nothing)
@@ -412,8 +412,8 @@ Public Class StartupScanner
 
                     itemColumns(0) = Path.GetFileNameWithoutExtension(filePath)
                     If Path.GetExtension(filePath).ToLower = StringDecryptor.DecodeString("", 6) Then
-                        shortcut = New ShortcutReader(filePath)
-                        itemColumns(1) = shortcut.f()
+                        shortcut = New ShortcutFile(filePath)
+                        itemColumns(1) = shortcut.TargetPath
                     Else
                         itemColumns(1) = filePath
                     End If
@@ -432,7 +432,7 @@ Public Class StartupScanner
                     End If
                     Dim item As New ListViewItem(itemColumns)
                     If itemColumns(5) <> "" Then
-                        Dim entryIcon As Icon = IconExtractor.a(itemColumns(5), IconExtractor.IconSize.Small, "")
+                        Dim entryIcon As Icon = ShellIconExtractor.GetFileIcon(itemColumns(5), ShellIconExtractor.IconSize.Small, "")
                         Icons.Add(entryIcon)
                     Else
                         Icons.Add(Nothing)
@@ -516,8 +516,8 @@ Public Class StartupScanner
                     If Directory.Exists(folder) = False Then Continue For
                     For Each shortcutFile As String In Directory.GetFiles(folder, StringDecryptor.DecodeString("", 8))
                         Try
-                            shortcut = New ShortcutReader(shortcutFile)
-                            writer.WriteLine(shortcut.f())
+                            shortcut = New Global.ShortcutFile(shortcutFile)
+                            writer.WriteLine(shortcut.TargetPath)
                         Catch ex As Exception
                             ErrorLogger.a(ex)
                         End Try
