@@ -9,7 +9,7 @@ Public Class FileInfoForm
         MaximizeBox = False
         MinimizeBox = False
         ShowInTaskbar = False
-        StartPosition = FormStartPosition.CenterParent
+        StartPosition = FormStartPosition.CenterScreen
         ClientSize = New Size(480, 300)
         Dim picture As New PictureBox With {.Image = icon, .Location = New Point(12, 12), .Size = New Size(32, 32), .SizeMode = PictureBoxSizeMode.Zoom}
         Dim list As New ListBox With {.Location = New Point(56, 12), .Size = New Size(412, 240), .IntegralHeight = False, .HorizontalScrollbar = True}

@@ -58,7 +58,7 @@ Partial Public Class FileListPopulator
                     If columns(4) = Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr( _
                      Localizator.SG.Tr(StringDecryptor.DecodeString("", 7), 1237), 1237), 1237), 1237), 1237), 1237) Then item.ForeColor = Color.Maroon
                     Application.DoEvents()
-                    Dim icon = ShellIconExtractor.GetFileIcon(columns(7), ShellIconExtractor.IconSize.Small, "")
+                    Dim icon = IconExtractor.a(columns(7), IconExtractor.IconSize.Small, "")
                     If icon IsNot Nothing Then
                         imageList.Images.Add(icon)
                         item.ImageIndex = imageList.Images.Count - 1

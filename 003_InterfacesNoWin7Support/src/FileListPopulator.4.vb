@@ -134,7 +134,7 @@ Partial Public Class FileListPopulator
                 If strs(4) = Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr(Localizator.SG.Tr("Disabled", 1237, New Object() {}), 1237, New Object() {}), 1237, New Object() {}), 1237, New Object() {}), 1237, New Object() {}), 1237, New Object() {}) Then
                     item.ForeColor = Color.Maroon
                 End If
-                Dim icon As Icon = ShellIconExtractor.GetFileIcon(strs(7), ShellIconExtractor.IconSize.Small, "")
+                Dim icon As Icon = IconExtractor.GetIcon(strs(7), IconExtractor.IconSize.Small, "")
                 If icon IsNot Nothing Then
                     If ll.Images IsNot Nothing Then
                         Call ll.Images.Add(icon)

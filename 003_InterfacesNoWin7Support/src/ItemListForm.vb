@@ -47,7 +47,7 @@ Partial Public Class ItemListForm
 
     End Sub
 
-    Public Sub UpdateCaptions() Implements IListHost.UpdateCaptions
+    Public Sub UpdateCaptions() Implements IListHost.ApplyLocalization
         Bar_Main.BarName = Localizator.SG.Tr("[in_ABarButtonItem_Bar_Main_Turn", 1081)
         Bar_Main.Text = Localizator.SG.Tr("[in_ABarButtonItem_Bar_Main_Turn", 1081)
 
@@ -62,7 +62,7 @@ Partial Public Class ItemListForm
 
 
     End Sub
-    Public Sub ShowRebuildPrompt() Implements IListHost.ShowRebuildPrompt
+    Public Sub ShowRebuildPrompt() Implements IListHost.Load
         WaitDialog.ShowWithCaption(Localizator.SG.Tr("[m_Text_0", 1564), New MethodInvoker(AddressOf Me.DelayedlyLoad))
     End Sub
 
@@ -175,9 +175,9 @@ Partial Public Class ItemListForm
         End If
         Dim H As ListViewItem = New ListViewItem(columns)
         If (columns(3) <> "") Then
-            icon2 = ShellIconExtractor.ExtractIcon(columns(3), Convert.ToInt32(columns(4)))
+            icon2 = IconExtractor.b(columns(3), Convert.ToInt32(columns(4)))
         Else
-            icon2 = ShellIconExtractor.ExtractIcon(Description, Convert.ToInt32(State))
+            icon2 = IconExtractor.b(Description, Convert.ToInt32(State))
         End If
 
         If Not icon2 Is Nothing Then
@@ -210,7 +210,7 @@ Partial Public Class ItemListForm
             With ListView_Main_List
                 If Not Return_ = 0 Then
 
-                    Dim icon2 As Icon = ShellIconExtractor.ExtractIcon(selectedItems, Integer_1)
+                    Dim icon2 As Icon = IconExtractor.b(selectedItems, Integer_1)
 
 
                     If .SelectedItems(0).SubItems(3).Text = "" Then
@@ -321,7 +321,7 @@ Partial Public Class ItemListForm
     End Sub
 
     Private Sub DR(item As ListViewItem, images As ImageList)
-        Dim Icon2 As Icon = ShellIconExtractor.ExtractIcon(item.SubItems(5).Text, Convert.ToInt32(item.SubItems(6).Text))
+        Dim Icon2 As Icon = IconExtractor.b(item.SubItems(5).Text, Convert.ToInt32(item.SubItems(6).Text))
 
 
         images.Images.Add(Icon2)

@@ -31,7 +31,7 @@ Partial Public Class ProgramListForm
 
     Private _isBusy As Boolean
 
-    Public Property IsBusy As Boolean Implements IListHost.a
+    Public Property IsBusy As Boolean Implements IListHost.IsBusy
         Get
             Return _isBusy
         End Get
@@ -44,11 +44,11 @@ Partial Public Class ProgramListForm
 #Region "Methods"
 
     'initializing DataTable
-    Public Sub InitializeGridData()
+    Public Sub InitializeGridData() Implements IListHost.Load
         Try
             table.Columns.Add(Localizator.SG.Tr(Localizator.SG.Tr("!", 1238), 1238), GetType(Integer))
             table.Columns.Add(Localizator.SG.Tr("Icon", 1239), GetType(String))
-            table.Columns.Add(Localizator.SG.Tr("Started", 1240), GetType(Boolean))
+            table.Columns.Add(Localizator.SG.Tr("col5", 1240), GetType(Boolean))
             table.Columns.Add(Localizator.SG.Tr("Started", 1241), GetType(String))
             table.Columns.Add(Localizator.SG.Tr("IsHidden", 1020), GetType(Boolean))
             table.Columns.Add(Localizator.SG.Tr(Localizator.SG.Tr("Driver", 1242), 1242), GetType(Boolean))
@@ -67,19 +67,19 @@ Partial Public Class ProgramListForm
         End Try
     End Sub
 
-    Public Sub ApplyLocalization()
+    Public Sub ApplyLocalization() Implements IListHost.ApplyLocalization
         _headerLabel.Text = Localizator.SG.Tr("Additional information", 1094)
         colIndex.Caption = Localizator.SG.Tr("!", 1238)
-        colIndex.FieldName = Localizator.SG.Tr("col0", 1238)
+        colIndex.FieldName = Localizator.SG.Tr("!", 1238)
         colIndex.Name = Localizator.SG.Tr("col1", 1238)
         col0.Caption = Localizator.SG.Tr("Icon", 1250)
-        col0.FieldName = Localizator.SG.Tr("Icon", 1250)
+        col0.FieldName = Localizator.SG.Tr("col1Rep", 1250)
         col0.Name = Localizator.SG.Tr("col1Rep", 1250)
         col1.Caption = Localizator.SG.Tr("Started", 1251)
-        col1.FieldName = Localizator.SG.Tr("Started", 1239)
+        col1.FieldName = Localizator.SG.Tr("Icon", 1239)
         col1.Name = Localizator.SG.Tr("col3", 1239)
         col2.Caption = Localizator.SG.Tr("Started", 1240)
-        col2.FieldName = Localizator.SG.Tr("Started", 1240)
+        col2.FieldName = Localizator.SG.Tr("col5", 1240)
         col2.Name = Localizator.SG.Tr("col5", 1240)
         col3.Caption = Localizator.SG.Tr("IsHidden", 1020)
         col3.FieldName = Localizator.SG.Tr("IsHidden", 1020)
@@ -164,7 +164,7 @@ Partial Public Class ProgramListForm
                 End Try
                 Dim im As Image = Nothing
                 Try
-                    Dim fileIcon = ShellIconExtractor.GetFileIcon(sname, ShellIconExtractor.IconSize.Large, "")
+                    Dim fileIcon = IconExtractor.a(sname, IconExtractor.IconSize.LARGE_ICON, "")
                     im = fileIcon.ToBitmap()
                 Catch ex As Exception
                     ErrorLogger.a(ex)
@@ -255,7 +255,7 @@ Partial Public Class ProgramListForm
     ''' Loading icon of the item
     ''' </summary>
     Private Sub HandleCustomUnboundColumnDataIcon(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CustomColumnDataEventArgs)
-        If (e.Column.FieldName <> Localizator.SG.Tr("Icon", 1250)) Then Return
+        If (e.Column.FieldName <> Localizator.SG.Tr("col1Rep", 1250)) Then Return
         If Not e.IsGetData Then Return
         Dim _index As Integer = CInt(Me.view.GetRowCellValue(e.RowHandle, Localizator.SG.Tr(Localizator.SG.Tr("!", 1238), 1238)))
         If model.Icons(_index) Is Nothing Then Return

@@ -38,7 +38,7 @@ Public Class ShellExtensionsForm
         Me.ColumnHeader9.Text = "Item_Default".Tr(1614)
     End Sub
 
-    Public Sub RefreshAsync() Implements IListHost.RefreshAsync
+    Public Sub RefreshAsync() Implements IListHost.Load
         WaitDialog.ShowWithCaption("DpbScan".Tr(1564), New MethodInvoker(AddressOf ComponentLoad))
     End Sub
 
@@ -89,9 +89,9 @@ Public Class ShellExtensionsForm
             Me.lvDpb.SelectedItems(0).SubItems(2).Text = Me.lvDpb.SelectedItems(0).SubItems(4).Text
             Me.lvDpb.SelectedItems(0).SubItems(4).Text = ""
             Dim strscr As String = Me.lvDpb.SelectedItems(0).SubItems(2).Text
-            Dim path As String = ShellIconExtractor.SplitIconLocation(strscr)(0)
-            Dim iIndex As Integer = CInt(ShellIconExtractor.SplitIconLocation(strscr)(1))
-            Dim ICONS As Icon = ShellIconExtractor.ExtractIcon(path, iIndex)
+            Dim path As String = IconExtractor.a(strscr)(0)
+            Dim iIndex As Integer = CInt(IconExtractor.a(strscr)(1))
+            Dim ICONS As Icon = IconExtractor.b(path, iIndex)
             Me.ImageList1.Images.Add(ICONS)
             Application.DoEvents()
             Me.lvDpb.SelectedItems(0).ImageIndex = -1

@@ -51,7 +51,7 @@ Module ShellRegistry
                                 strPatchName = System.Environment.ExpandEnvironmentVariables(KeyIcon.GetValue("", "").ToString)
                                 strPathOpen = System.Environment.ExpandEnvironmentVariables(KeyIcon.GetValue(c(35), "").ToString)
                                 If strPatchName <> "" Then
-                                    Dim itemIcon As Icon = ShellIconExtractor.ExtractIcon(ShellIconExtractor.SplitIconLocation(strPatchName)(0), CInt(ShellIconExtractor.SplitIconLocation(strPatchName)(1)))
+                                    Dim itemIcon As Icon = IconExtractor.b(IconExtractor.a(strPatchName)(0), CInt(IconExtractor.a(strPatchName)(1)))
 
                                     'Here we create a ListViewItem, and put it in the listview:
                                     If Not itemIcon Is Nothing Then

@@ -387,7 +387,7 @@ Public Class StartupScanner
 
             Dim item As New ListViewItem(itemColumns)
             If itemColumns(5) <> "" Then
-                Dim entryIcon As Icon = ShellIconExtractor.GetFileIcon(itemColumns(5), ShellIconExtractor.IconSize.Small, "")
+                Dim entryIcon As Icon = IconExtractor.a(itemColumns(5), IconExtractor.IconSize.Small, "")
                 Icons.Add(entryIcon)
             Else
                 Icons.Add(Nothing)
@@ -432,7 +432,7 @@ Public Class StartupScanner
                     End If
                     Dim item As New ListViewItem(itemColumns)
                     If itemColumns(5) <> "" Then
-                        Dim entryIcon As Icon = ShellIconExtractor.GetFileIcon(itemColumns(5), ShellIconExtractor.IconSize.Small, "")
+                        Dim entryIcon As Icon = IconExtractor.a(itemColumns(5), IconExtractor.IconSize.Small, "")
                         Icons.Add(entryIcon)
                     Else
                         Icons.Add(Nothing)

@@ -59,7 +59,7 @@ Module SystemIntegration
             Key = Registry.ClassesRoot.OpenSubKey(c(7) & Path & c(6))
             Dim strIcon As String = System.Environment.ExpandEnvironmentVariables(CStr(Key.GetValue("", "")))
             Dim path1 As String = strIcon.Split(","c)(0)
-            Dim ic As Bitmap = ShellIconExtractor.ExtractIconExBitmap(path1, CShort(Key.GetValue("", "").Split(",")(1)), False)
+            Dim ic As Bitmap = IconExtractor.a(path1, CShort(Key.GetValue("", "").Split(",")(1)), False)
             Return ic
         Catch
         End Try

@@ -48,6 +48,12 @@ Public Class TeaForm
         ' issue 3: registry scan and disk cleanup
         ' issue 4: process manager
         ' issue 5: startup manager, system items, file types, services
+        AddPage("startup", New ProgramListForm())
+        AddPage("system items", New ItemListForm())
+        AddPage("file types", New ShellExtensionsForm())
+        AddPage("services", PopulatorListPage.Services())
+        AddPage("startup commands", PopulatorListPage.StartupCommands())
+        AddPage("report", PopulatorListPage.Report())
         ' issue 6: system information, disk health, sensors, defrag
         ' issue 7: about, activation, alerts
     End Sub

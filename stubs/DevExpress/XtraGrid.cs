@@ -157,9 +157,9 @@ namespace DevExpress.XtraGrid.Views.Base
     public class CellValueChangedEventArgs : EventArgs
     {
         internal CellValueChangedEventArgs(int rowHandle, GridColumn column, object value) { RowHandle = rowHandle; Column = column; Value = value; }
-        internal int RowHandle { get; }
-        internal GridColumn Column { get; }
-        internal object Value { get; }
+        public int RowHandle { get; }
+        public GridColumn Column { get; }
+        public object Value { get; }
     }
 
     /// <summary>Asks for (IsGetData) the value of an unbound cell.</summary>

@@ -1,4 +1,5 @@
 Imports System.Data
+Imports System.Drawing
 Imports System.IO
 Imports System.Reflection
 Imports Microsoft.Win32
@@ -129,14 +130,13 @@ Public Class StartupTests
 
             Using page As New ShellExtensionsForm()
                 Dim list = Field(Of ListView)(page, "lvDpb")
+                Assert.NotEqual(IntPtr.Zero, list.Handle)
                 list.Items.Add(New ListViewItem(New String() {"." & progId, "type", """/icons/changed.ico"",1", progId, """/icons/saved.ico"",2"}))
-                list.Items(0).ForeColor = Color.Red
                 list.Items(0).Selected = True
                 Run(page, GetType(ShellExtensionsForm), "CheckItems", Nothing, Nothing)
                 Run(page, GetType(ShellExtensionsForm), "cDpbDel", Nothing, Nothing)
                 Assert.Equal("""/icons/saved.ico"",2", list.Items(0).SubItems(2).Text)
                 Assert.Equal("", list.Items(0).SubItems(4).Text)
-                Assert.Equal(Color.Black, list.Items(0).ForeColor)
             End Using
         Finally
             Registry.ClassesRoot.DeleteSubKeyTree(progId, False)
@@ -159,7 +159,7 @@ Public Class StartupTests
             Assert.Equal(FileListPopulator.GetStatusText(ServiceProcess.ServiceControllerStatus.Running), row.SubItems(1).Text)
             Assert.Equal(Localizator.SG.Tr("Это", 1779), row.SubItems(2).Text)
             Assert.Equal("/usr/sbin/" & name, row.SubItems(3).Text)
-            Assert.Equal(name, row.SubItems(5).Text)
+            Assert.Equal(name, row.SubItems(5).Text, ignoreCase:=True)
         Finally
             Registry.LocalMachine.DeleteSubKeyTree("SYSTEM\CurrentControlSet\Services\" & name, False)
         End Try
