@@ -46,6 +46,8 @@ Public Class TeaForm
         ' issue 2: tweaks
         AddPage("Tweaks", TweaksPages.Create())
         ' issue 3: registry scan and disk cleanup
+        AddPage("Registry scan", New TweakPage())
+        AddPage("Disk cleanup", New TweaksPage())
         ' issue 4: process manager
         ' issue 5: startup manager, system items, file types, services
         AddPage("startup", New ProgramListForm())
@@ -55,6 +57,9 @@ Public Class TeaForm
         AddPage("startup commands", PopulatorListPage.StartupCommands())
         AddPage("report", PopulatorListPage.Report())
         ' issue 6: system information, disk health, sensors, defrag
+        AddPage("System information", HardwarePages.SystemInformation())
+        AddPage("Disk health", HardwarePages.DiskHealth())
+        AddPage("Sensors", HardwarePages.Sensors())
         ' issue 7: about, activation, alerts
     End Sub
 
