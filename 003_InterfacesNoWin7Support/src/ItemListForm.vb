@@ -47,7 +47,7 @@ Partial Public Class ItemListForm
 
     End Sub
 
-    Public Sub UpdateCaptions() Implements IListHost.UpdateCaptions
+    Public Sub UpdateCaptions() Implements IListHost.ApplyLocalization
         Bar_Main.BarName = Localizator.SG.Tr("[in_ABarButtonItem_Bar_Main_Turn", 1081)
         Bar_Main.Text = Localizator.SG.Tr("[in_ABarButtonItem_Bar_Main_Turn", 1081)
 
@@ -62,7 +62,7 @@ Partial Public Class ItemListForm
 
 
     End Sub
-    Public Sub ShowRebuildPrompt() Implements IListHost.ShowRebuildPrompt
+    Public Sub ShowRebuildPrompt() Implements IListHost.Load
         WaitDialog.ShowWithCaption(Localizator.SG.Tr("[m_Text_0", 1564), New MethodInvoker(AddressOf Me.DelayedlyLoad))
     End Sub
 
@@ -203,7 +203,7 @@ Partial Public Class ItemListForm
             Dim Integer_1 As Integer = Convert.ToInt32(selectedItems_int)
             Dim Build As StringBuilder = New StringBuilder(selectedItems, 500)
 
-            Dim Return_ As Integer = IconExtractor.a(Me.Handle, Build, Build.Capacity, Integer_1)
+            Dim Return_ As Integer = ShellIconExtractor.ParseIconLocation(Me.Handle, Build, Build.Capacity, Integer_1)
             Dim text As String = Build.ToString
             selectedItems = Build.ToString
 
