@@ -4,7 +4,7 @@ Partial Public NotInheritable Class FixActions
         Try
             Process.Start(command)
         Catch ex As Exception
-            Throw New ApplicationException(title, ex)
+            Throw New ApplicationException(title & ": " & ex.Message, ex)
         End Try
     End Sub
 End Class
