@@ -20,9 +20,19 @@ Public Class ProcessManagerTests
         Directory.CreateDirectory(_folder)
         _exe = Path.Combine(_folder, "sleeper" & Guid.NewGuid().ToString("N").Substring(0, 6))
         File.Copy("/bin/sleep", _exe)
-        _child = Process.Start(_exe, "600")
+        _child = StartChild()
         _page.RefreshTree()
     End Sub
+
+    ' Starts the copy, and waits until the child runs it (not yet the forked test host).
+    Private Function StartChild() As Process
+        Dim child = Process.Start(_exe, "600")
+        Dim until = Date.Now.AddSeconds(5)
+        While Not File.ReadAllText("/proc/" & child.Id & "/cmdline").StartsWith(_exe) AndAlso Date.Now < until
+            Threading.Thread.Sleep(20)
+        End While
+        Return child
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not _child.HasExited Then _child.Kill()
@@ -115,7 +125,7 @@ Public Class ProcessManagerTests
 
     <Fact>
     Public Sub MarkedListRemovesOneAndEndsTheRest()
-        Dim spared = Process.Start(_exe, "600")
+        Dim spared = StartChild()
         Try
             _page.RefreshTree()
             FocusChild()
