@@ -71,7 +71,7 @@ Public Class HeatGridControl
 
         ' Calculate physical position in compressed matrix.
         Dim startOffset As ULong = reading.ClusterStart Mod clustersPerRow
-        Dim endOffset As ULong = reading.ClusterEnd Mod clustersPerRow
+        Dim endOffset As ULong = reading.ClusterEnd - reading.ClusterStart + startOffset
 
         Dim row As Integer = CInt(reading.ClusterStart \ clustersPerRow)
 
@@ -113,9 +113,9 @@ Public Class HeatGridControl
                     column = x
                     cellRow = row
                 Else
-                    ' Second set.
-                    column = x - COLS
-                    cellRow = row + 1
+                    ' Next rows.
+                    column = x Mod COLS
+                    cellRow = row + x \ COLS
                 End If
 
                 ' Row must stay in scope.
