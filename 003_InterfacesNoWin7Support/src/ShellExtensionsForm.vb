@@ -38,7 +38,7 @@ Public Class ShellExtensionsForm
         Me.ColumnHeader9.Text = "Item_Default".Tr(1614)
     End Sub
 
-    Public Sub RefreshAsync() Implements IListHost.RefreshAsync
+    Public Sub RefreshAsync() Implements IListHost.Load
         WaitDialog.ShowWithCaption("DpbScan".Tr(1564), New MethodInvoker(AddressOf ComponentLoad))
     End Sub
 
@@ -100,7 +100,7 @@ Public Class ShellExtensionsForm
             Me.lvDpb.SelectedItems(0).ForeColor = Color.Black
 
             CheckItems(Nothing, Nothing)
-            io.b()
+            ShellNotifier.NotifyAssociationChanged()
         Catch ex As Exception
             ErrorLogger.b(ex)
         End Try

@@ -51,6 +51,12 @@ Public Class TeaForm
         ' issue 4: process manager
         AddPage("processes", New ProcessTreeView())
         ' issue 5: startup manager, system items, file types, services
+        AddPage("startup", New ProgramListForm())
+        AddPage("system items", New ItemListForm())
+        AddPage("file types", New ShellExtensionsForm())
+        AddPage("services", PopulatorListPage.Services())
+        AddPage("startup commands", PopulatorListPage.StartupCommands())
+        AddPage("report", PopulatorListPage.Report())
         ' issue 6: system information, disk health, sensors, defrag
         AddPage("System information", HardwarePages.SystemInformation())
         AddPage("Disk health", HardwarePages.DiskHealth())
