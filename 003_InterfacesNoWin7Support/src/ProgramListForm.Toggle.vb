@@ -10,4 +10,15 @@ Partial Public Class ProgramListForm
         If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf fillingTable)) Else fillingTable()
     End Sub
 
+    ' The host's part of the snapshot: when the page goes (the program closes) the entries found are saved
+    ' (StartupScanner.SaveEntries), so that the next start marks the entries added since as new.
+    Protected Overrides Sub OnHandleDestroyed(ByVal e As EventArgs)
+        Try
+            If IsBusy Then model.SaveEntries()
+        Catch ex As Exception
+            ErrorLogger.a(ex)
+        End Try
+        MyBase.OnHandleDestroyed(e)
+    End Sub
+
 End Class
