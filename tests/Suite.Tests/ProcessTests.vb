@@ -69,6 +69,7 @@ Public Class ProcessManagerTests
     Private Shared Function Answer(result As DialogResult) As Timer
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
+                               If Application.OpenForms.Count = 0 Then Return
                                Dim box As Form = Application.OpenForms(Application.OpenForms.Count - 1)
                                If box.Modal Then t.Stop() : box.DialogResult = result
                            End Sub
