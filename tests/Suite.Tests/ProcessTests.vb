@@ -26,7 +26,7 @@ Public Class ProcessManagerTests
 
     ' Starts the copy, and waits until the child runs it (not yet the forked test host).
     Private Function StartChild() As Process
-        Dim child = Process.Start(_exe, "600")
+        Dim child = Process.Start(_exe, "120")
         Dim until = Date.Now.AddSeconds(5)
         While Not File.ReadAllText("/proc/" & child.Id & "/cmdline").StartsWith(_exe) AndAlso Date.Now < until
             Threading.Thread.Sleep(20)
@@ -84,7 +84,7 @@ Public Class ProcessManagerTests
         Assert.Equal(Path.GetFileName(_exe), CStr(node.GetValue("ProcessName")))
         Assert.Equal(_exe, CStr(node.GetValue("Text")))
         Assert.Equal(Environment.UserName, CStr(node.GetValue("Owner")))
-        Assert.Equal(_exe & " 600", CStr(node.GetValue("Scaners")))
+        Assert.Equal(_exe & " 120", CStr(node.GetValue("Scaners")))
         FocusChild()
         Dim info = CType(GetType(ProcessTreeView).GetField("lblInfo", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(_page), Label)
         Assert.EndsWith(_exe, info.Text)
