@@ -7,13 +7,13 @@ Public Module TweaksPages
 
     Public Function Create() As CollapsiblePanel()
         Return New CollapsiblePanel() {
-            New ControlGroup("Settings", 2, Booleans(
+            New ControlGroup("User and machine settings", 2, Booleans(
                 New UserTweakA(), New UserTweakB(), New UserTweakC(), New UserTweakD(), New UserTweakE(),
                 New MachineTweakA(), New MachineTweakB(), New MachineTweakC(), New MachineTweakD(), New ClassesRootTweak())),
             New ControlGroup("Services and commands", 2, Booleans(
                 New CommandBooleanTweak(), New CurrentUserFlagTweak(), New LocalMachineFlagTweak(), New LocalMachineDwordFlagTweak(),
                 New LocalMachineStartModeTweak(), New VistaLocalMachineModeTweak(), New VistaLocalMachineStartModeTweak())),
-            New ControlGroup("Policies", 2, Booleans(
+            New ControlGroup("Policies and flags", 2, Booleans(
                 New UserPolicyFlagTweaker(), New MachineBinaryFlagTweaker(), New MachineServiceFlagTweaker(), New UserBinaryFlagTweaker(),
                 New MachinePolicyFlagTweaker(), New InvertedMachineFlagTweaker(), New MachineDualFlagTweaker(), New MachineNumericFlagTweaker(),
                 New UserRegistryFlagTweaker(), New FlagToggleTweak(), New PolicyToggleTweak(), New RegistryFeatureTweak(), New FlagFileTweak())),
@@ -49,8 +49,13 @@ Public Module TweaksPages
         Return Array.ConvertAll(tweakers, Function(t) TweakControlFactory.CreateBooleanControl(t))
     End Function
 
+    ' The buttons get room for their text: Mono draws no caption in a button shorter than the font needs.
     Private Function Launchers(ParamArray items As IProgramsLauncher()) As Control()
-        Return Array.ConvertAll(items, Function(l) TweakControlFactory.CreateLauncherButton(l))
+        Return Array.ConvertAll(items, Function(l)
+                                           Dim button As Control = TweakControlFactory.CreateLauncherButton(l)
+                                           button.Height = 30
+                                           Return button
+                                       End Function)
     End Function
 
     ' RegistryBackupLauncher puts its dated files right after this prefix: the program's backup folder.
