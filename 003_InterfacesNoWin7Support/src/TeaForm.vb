@@ -62,6 +62,7 @@ Public Class TeaForm
         AddPage("Disk health", HardwarePages.DiskHealth())
         AddPage("Sensors", HardwarePages.Sensors())
         ' issue 7: about, activation, alerts
+        AddAlertPages()
     End Sub
 
 #Region " Pages "

@@ -61,12 +61,11 @@ Public Class ReminderTests
     <Fact>
     Public Sub AlertsAreQueuedHiddenRestoredAndDismissed()
         Dim dismissedFile As String = Path.GetTempFileName()
-        Dim acted As Integer = 0
         Try
             Using panel As New ReminderPanel()
                 Dim handle As IntPtr = panel.Handle
                 panel.QueueItem(New AlertItem("disk", AlertKind.Warning, "Disk", "Full"))
-                panel.QueueItem(New AlertItem("tweaks", AlertKind.Optimization, "Tweaks", "Old", "Open", Sub() acted += 1))
+                panel.QueueItem(New AlertItem("tweaks", AlertKind.Optimization, "Tweaks", "Old"))
                 Assert.Equal(2, panel.ActiveCount)
                 Dim showHidden As Button = panel.Controls.OfType(Of Button)().Single()
                 Assert.False(showHidden.Enabled)
@@ -78,9 +77,8 @@ Public Class ReminderTests
                 panel.SaveDismissed(dismissedFile)
                 Assert.Equal(New String() {"disk"}, File.ReadAllLines(dismissedFile))
 
-                ' The action runs and dismisses the alert.
-                BarOf(panel, "tweaks").ActionButton.PerformClick()
-                Assert.Equal(1, acted)
+                ' A check that no longer holds dismisses its alert (TeaForm.DeleteNotification).
+                panel.DismissKey("tweaks")
                 Assert.Equal(0, panel.ActiveCount)
             End Using
 
@@ -149,6 +147,35 @@ Public Class ActivationTests
         Finally
             timer.Dispose()
             RemoveHandler LicenseActivator.RegKeyChanged, onChange
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(FlagStore.KeyPath, False)
+            FlagStore.KeyPath = keyPath
+        End Try
+    End Sub
+End Class
+
+Public Class AlertTests
+    <Fact>
+    Public Sub OldTweakDateRaisesAnAlertWhoseActionOpensItsPage()
+        Dim keyPath As String = FlagStore.KeyPath
+        FlagStore.KeyPath = "Software\SuiteTests\" & Guid.NewGuid().ToString("N")
+        Try
+            ' The checks' setting names are hidden (blank), so the date and the "OS warning shown" flag share one value:
+            ' set as shown, the OS warning stays away and the date reads as never (older than 14 days).
+            FlagStore.SetValue(Of Boolean)("", True)
+            ' The checks run once here, not on the window's own checker thread.
+            BackgroundChecker.Stop()
+            Using form As New TeaForm()
+                form.Show()
+                Dim panel As ReminderPanel = form.Pages.OfType(Of ReminderPanel)().Single()
+                GetType(ReminderPanel).Assembly.GetType("Interfaces.NoWin7Support.BackgroundChecker").GetMethod("CheckAll", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+                Assert.Equal(1, panel.ActiveCount)
+
+                form.ShowPageOf(GetType(ReminderPanel))
+                panel.Controls.OfType(Of MessageBar)().Single().ActionButton.PerformClick()
+                Assert.IsType(Of TweakPage)(DirectCast(form.ShownPage, ItemStackPanel).Panels.Single())
+                Assert.Equal(0, panel.ActiveCount)
+            End Using
+        Finally
             Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(FlagStore.KeyPath, False)
             FlagStore.KeyPath = keyPath
         End Try
