@@ -61,6 +61,7 @@ Public Class TeaForm
         AddPage("System information", HardwarePages.SystemInformation())
         AddPage("Disk health", HardwarePages.DiskHealth())
         AddPage("Sensors", HardwarePages.Sensors())
+        AddPage("Defragment", New RunPanel())
         ' issue 7: about, activation, alerts
     End Sub
 

@@ -198,6 +198,95 @@ Public Class HardwareTests
         End Try
     End Sub
 
+    ' A volume of the defrag page's list, at a folder of the test.
+    Public Class TestVolume
+        Private ReadOnly _folder As String
+
+        Public Sub New(folder As String)
+            _folder = folder
+        End Sub
+
+        Public Function GetPath() As String
+            Return _folder
+        End Function
+
+        Public Function GetUsedSpace() As Long
+            Return 1
+        End Function
+
+        Public Function GetTotalSpace() As Long
+            Return 2
+        End Function
+    End Class
+
+    Private Shared Sub RunUntil(done As Func(Of Boolean))
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        While Not done() AndAlso watch.ElapsedMilliseconds < 30000
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+        Assert.True(done())
+    End Sub
+
+    <Fact>
+    Public Sub DefragPageAnalyzesDefragmentsAndOffersTheRestartUnlessStopped()
+        Dim folder As String = FolderWithFiles()
+        Dim countdowns As Integer = 0, legends As Integer = 0
+        ' closes the dialogs the page opens: the countdown by its "No", the legend
+        Dim closer As New System.Windows.Forms.Timer() With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If TypeOf open Is CountdownForm AndAlso open.Visible Then
+                                            countdowns += 1
+                                            open.Controls.OfType(Of DevExpress.XtraEditors.SimpleButton)().First().PerformClick()
+                                        ElseIf TypeOf open Is LegendDialog AndAlso open.Visible Then
+                                            legends += 1
+                                            open.Close()
+                                        End If
+                                    Next
+                                End Sub
+        closer.Start()
+        Try
+            Using form As New Form(), panel As New RunPanel()
+                form.Controls.Add(panel)
+                form.Show()
+                Field(Of Object())(panel, "volumes")(0) = New TestVolume(folder)
+                Field(Of ListView)(panel, "lvTasks").Items(0).Name = folder
+                Field(Of BooleanTweakCheckBox())(panel, "checkBoxes")(0).Checked = True
+                Dim monitor As DefragMonitor = Field(Of DefragMonitor)(panel, "monitor")
+                Dim drawn As Integer = 0, finished As Integer = 0
+                AddHandler monitor.DrawCluster, Sub(s, e) Interlocked.Increment(drawn)
+                AddHandler panel.RunFinished, Sub(s, e) finished += 1
+
+                panel.Commands(1).Execute()
+                RunUntil(Function() finished = 1)
+                Assert.True(drawn > 0)
+                Assert.Equal("0", Field(Of ListView)(panel, "lvTasks").Items(0).SubItems(4).Text)
+                Assert.Equal(100, DirectCast(Field(Of DockedListView)(panel, "lvTasks").GetDockedControl(5, 0), DevExpress.XtraEditors.ProgressBarControl).Position)
+                Assert.Equal(0, countdowns)
+
+                Field(Of DevExpress.XtraEditors.CheckEdit)(panel, "chkAfterFinish").Checked = True
+                panel.Commands(0).Execute()
+                RunUntil(Function() finished = 2 AndAlso countdowns = 1)
+
+                ' stopped: no countdown
+                Dim stopOnStart As EventHandler(Of TaskEventArgs) = Sub(s, e) monitor.StopDefrag(False)
+                AddHandler monitor.TaskStarted, stopOnStart
+                panel.Commands(0).Execute()
+                RunUntil(Function() finished = 3)
+                RemoveHandler monitor.TaskStarted, stopOnStart
+                Application.DoEvents()
+                Assert.Equal(1, countdowns)
+
+                Field(Of DevExpress.XtraEditors.SimpleButton)(panel, "btnLegend").PerformClick()
+                Assert.Equal(1, legends)
+            End Using
+        Finally
+            closer.Dispose()
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub StoppingAServiceThroughTheHelperStopsIt()
         Dim name As String = "hwtest" & Guid.NewGuid().ToString("N")
