@@ -351,6 +351,7 @@ Partial Public Class RunPanel
 
 	' One row per volume, keyed by its path (Monitor_TaskStarted finds the row by it): its check box (column 0),
 	' path, size, the fragmented-file count (4), pass progress (5), status (6) and total progress (7).
+	' A volume's tick is kept in the settings under its path.
 	Private Sub PopulateTasks()
 		Dim count As Integer = If(volumes Is Nothing, 0, volumes.Length)
 		checkBoxes = New BooleanTweakCheckBox(count - 1) {}
@@ -358,7 +359,7 @@ Partial Public Class RunPanel
 			Dim path As String = volumes(index).GetPath()
 			Dim size As String = String.Format("{0:0.0} GB", volumes(index).GetTotalSpace() / 1073741824.0)
 			Me.lvTasks.Items.Add(New ListViewItem(New String() {"", path, size, "", "", "", "", ""}) With {.Name = path})
-			checkBoxes(index) = New BooleanTweakCheckBox()
+			checkBoxes(index) = New BooleanTweakCheckBox() With {.Tweaker = New BooleanSetting(path, False)}
 			Me.lvTasks.DockControl(checkBoxes(index), 0, index)
 			Me.lvTasks.DockControl(New ProgressBarControl(), 5, index)
 			Me.lvTasks.DockControl(New Label() With {.TextAlign = ContentAlignment.MiddleCenter}, 6, index)

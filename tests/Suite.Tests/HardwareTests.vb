@@ -252,7 +252,8 @@ Public Class HardwareTests
                 form.Show()
                 Field(Of Object())(panel, "volumes")(0) = New TestVolume(folder)
                 Field(Of ListView)(panel, "lvTasks").Items(0).Name = folder
-                Field(Of BooleanTweakCheckBox())(panel, "checkBoxes")(0).Checked = True
+                Dim tick As BooleanTweakCheckBox = Field(Of BooleanTweakCheckBox())(panel, "checkBoxes")(0)
+                tick.Checked = True
                 Dim monitor As DefragMonitor = Field(Of DefragMonitor)(panel, "monitor")
                 Dim drawn As Integer = 0, finished As Integer = 0
                 AddHandler monitor.DrawCluster, Sub(s, e) Interlocked.Increment(drawn)
@@ -280,6 +281,7 @@ Public Class HardwareTests
 
                 Field(Of DevExpress.XtraEditors.SimpleButton)(panel, "btnLegend").PerformClick()
                 Assert.Equal(1, legends)
+                tick.Restore()
             End Using
         Finally
             closer.Dispose()
