@@ -358,7 +358,7 @@ Public Class CollapsiblePanel
 	Private Sub CollapsiblePanel_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
 		If Me.IsBusy Then
 			Dim imPntimg As Image = ImageLoader.b(StringDecryptor.DecodeString("", 4))
-			e.Graphics.DrawImage(imPntimg, Me.Width - imPntimg.Width, Me.Height - imPntimg.Height)
+			If imPntimg IsNot Nothing Then e.Graphics.DrawImage(imPntimg, Me.Width - imPntimg.Width, Me.Height - imPntimg.Height)
 		End If
 	End Sub
 

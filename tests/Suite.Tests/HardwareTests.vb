@@ -123,8 +123,19 @@ Public Class HardwareTests
 
                 host.Controls.Add(details)
                 form.Controls.Add(host)
+                form.Controls.Add(editor)
+                form.ClientSize = New Size(1400, 1000)
+                host.Size = New Size(1000, 500)
+                editor.Top = 500
+                Dim failures As New List(Of Exception)()
+                Dim record As ThreadExceptionEventHandler = Sub(s, e) failures.Add(e.Exception)
+                AddHandler Application.ThreadException, record
                 form.Show()
                 source.LoadData()
+                Application.DoEvents()
+                RemoveHandler Application.ThreadException, record
+                ' the busy observation panel and the chart paint without their (absent) images
+                Assert.Empty(failures)
                 Assert.Equal("sdz1:\", Field(Of Control)(details, "tbTrimEx0").Text)
                 Assert.NotNull(Field(Of SampleSet)(Field(Of ValueChartControl)(details, "clHardwareAction"), "commonInfo"))
             End Using
