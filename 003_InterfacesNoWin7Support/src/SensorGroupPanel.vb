@@ -10,7 +10,7 @@ Partial Public Class SensorGroupPanel
         Me._controller = controller
         For i As Integer = 0 To controller.f.Length - 1
             Me.AddGroup(controller.f(i), i)
-            Me.Height = 27 + (controller.f(i).e().Length * 23)
+            Me.Height = Math.Max(Me.Height, 27 + (controller.f(i).e().Length * 23))
         Next i
     End Sub
 

@@ -36,6 +36,23 @@ namespace DevExpress.XtraEditors
             get => Text;
             set => Text = value == null || value is DBNull ? "" : Convert.ToString(value);
         }
+
+        // Mono's X11 window text must be valid UTF-16: an unpaired surrogate (a decoded hidden text can hold one)
+        // is shown as U+FFFD instead of failing the window.
+        public override string Text
+        {
+            get => base.Text;
+            set
+            {
+                char[] chars = (value ?? "").ToCharArray();
+                for (int i = 0; i < chars.Length; i++)
+                {
+                    if (char.IsHighSurrogate(chars[i]) && i + 1 < chars.Length && char.IsLowSurrogate(chars[i + 1])) i++;
+                    else if (char.IsSurrogate(chars[i])) chars[i] = '\uFFFD';
+                }
+                base.Text = new string(chars);
+            }
+        }
     }
 
     /// <summary>A label over a Label; sizes itself to its text unless AutoSizeMode says otherwise.</summary>

@@ -94,7 +94,10 @@ Public Class HardwareTests
         Dim root As String = FakeMachine()
         Try
             Dim fahrenheit As Boolean = False
-            Using page As New SourceStackPanel(New DataSource(root, Function() fahrenheit))
+            Using form As New Form(), page As New SourceStackPanel(New DataSource(root, Function() fahrenheit))
+                ' shown: the rows' windows take their texts (hidden texts decode to any characters)
+                form.Controls.Add(page)
+                form.Show()
                 Dim groups As Control.ControlCollection = Field(Of Panel)(page.Panels(0), "DrivesPanel").Controls
                 Assert.Equal(2, groups.Count)
                 Dim rows As List(Of SensorReadingRow) = groups.Cast(Of Control)().SelectMany(Function(g) g.Controls.OfType(Of SensorReadingRow)()).ToList()
