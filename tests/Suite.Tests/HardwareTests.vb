@@ -94,7 +94,10 @@ Public Class HardwareTests
         Dim root As String = FakeMachine()
         Try
             Dim fahrenheit As Boolean = False
-            Using page As New SourceStackPanel(New DataSource(root, Function() fahrenheit))
+            Using form As New Form(), page As New SourceStackPanel(New DataSource(root, Function() fahrenheit))
+                ' shown: the rows' windows take their texts (hidden texts decode to any characters)
+                form.Controls.Add(page)
+                form.Show()
                 Dim groups As Control.ControlCollection = Field(Of Panel)(page.Panels(0), "DrivesPanel").Controls
                 Assert.Equal(2, groups.Count)
                 Dim rows As List(Of SensorReadingRow) = groups.Cast(Of Control)().SelectMany(Function(g) g.Controls.OfType(Of SensorReadingRow)()).ToList()
@@ -123,8 +126,19 @@ Public Class HardwareTests
 
                 host.Controls.Add(details)
                 form.Controls.Add(host)
+                form.Controls.Add(editor)
+                form.ClientSize = New Size(1400, 1000)
+                host.Size = New Size(1000, 500)
+                editor.Top = 500
+                Dim failures As New List(Of Exception)()
+                Dim record As ThreadExceptionEventHandler = Sub(s, e) failures.Add(e.Exception)
+                AddHandler Application.ThreadException, record
                 form.Show()
                 source.LoadData()
+                Application.DoEvents()
+                RemoveHandler Application.ThreadException, record
+                ' the busy observation panel and the chart paint without their (absent) images
+                Assert.Empty(failures)
                 Assert.Equal("sdz1:\", Field(Of Control)(details, "tbTrimEx0").Text)
                 Assert.NotNull(Field(Of SampleSet)(Field(Of ValueChartControl)(details, "clHardwareAction"), "commonInfo"))
             End Using
@@ -195,6 +209,97 @@ Public Class HardwareTests
         Finally
             Directory.Delete(first, True)
             Directory.Delete(second, True)
+        End Try
+    End Sub
+
+    ' A volume of the defrag page's list, at a folder of the test.
+    Public Class TestVolume
+        Private ReadOnly _folder As String
+
+        Public Sub New(folder As String)
+            _folder = folder
+        End Sub
+
+        Public Function GetPath() As String
+            Return _folder
+        End Function
+
+        Public Function GetUsedSpace() As Long
+            Return 1
+        End Function
+
+        Public Function GetTotalSpace() As Long
+            Return 2
+        End Function
+    End Class
+
+    Private Shared Sub RunUntil(done As Func(Of Boolean))
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        While Not done() AndAlso watch.ElapsedMilliseconds < 30000
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+        Assert.True(done())
+    End Sub
+
+    <Fact>
+    Public Sub DefragPageAnalyzesDefragmentsAndOffersTheRestartUnlessStopped()
+        Dim folder As String = FolderWithFiles()
+        Dim countdowns As Integer = 0, legends As Integer = 0
+        ' closes the dialogs the page opens: the countdown by its "No", the legend
+        Dim closer As New System.Windows.Forms.Timer() With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If TypeOf open Is CountdownForm AndAlso open.Visible Then
+                                            countdowns += 1
+                                            open.Controls.OfType(Of DevExpress.XtraEditors.SimpleButton)().First().PerformClick()
+                                        ElseIf TypeOf open Is LegendDialog AndAlso open.Visible Then
+                                            legends += 1
+                                            open.Close()
+                                        End If
+                                    Next
+                                End Sub
+        closer.Start()
+        Try
+            Using form As New Form(), panel As New RunPanel()
+                form.Controls.Add(panel)
+                form.Show()
+                Field(Of Object())(panel, "volumes")(0) = New TestVolume(folder)
+                Field(Of ListView)(panel, "lvTasks").Items(0).Name = folder
+                Dim tick As BooleanTweakCheckBox = Field(Of BooleanTweakCheckBox())(panel, "checkBoxes")(0)
+                tick.Checked = True
+                Dim monitor As DefragMonitor = Field(Of DefragMonitor)(panel, "monitor")
+                Dim drawn As Integer = 0, finished As Integer = 0
+                AddHandler monitor.DrawCluster, Sub(s, e) Interlocked.Increment(drawn)
+                AddHandler panel.RunFinished, Sub(s, e) finished += 1
+
+                panel.Commands(1).Execute()
+                RunUntil(Function() finished = 1)
+                Assert.True(drawn > 0)
+                Assert.Equal("0", Field(Of ListView)(panel, "lvTasks").Items(0).SubItems(4).Text)
+                Assert.Equal(100, DirectCast(Field(Of DockedListView)(panel, "lvTasks").GetDockedControl(5, 0), DevExpress.XtraEditors.ProgressBarControl).Position)
+                Assert.Equal(0, countdowns)
+
+                Field(Of DevExpress.XtraEditors.CheckEdit)(panel, "chkAfterFinish").Checked = True
+                panel.Commands(0).Execute()
+                RunUntil(Function() finished = 2 AndAlso countdowns = 1)
+
+                ' stopped: no countdown
+                Dim stopOnStart As EventHandler(Of TaskEventArgs) = Sub(s, e) monitor.StopDefrag(False)
+                AddHandler monitor.TaskStarted, stopOnStart
+                panel.Commands(0).Execute()
+                RunUntil(Function() finished = 3)
+                RemoveHandler monitor.TaskStarted, stopOnStart
+                Application.DoEvents()
+                Assert.Equal(1, countdowns)
+
+                Field(Of DevExpress.XtraEditors.SimpleButton)(panel, "btnLegend").PerformClick()
+                Assert.Equal(1, legends)
+                tick.Restore()
+            End Using
+        Finally
+            closer.Dispose()
+            Directory.Delete(folder, True)
         End Try
     End Sub
 
