@@ -87,7 +87,12 @@ Public NotInheritable Class ErrorLogger
         Show(ex)
     End Sub
 
+    ' Used by a dialog's worker thread: when Mono aborts it at the program's exit there is nothing to show.
     Public Shared Sub ShowError2(ex As Exception)
+        If TypeOf ex Is System.Threading.ThreadAbortException Then
+            Write("Error", ex)
+            Return
+        End If
         Show(ex)
     End Sub
 
