@@ -1,6 +1,7 @@
-// Stands in for the engine's volume list (InstallInfo.GetVolumes): this machine's mounted block-device
-// file systems (/proc/mounts) with their path, used and total space (statvfs). Reads only.
+// Stands in for the engine's volume list (InstallInfo.GetVolumes): this machine's root file system and its
+// mounted block-device file systems (/proc/mounts) with their path, used and total space (statvfs). Reads only.
 using System.Collections.Generic;
+using System.IO;
 using System.Linq;
 
 public class InstallInfo
@@ -26,7 +27,8 @@ public class InstallInfo
     {
         var list = new List<object>();
         var seen = new HashSet<string>();
-        foreach (var mount in MachineFiles.Mounts("/").Where(m => m.Device.StartsWith("/dev/")))
+        // the root file system (whatever holds it) and the folders where block devices are mounted
+        foreach (var mount in MachineFiles.Mounts("/").Where(m => (m.Device.StartsWith("/dev/") || m.Path == "/") && Directory.Exists(m.Path)))
         {
             long block, total, free;
             if (!seen.Add(mount.Device) || !MachineFiles.Space(mount.Path, out block, out total, out free) || total <= 0) continue;
