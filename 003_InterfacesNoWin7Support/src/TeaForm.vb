@@ -63,6 +63,7 @@ Public Class TeaForm
         AddPage("Sensors", HardwarePages.Sensors())
         AddPage("Defragment", New RunPanel())
         ' issue 7: about, activation, alerts
+        AddAlertPages()
     End Sub
 
 #Region " Pages "
