@@ -23,6 +23,22 @@ namespace System.Management.Providers
         internal static uint? UInt(string s) =>
             s != null && decimal.TryParse(s, NumberStyles.Float, CultureInfo.InvariantCulture, out decimal d) ? (uint?)Math.Round(d) : null;
 
+        // CPUID leaf 1 as WMI gives it: the feature bits (EDX, from the cpuinfo flags) and the signature (EAX)
+        internal static string ProcessorId(Dictionary<string, string> b)
+        {
+            uint? family = UInt(b.Get("cpu family")), model = UInt(b.Get("model")), stepping = UInt(b.Get("stepping"));
+            if (family == null || model == null || stepping == null) return null;
+            uint f = family.Value, m = model.Value;
+            uint eax = (stepping.Value & 0xF) | ((m & 0xF) << 4) | ((f >= 0xF ? 0xFu : f) << 8)
+                | (f >= 6 ? ((m >> 4) & 0xF) << 16 : 0) | (f >= 0xF ? (f - 0xF) << 20 : 0);
+            string[] bits = { "fpu", "vme", "de", "pse", "tsc", "msr", "pae", "mce", "cx8", "apic", "", "sep", "mtrr", "pge", "mca", "cmov",
+                "pat", "pse36", "pn", "clflush", "", "dts", "acpi", "mmx", "fxsr", "sse", "sse2", "ss", "ht", "tm", "ia64", "pbe" };
+            var flags = new HashSet<string>((b.Get("flags") ?? "").Split(' '));
+            uint edx = 0;
+            for (int i = 0; i < bits.Length; i++) if (bits[i].Length > 0 && flags.Contains(bits[i])) edx |= 1u << i;
+            return edx.ToString("X8", CultureInfo.InvariantCulture) + eax.ToString("X8", CultureInfo.InvariantCulture);
+        }
+
         internal static string Dmi(string name) => WmiClassProvider.ReadLine("/sys/class/dmi/id/" + name);
 
         // cache size of the given level in KB (summed over distinct caches of the CPUs of one package)
@@ -139,6 +155,7 @@ namespace System.Management.Providers
                     ["DataWidth"] = (ushort)(Environment.Is64BitOperatingSystem ? 64 : 32),
                     ["Family"] = family == null ? null : (object)(ushort)Machine.UInt(family).Value,
                     ["Stepping"] = stepping,
+                    ["ProcessorId"] = Machine.ProcessorId(b),
                 };
             }
         }
