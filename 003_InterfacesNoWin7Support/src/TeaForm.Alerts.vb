@@ -26,7 +26,12 @@ Partial Class TeaForm
 
     Public Shared Sub AddNotifications(item As AlertItem)
         Dim panel As ReminderPanel = _reminders
-        If panel IsNot Nothing Then panel.QueueItem(item)
+        If panel Is Nothing OrElse panel.IsDisposed Then Return
+        If panel.InvokeRequired Then
+            panel.BeginInvoke(New MethodInvoker(Sub() panel.QueueItem(item)))
+        Else
+            panel.QueueItem(item)
+        End If
     End Sub
 
     Public Shared Sub DeleteNotification(key As String)
