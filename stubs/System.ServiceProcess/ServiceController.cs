@@ -5,7 +5,6 @@
 using System.ComponentModel;
 using System.Globalization;
 using System.Linq;
-using System.Threading;
 using Microsoft.Win32;
 
 namespace System.ServiceProcess
@@ -21,26 +20,6 @@ namespace System.ServiceProcess
         Paused = 7,
     }
 
-    public enum ServiceStartMode
-    {
-        Boot = 0,
-        System = 1,
-        Automatic = 2,
-        Manual = 3,
-        Disabled = 4,
-    }
-
-    [Flags]
-    public enum ServiceType
-    {
-        KernelDriver = 1,
-        FileSystemDriver = 2,
-        Adapter = 4,
-        RecognizerDriver = 8,
-        Win32OwnProcess = 16,
-        Win32ShareProcess = 32,
-        InteractiveProcess = 256,
-    }
 
     public class ServiceController : Component
     {
@@ -101,21 +80,12 @@ namespace System.ServiceProcess
             }
         }
 
-        public ServiceStartMode StartType
-        {
-            get { using (RegistryKey key = Open(false)) return (ServiceStartMode)(ToInt(key.GetValue("Start")) ?? (int)ServiceStartMode.Manual); }
-        }
-
-        public ServiceType ServiceType
-        {
-            get { using (RegistryKey key = Open(false)) return (ServiceType)(ToInt(key.GetValue("Type")) ?? (int)ServiceType.Win32OwnProcess); }
-        }
 
         public void Start()
         {
             using (RegistryKey key = Open(true))
             {
-                if (ToInt(key.GetValue("Start")) == (int)ServiceStartMode.Disabled)
+                if (ToInt(key.GetValue("Start")) == 4 /* disabled */)
                     throw new InvalidOperationException("Cannot start service " + ServiceName + " on computer '.'.", new Win32Exception(1058));
                 if (Status != ServiceControllerStatus.Stopped)
                     throw new InvalidOperationException("Cannot start service " + ServiceName + " on computer '.'.", new Win32Exception(1056));
@@ -133,10 +103,5 @@ namespace System.ServiceProcess
             }
         }
 
-        // returns once the kept status is the one asked for (at once when it already is)
-        public void WaitForStatus(ServiceControllerStatus desiredStatus)
-        {
-            while (Status != desiredStatus) Thread.Sleep(250);
-        }
     }
 }
