@@ -10,8 +10,12 @@ Public NotInheritable Class AppState
     End Sub
 
     ' Restart: the program closes and starts again with the same command line (Mono starts it through mono).
+    ' Asked from inside a modal dialog, Mono's Application.Exit leaves the main loop running: the old process ends here.
     Public Shared Sub a(kind As ExitKind)
-        If kind = ExitKind.Restart Then Application.Restart()
+        If kind = ExitKind.Restart Then
+            Application.Restart()
+            Environment.Exit(0)
+        End If
     End Sub
 
 End Class
