@@ -24,8 +24,6 @@ namespace DevExpress.XtraEditors.Repository
         readonly TextBox owner;
         bool readOnly;
 
-        public RepositoryItemTextEdit() : this(null) { }
-
         internal RepositoryItemTextEdit(TextBox owner)
         {
             this.owner = owner;
@@ -56,8 +54,6 @@ namespace DevExpress.XtraEditors.Repository
     {
         readonly CheckBox owner;
         string caption = "";
-
-        public RepositoryItemCheckEdit() : this(null) { }
 
         internal RepositoryItemCheckEdit(CheckBox owner)
         {

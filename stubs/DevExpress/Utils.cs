@@ -11,7 +11,7 @@ namespace DevExpress.Utils
 
     public enum HorzAlignment { Default, Center, Far }
 
-    public enum WordWrap { Default, NoWrap }
+    public enum WordWrap { NoWrap = 1 }
 
     /// <summary>Which parts of an <see cref="AppearanceObject"/> are in force.</summary>
     public class AppearanceOptions
@@ -74,7 +74,7 @@ namespace DevExpress.Utils
         Font font;
         LinearGradientMode gradientMode;
 
-        public AppearanceObject()
+        internal AppearanceObject()
         {
             Options = new AppearanceOptions();
             TextOptions = new TextOptions();

@@ -10,7 +10,7 @@ using DevExpress.LookAndFeel;
 
 namespace DevExpress.XtraBars
 {
-    public enum BarDockStyle { None, Top }
+    public enum BarDockStyle { Top = 1 }
 
     public enum BarItemPaintStyle { Standard, CaptionGlyph }
 

@@ -216,5 +216,5 @@ namespace DevExpress.XtraEditors.Controls
 {
     public enum BorderStyles { NoBorder, Default }
 
-    public enum CheckStyles { Standard }
+    public enum CheckStyles { }
 }

@@ -155,17 +155,16 @@ namespace DevExpress.XtraGrid.Columns
 
 namespace DevExpress.XtraGrid.Views.Base
 {
-    public enum ShowButtonModeEnum { Default, ShowForFocusedCell }
+    public enum ShowButtonModeEnum { ShowForFocusedCell = 1 }
 
     public delegate void CellValueChangedEventHandler(object sender, CellValueChangedEventArgs e);
     public delegate void CustomColumnDataEventHandler(object sender, CustomColumnDataEventArgs e);
 
     public class CellValueChangedEventArgs : EventArgs
     {
-        internal CellValueChangedEventArgs(int rowHandle, GridColumn column, object value) { RowHandle = rowHandle; Column = column; Value = value; }
+        internal CellValueChangedEventArgs(int rowHandle, GridColumn column) { RowHandle = rowHandle; Column = column; }
         public int RowHandle { get; }
         public GridColumn Column { get; }
-        public object Value { get; }
     }
 
     /// <summary>Asks for (IsGetData) the value of an unbound cell.</summary>
@@ -395,7 +394,7 @@ namespace DevExpress.XtraGrid.Views.Grid
             var g = GridControl;
             if (!(g.Columns[e.ColumnIndex].Tag is GridColumn c)) return;
             var value = g.Rows[e.RowIndex].Cells[e.ColumnIndex].Value;
-            CellValueChanging?.Invoke(this, new CellValueChangedEventArgs(e.RowIndex, c, value));
+            CellValueChanging?.Invoke(this, new CellValueChangedEventArgs(e.RowIndex, c));
             rows[e.RowIndex][c] = value;
         }
 

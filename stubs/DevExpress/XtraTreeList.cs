@@ -14,12 +14,12 @@ using DevExpress.XtraTreeList.Nodes;
 
 namespace DevExpress.XtraTreeList.Data
 {
-    public enum UnboundColumnType { Bound, String }
+    public enum UnboundColumnType { String = 1 }
 }
 
 namespace DevExpress.XtraTreeList
 {
-    public enum LineStyle { None, Solid }
+    public enum LineStyle { Solid = 1 }
 
     public delegate void FocusedNodeChangedEventHandler(object sender, FocusedNodeChangedEventArgs e);
     public delegate void GetCustomNodeCellStyleEventHandler(object sender, GetCustomNodeCellStyleEventArgs e);
@@ -52,7 +52,7 @@ namespace DevExpress.XtraTreeList
     public class TreeListAppearanceCollection
     {
         internal event EventHandler Changed;
-        public TreeListAppearanceCollection()
+        internal TreeListAppearanceCollection()
         {
             foreach (var a in new[] { Empty, EvenRow, OddRow, Row })
                 a.Changed += (s, e) => Changed?.Invoke(this, EventArgs.Empty);

@@ -216,11 +216,6 @@ public class DataSource
         get { return zones.Length; }
     }
 
-    public int DeviceCount
-    {
-        get { return disks.Length; }
-    }
-
     // adds a handler of the change event (raised on the timer's thread)
     public void a(EventHandler handler)
     {

@@ -22,15 +22,12 @@ namespace HDDObserver.Implementation.DF
         public int Phase;
         // 0..100: bytes walked against the bytes in use on the volume
         public int Progress;
-        public long Files;
-        public long Folders;
         public long FragmentedFiles;
-        public long Moves;
     }
 
     public class DefragItem
     {
-        public DefragItem(string path)
+        internal DefragItem(string path)
         {
             Path = path;
         }
@@ -113,7 +110,6 @@ namespace HDDObserver.Implementation.DF
                 while (folders.Count > 0 && !stopping)
                 {
                     string folder = folders.Pop();
-                    data.Folders++;
                     Report(buffer, folder, 0, true, blockSize, defragment, data);
                     string[] files, subfolders;
                     try
@@ -141,7 +137,6 @@ namespace HDDObserver.Implementation.DF
                             Debug(1, file, ex.Message);
                             continue;
                         }
-                        data.Files++;
                         Report(buffer, file, info.Length, false, blockSize, defragment, data);
                         walked += info.Length;
                     }
@@ -214,7 +209,6 @@ namespace HDDObserver.Implementation.DF
                 {
                     ulong clusters = pieces[i][1] - pieces[i][0];
                     OnShowMove(path, clusters, pieces[i][0], target, vcn);
-                    data.Moves++;
                     target += clusters;
                     vcn += clusters;
                 }

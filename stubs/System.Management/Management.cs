@@ -19,7 +19,7 @@ namespace System.Management
         InvalidMethod = unchecked((int)0x80041055),
     }
 
-    public class ManagementException : SystemException
+    internal class ManagementException : SystemException
     {
         internal ManagementException(ManagementStatus code, string message) : base(message) { ErrorCode = code; }
         internal ManagementStatus ErrorCode { get; }

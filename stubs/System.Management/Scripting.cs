@@ -26,7 +26,7 @@ namespace System.Management.Scripting
     {
         private readonly ManagementBaseObject wmiObject;
 
-        public SWbemObject(ManagementBaseObject wmiObject) { this.wmiObject = wmiObject; }
+        internal SWbemObject(ManagementBaseObject wmiObject) { this.wmiObject = wmiObject; }
 
         public override bool TryGetMember(GetMemberBinder binder, out object result)
         {

@@ -1,7 +1,7 @@
 // Stands in for System.ServiceProcess.ServiceController and its enums (Mono's throws NotImplementedException).
 // No service manager runs here: the services are those kept in the registry under
 // HKLM\SYSTEM\CurrentControlSet\Services\<name> (DisplayName, Start, ImagePath, Type), and a service's state is the
-// DWORD value "Status" there (a ServiceControllerStatus number; Stopped when absent), which Start/Stop change.
+// DWORD value "Status" there (a ServiceControllerStatus number; Stopped when absent), which Stop changes.
 using System.ComponentModel;
 using System.Globalization;
 using System.Linq;
@@ -80,18 +80,6 @@ namespace System.ServiceProcess
             }
         }
 
-
-        public void Start()
-        {
-            using (RegistryKey key = Open(true))
-            {
-                if (ToInt(key.GetValue("Start")) == 4 /* disabled */)
-                    throw new InvalidOperationException("Cannot start service " + ServiceName + " on computer '.'.", new Win32Exception(1058));
-                if (Status != ServiceControllerStatus.Stopped)
-                    throw new InvalidOperationException("Cannot start service " + ServiceName + " on computer '.'.", new Win32Exception(1056));
-                key.SetValue("Status", (int)ServiceControllerStatus.Running, RegistryValueKind.DWord);
-            }
-        }
 
         public void Stop()
         {
