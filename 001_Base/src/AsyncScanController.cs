@@ -172,7 +172,7 @@ public partial class ScanView<T0> where T0 : System.EventArgs, IListItem
 
 	private void OnFinished(object sender, System.EventArgs e)
 	{
-		if (completed != null) completed(this, e);
+		completed(this, e);
 	}
 
 	private void AddItem(object sender, T0 item)

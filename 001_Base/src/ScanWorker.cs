@@ -93,11 +93,6 @@ public abstract class ScanWorker<T0> : IEventSource<T0>, IScanWorker where T0 : 
 					? Localizator.SG.Tr(StringDecoder.Decode("", 7), 2181)
 					: Localizator.SG.Tr(StringDecoder.Decode("", 1), 2182);
 			}
-			catch (System.Exception ex)
-			{
-				ErrorLogger.a(ex);
-				this.ErrorMessage = Localizator.SG.Tr(StringDecoder.Decode("", 1), 2182);
-			}
 		}
 		finally
 		{

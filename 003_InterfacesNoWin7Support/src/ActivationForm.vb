@@ -11,8 +11,6 @@ Partial Public Class ActivationForm
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        ' Mono's default font is taller than the designer's 13-pixel labels: they size to their text.
-        rtlIntro.AutoSize = True : rtlKey.AutoSize = True
         Dim tt = New ToolTip()
         tt.SetToolTip(btnGetSN, "tt_GetKey")
 

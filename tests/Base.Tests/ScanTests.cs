@@ -119,6 +119,7 @@ public class ScanTests
 		{
 			StartupRegistryScanner scanner = new StartupRegistryScanner();
 			ScanView<RegistryFinding> row = new ScanView<RegistryFinding>(new CheckBox(), new Button(), new Label(), scanner, new Button(), DataDir);
+			row.Completed += delegate { }; // the page always listens
 			row.Begin(false);
 			Predicate<RegistryFinding> isKept = f => f.Hive == kept, isRemoved = f => f.Hive == removed;
 			Assert.True(row.Items.Find(isKept).a);
