@@ -15,10 +15,9 @@ namespace System.Management.Providers
         {
             foreach (var p in new WmiClassProvider[]
             {
-                new ProcessClass(), new OperatingSystemClass(), new ProcessorClass(), new ComputerSystemClass(),
+                new ProcessClass(), new OperatingSystemClass(), new ProcessorClass(),
                 new PhysicalMemoryClass(), new PhysicalMemoryArrayClass(), new SystemEnclosureClass(),
-                new LogicalDiskClass(), new VolumeClass(), new DiskDriveClass(),
-                new ServiceClass(), new StartupCommandClass(), new NetworkAdapterClass(), new NetworkAdapterConfigurationClass(),
+                new LogicalDiskClass(), new StartupCommandClass(),
             })
                 all[p.Name] = p;
         }

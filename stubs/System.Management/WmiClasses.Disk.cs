@@ -1,6 +1,5 @@
-// Stands in for WMI's Win32_LogicalDisk and Win32_Volume (the mounted block-device, optical and network file
-// systems of /proc/mounts, sizes from DriveInfo) and Win32_DiskDrive (the disks of /sys/block). Linux has no drive
-// letters: a logical disk is named by its mount point.
+// Stands in for WMI's Win32_LogicalDisk (the mounted block-device, optical and network file systems of
+// /proc/mounts, sizes from DriveInfo). Linux has no drive letters: a logical disk is named by its mount point.
 using System.Collections.Generic;
 using System.Globalization;
 using System.IO;
@@ -103,80 +102,6 @@ namespace System.Management.Providers
                     ["FreeSpace"] = free,
                     ["DriveType"] = m.DriveType,
                     ["ProviderName"] = m.DriveType == 4 ? m.Device : null,
-                };
-            }
-        }
-    }
-
-    internal sealed class VolumeClass : WmiClassProvider
-    {
-        internal override string Name => "Win32_Volume";
-
-        internal override string[] Properties => new[]
-        {
-            "DeviceID", "Name", "Caption", "DriveLetter", "Label", "SerialNumber", "FileSystem", "Capacity", "FreeSpace", "DriveType",
-        };
-
-        protected override IEnumerable<Dictionary<string, object>> Read()
-        {
-            foreach (var m in Mounts.Read())
-            {
-                Mounts.Sizes(m.MountPoint, out object size, out object free);
-                yield return new Dictionary<string, object>
-                {
-                    ["DeviceID"] = m.Device,
-                    ["Name"] = m.MountPoint,
-                    ["Caption"] = m.MountPoint,
-                    ["Label"] = Mounts.DiskLink("by-label", m.Device),
-                    ["FileSystem"] = m.FileSystem,
-                    ["Capacity"] = size,
-                    ["FreeSpace"] = free,
-                    ["DriveType"] = m.DriveType,
-                };
-            }
-        }
-    }
-
-    internal sealed class DiskDriveClass : WmiClassProvider
-    {
-        internal override string Name => "Win32_DiskDrive";
-
-        internal override string[] Properties => new[]
-        {
-            "DeviceID", "Name", "Caption", "Model", "Manufacturer", "SerialNumber", "Size", "Partitions", "Index",
-            "BytesPerSector", "InterfaceType", "MediaType", "FirmwareRevision", "Status",
-        };
-
-        protected override IEnumerable<Dictionary<string, object>> Read()
-        {
-            if (!Directory.Exists("/sys/block")) yield break;
-            uint index = 0;
-            foreach (string disk in Directory.GetDirectories("/sys/block").OrderBy(d => d, StringComparer.Ordinal))
-            {
-                string name = Path.GetFileName(disk);
-                // loop, ram and zram devices are memory or files, not drives
-                if (name.StartsWith("loop") || name.StartsWith("ram") || name.StartsWith("zram")) continue;
-                ulong sectors;
-                if (!ulong.TryParse(ReadLine(Path.Combine(disk, "size")), NumberStyles.None, CultureInfo.InvariantCulture, out sectors) || sectors == 0) continue;
-                string vendor = ReadLine(Path.Combine(disk, "device/vendor")), model = ReadLine(Path.Combine(disk, "device/model"));
-                if (vendor != null && vendor.StartsWith("0x")) vendor = null; // a bus id number, not a name
-                string caption = model == null ? null : (vendor == null ? model : vendor + " " + model);
-                uint partitions = (uint)Directory.GetDirectories(disk).Count(d => File.Exists(Path.Combine(d, "partition")));
-                string bus = ReadLink(Path.Combine(disk, "device/subsystem"));
-                yield return new Dictionary<string, object>
-                {
-                    ["DeviceID"] = "/dev/" + name,
-                    ["Name"] = "/dev/" + name,
-                    ["Caption"] = caption,
-                    ["Model"] = caption,
-                    ["Manufacturer"] = vendor,
-                    ["SerialNumber"] = ReadLine(Path.Combine(disk, "device/serial")) ?? ReadLine(Path.Combine(disk, "serial")),
-                    ["Size"] = sectors * 512,
-                    ["Partitions"] = partitions,
-                    ["Index"] = index++,
-                    ["BytesPerSector"] = Machine.UInt(ReadLine(Path.Combine(disk, "queue/logical_block_size"))),
-                    ["InterfaceType"] = bus == null ? null : Path.GetFileName(bus),
-                    ["FirmwareRevision"] = ReadLine(Path.Combine(disk, "device/rev")) ?? ReadLine(Path.Combine(disk, "device/firmware_rev")),
                 };
             }
         }

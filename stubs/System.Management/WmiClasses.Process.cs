@@ -1,5 +1,5 @@
-// Stands in for WMI's Win32_Process: one instance per /proc/<pid>; methods GetOwner (user from the Uid in
-// /proc/<pid>/status through /etc/passwd), Terminate (kills) and SetPriority (renices).
+// Stands in for WMI's Win32_Process: one instance per /proc/<pid>; method GetOwner (user from the Uid in
+// /proc/<pid>/status through /etc/passwd).
 using System.Collections.Generic;
 using System.Diagnostics;
 using System.Globalization;
@@ -100,8 +100,6 @@ namespace System.Management.Providers
             switch ((method ?? "").ToLowerInvariant())
             {
                 case "getowner": return new[] { "out:User", "out:Domain" };
-                case "terminate": return new[] { "Reason" };
-                case "setpriority": return new[] { "Priority" };
                 default: return null;
             }
         }
@@ -124,33 +122,8 @@ namespace System.Management.Providers
                     outParams["User"] = user;
                     outParams["Domain"] = HostName;
                     return 0u;
-                case "terminate":
-                    try { Process.GetProcessById(pid).Kill(); return 0u; }
-                    catch (ArgumentException) { return 3u; }
-                    catch { return 2u; }
-                case "setpriority":
-                    ProcessPriorityClass? wanted = PriorityClass(Convert.ToInt32(inParams["Priority"], CultureInfo.InvariantCulture));
-                    if (wanted == null) return 21u;
-                    try { Process.GetProcessById(pid).PriorityClass = wanted.Value; return 0u; }
-                    catch (ArgumentException) { return 3u; }
-                    catch { return 2u; }
             }
             return base.Invoke(target, method, inParams, outParams);
-        }
-
-        // SetPriority takes either a priority class value (64, 16384, 32, 32768, 128, 256) or a base priority (4..24).
-        private static ProcessPriorityClass? PriorityClass(int value)
-        {
-            switch (value)
-            {
-                case 64: case 4: return ProcessPriorityClass.Idle;
-                case 16384: case 6: return ProcessPriorityClass.BelowNormal;
-                case 32: case 8: return ProcessPriorityClass.Normal;
-                case 32768: case 10: return ProcessPriorityClass.AboveNormal;
-                case 128: case 13: return ProcessPriorityClass.High;
-                case 256: case 24: return ProcessPriorityClass.RealTime;
-                default: return null;
-            }
         }
     }
 }

@@ -1,5 +1,5 @@
 // Stands in for WMI's Win32_OperatingSystem (/etc/os-release, /proc/sys/kernel, /proc/meminfo), Win32_Processor
-// (/proc/cpuinfo, /sys/devices/system/cpu), Win32_ComputerSystem, Win32_PhysicalMemory, Win32_PhysicalMemoryArray
+// (/proc/cpuinfo, /sys/devices/system/cpu), Win32_PhysicalMemory, Win32_PhysicalMemoryArray
 // (/proc/meminfo) and Win32_SystemEnclosure (/sys/class/dmi/id where the kernel offers it).
 using System.Collections.Generic;
 using System.Globalization;
@@ -158,37 +158,6 @@ namespace System.Management.Providers
                     ["ProcessorId"] = Machine.ProcessorId(b),
                 };
             }
-        }
-    }
-
-    internal sealed class ComputerSystemClass : WmiClassProvider
-    {
-        internal override string Name => "Win32_ComputerSystem";
-
-        internal override string[] Properties => new[]
-        {
-            "Name", "Caption", "Domain", "Manufacturer", "Model", "TotalPhysicalMemory", "NumberOfProcessors",
-            "NumberOfLogicalProcessors", "UserName", "SystemType", "PartOfDomain", "Workgroup",
-        };
-
-        protected override IEnumerable<Dictionary<string, object>> Read()
-        {
-            var cpus = Machine.CpuInfo();
-            string domain = ReadLine("/proc/sys/kernel/domainname");
-            if (domain == "(none)") domain = null;
-            yield return new Dictionary<string, object>
-            {
-                ["Name"] = HostName,
-                ["Caption"] = HostName,
-                ["Domain"] = domain,
-                ["PartOfDomain"] = domain != null,
-                ["Manufacturer"] = Machine.Dmi("sys_vendor"),
-                ["Model"] = Machine.Dmi("product_name"),
-                ["TotalPhysicalMemory"] = Kilobytes(Machine.MemInfo(), "MemTotal") * 1024,
-                ["NumberOfProcessors"] = (uint)Math.Max(1, cpus.Select(b => b.Get("physical id") ?? "0").Distinct().Count()),
-                ["NumberOfLogicalProcessors"] = (uint)Environment.ProcessorCount,
-                ["UserName"] = Environment.UserName,
-            };
         }
     }
 
