@@ -94,7 +94,7 @@ public class DeletableEntry : EventArgs, IListItem ,Interfaces.IBooleanTweaker
         }
         try
         {
-            directory.Delete(); // the folder goes too once it is empty (an "empty folder" finding is otherwise never removed)
+            directory.Delete(); // the folder goes too once it is empty
         }
         catch
         {
