@@ -13,6 +13,10 @@ Partial Class ShellIconExtractor
         Return SplitIconLocation(iconLocation)
     End Function
 
+    Public Shared Function a(ByVal owner As IntPtr, ByVal location As System.Text.StringBuilder, ByVal size As Integer, ByRef index As Integer) As Integer
+        Return ParseIconLocation(owner, location, size, index)
+    End Function
+
     Public Shared Function b(ByVal fileName As String, ByVal iconIdx As Integer) As Icon
         Return ExtractIcon(fileName, iconIdx)
     End Function

@@ -203,7 +203,7 @@ Partial Public Class ItemListForm
             Dim Integer_1 As Integer = Convert.ToInt32(selectedItems_int)
             Dim Build As StringBuilder = New StringBuilder(selectedItems, 500)
 
-            Dim Return_ As Integer = ShellIconExtractor.ParseIconLocation(Me.Handle, Build, Build.Capacity, Integer_1)
+            Dim Return_ As Integer = IconExtractor.a(Me.Handle, Build, Build.Capacity, Integer_1)
             Dim text As String = Build.ToString
             selectedItems = Build.ToString
 
