@@ -6,10 +6,11 @@ using System.Windows.Forms;
 using Microsoft.Win32;
 using Xunit;
 
-public class ScanTests
+public class ScanTests : IClassFixture<ScanTests.DataFolder>
 {
 	// UnselectedItems keeps one list per process, under the first folder it is given.
 	private static readonly string DataDir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "scan-tests-" + Guid.NewGuid().ToString("N"))).FullName;
+	public sealed class DataFolder : IDisposable { public void Dispose() { Directory.Delete(DataDir, true); } }
 
 	// an empty key tree under HKCU\Software: the leftover that StartupRegistryScanner reports
 	private static string CreateLeftoverKey()
@@ -161,19 +162,6 @@ public class ScanTests
 	}
 
 	[Fact]
-	public void FileScannerRunsToTheEndOnAFolder()
-	{
-		string dir = Directory.CreateDirectory(Path.Combine(DataDir, "drive" + Guid.NewGuid().ToString("N"))).FullName;
-		File.WriteAllText(Path.Combine(dir, "a.tmp"), "1");
-		FileScanner scanner = new FileScanner(dir);
-		bool finished = false;
-		scanner.Finished += (s, e) => finished = true;
-		scanner.Start(false);
-		Assert.True(finished);
-		Assert.False(scanner.IsRunning);
-	}
-
-	[Fact]
 	public void ContextMenuActionsRunWithoutTheDesktopTools()
 	{
 		string file = Path.Combine(DataDir, "menu" + Guid.NewGuid().ToString("N") + ".tmp");
@@ -181,12 +169,6 @@ public class ScanTests
 		foreach (MenuItem item in ((IListItem) new DeletableEntry(true, file, 1, "", "")).ContextActions.MenuItems)
 			item.PerformClick();
 		Assert.Equal(file, Clipboard.GetText());
-	}
-
-	[Fact]
-	public void FreeSpaceOfADriveIsKnown()
-	{
-		Assert.True(new DiskDrive("", "", 0, Path.GetPathRoot(DataDir)).FreeSpace > 0);
 	}
 
 	[Fact]

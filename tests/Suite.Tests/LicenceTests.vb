@@ -101,7 +101,7 @@ Public Class ActivationTests
     <Fact>
     Public Sub MadeUpKeyIsRefusedAndTheProgramStaysUnlicensed()
         Dim keyPath As String = FlagStore.KeyPath
-        FlagStore.KeyPath = "Software\SuiteTests\" & Guid.NewGuid().ToString("N")
+        FlagStore.KeyPath = "Software\SuiteTests" & Guid.NewGuid().ToString("N")
         Dim logStart As Long = If(File.Exists(ErrorLogger.LogFile), New FileInfo(ErrorLogger.LogFile).Length, 0L)
         Dim changed As Boolean = False
         Dim onChange As EventHandler = Sub(s, e) changed = True
@@ -157,13 +157,16 @@ Public Class AlertTests
     <Fact>
     Public Sub OldTweakDateRaisesAnAlertWhoseActionOpensItsPage()
         Dim keyPath As String = FlagStore.KeyPath
-        FlagStore.KeyPath = "Software\SuiteTests\" & Guid.NewGuid().ToString("N")
+        Dim hidden As String = Nothing
+        FlagStore.KeyPath = "Software\SuiteTests" & Guid.NewGuid().ToString("N")
         Try
             ' The checks' setting names are hidden (blank), so the date and the "OS warning shown" flag share one value:
             ' set as shown, the OS warning stays away and the date reads as never (older than 14 days).
             FlagStore.SetValue(Of Boolean)("", True)
             ' The checks run once here, not on the window's own checker thread.
             BackgroundChecker.Stop()
+            ' the window loads the alerts the user hid from the data folder: none are hidden here
+            If File.Exists(TeaForm.DismissedAlertsFile) Then hidden = File.ReadAllText(TeaForm.DismissedAlertsFile) : File.Delete(TeaForm.DismissedAlertsFile)
             Using form As New TeaForm()
                 form.Show()
                 Dim panel As ReminderPanel = form.Pages.OfType(Of ReminderPanel)().Single()
@@ -176,6 +179,7 @@ Public Class AlertTests
                 Assert.Equal(0, panel.ActiveCount)
             End Using
         Finally
+            If hidden IsNot Nothing Then File.WriteAllText(TeaForm.DismissedAlertsFile, hidden) Else File.Delete(TeaForm.DismissedAlertsFile)
             Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(FlagStore.KeyPath, False)
             FlagStore.KeyPath = keyPath
         End Try

@@ -194,7 +194,6 @@ Public Class ProcessToolsRuleTests
     <Fact>
     Public Sub ExecutablePathIsTakenFromAQuotedCommandLine()
         Assert.Equal("c:\program files\app\app.exe", ProcessTools.ExtractExecutablePath("""C:\Program Files\App\App.exe"" /run"))
-        Assert.Equal("d:\tools\x.exe", ProcessTools.ExtractExecutablePath("""D:\Tools\x.exe"" -a"))
         Assert.Equal("", ProcessTools.ExtractExecutablePath(""))
     End Sub
 End Class

@@ -6,6 +6,21 @@ Imports Interfaces.NoWin7Support
 
 ' Issue 3: the registry-scan and disk-cleanup pages as the main window holds them.
 Public Class ScanPagesTests
+    Implements IClassFixture(Of DataFolder)
+
+    ' The rows keep the unticked findings under the first folder they are given: a folder of the tests', not the user's data folder.
+    Public NotInheritable Class DataFolder
+        Implements IDisposable
+        Private ReadOnly _folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "scanpages" & Guid.NewGuid().ToString("N"))).FullName
+
+        Public Sub New()
+            Scaners.Base.UnselectedItems.ForDirectory(_folder)
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Directory.Delete(_folder, True)
+        End Sub
+    End Class
 
     Private Shared Function Field(Of T)(owner As Object, name As String) As T
         Dim type As Type = owner.GetType()

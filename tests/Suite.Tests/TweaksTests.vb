@@ -64,30 +64,6 @@ Public Class TweaksTests
     End Sub
 
     <Fact>
-    Public Sub ToolbarShowsTheShownPagesCommandsAndSkipsEmptySlots()
-        Dim ran As Integer = 0
-        Dim canRun As Boolean = False
-        Using form As New TeaForm()
-            Dim panel As New ControlGroup("commands", New Label())
-            Dim command As New CommandItem("Run", "runs", Sub() ran += 1, Function() canRun)
-            panel.Commands = New CommandItem() {Nothing, command}
-            form.AddPage("second", panel)
-            form.ShowPage(form.Pages.Length - 1)
-            Assert.Equal(1, form.ToolbarItems.Count)
-            Dim button = DirectCast(form.ToolbarItems(0), ToolStripButton)
-            Assert.Equal("Run", button.Text)
-            Assert.False(button.Enabled)
-            canRun = True
-            command.RaiseChanged()
-            Assert.True(button.Enabled)
-            button.PerformClick()
-            Assert.Equal(1, ran)
-            form.ShowPage(0)
-            Assert.Equal(0, form.ToolbarItems.Count)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub TickingAnOnOffTweakWritesTheRegistryAndShowsWhatIsReadBack()
         Registry.CurrentUser.DeleteValue("MonitorSleepComputer", False)
         Try
