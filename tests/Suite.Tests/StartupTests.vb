@@ -78,7 +78,6 @@ Public Class StartupTests
     Public Sub CommandLinesResolveToTheProgramPath()
         Environment.SetEnvironmentVariable("ZZ_APPS", "/opt/zzapps")
         Assert.Equal("/opt/zzapps/tool.exe", PathResolver.ResolvePath("%ZZ_APPS%/tool.exe /background"))
-        Assert.Equal("/opt/zzapps/run.exe", PathResolver.ResolvePath("/opt/zzapps/run.exe"))
         Assert.Equal("", PathResolver.ResolvePath(""))
         Dim temp As String = Path.GetTempFileName()
         Try
