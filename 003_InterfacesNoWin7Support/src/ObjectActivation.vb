@@ -1,9 +1,10 @@
+' Stands in for COM's GetObject (the VB runtime's Interaction.GetObject), as there is no COM here: GetObject("name:rest")
+' makes the class of the program whose ProgId attribute (or full name) is the part before the colon, handing it the
+' rest of the moniker when it has a constructor taking a string.
+' FileListPopulator's GetObject("winmgmts:\\.\root\cimv2") reaches the WMI stand-in this way.
 Imports System.Reflection
 Imports System.Runtime.InteropServices
 
-' There is no COM here. GetObject("name:rest") makes the class of the program whose ProgId attribute (or full name)
-' is the part before the colon, handing it the rest of the moniker when it has a constructor taking a string.
-' FileListPopulator's GetObject("winmgmts:\\.\root\cimv2") reaches the WMI stand-in this way.
 Module ObjectActivation
     Function GetObject(pathName As String) As Object
         Dim colon As Integer = pathName.IndexOf(":"c)
