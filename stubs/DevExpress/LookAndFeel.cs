@@ -14,7 +14,6 @@ namespace DevExpress.LookAndFeel
     /// <summary>Application-wide skin component (kept, not drawn).</summary>
     public class DefaultLookAndFeel : Component
     {
-        public DefaultLookAndFeel() { }
         public DefaultLookAndFeel(IContainer container) { container?.Add(this); }
         public UserLookAndFeel LookAndFeel { get; } = new UserLookAndFeel();
     }

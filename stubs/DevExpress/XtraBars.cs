@@ -37,7 +37,6 @@ namespace DevExpress.XtraBars
     /// <summary>Shared look settings of bars and dock panels (kept, not drawn).</summary>
     public class BarAndDockingController : Component, ISupportInitialize
     {
-        public BarAndDockingController() { }
         public BarAndDockingController(IContainer container) { container?.Add(this); }
         public BarAndDockingControllerLookAndFeel LookAndFeel { get; } = new BarAndDockingControllerLookAndFeel();
         public BarManagerProperties PropertiesBar { get; } = new BarManagerProperties();
@@ -307,8 +306,7 @@ namespace DevExpress.XtraBars
         Control form;
         Bar mainMenu;
 
-        public BarManager() { Bars = new Bars(this); }
-        public BarManager(IContainer container) : this() { container?.Add(this); }
+        public BarManager(IContainer container) { Bars = new Bars(this); container?.Add(this); }
 
         public bool AllowCustomization { get; set; } = true;
         public bool AllowQuickCustomization { get; set; } = true;
@@ -387,7 +385,6 @@ namespace DevExpress.XtraBars.Docking
     /// <summary>Dock-panel manager of a host; the host has no dock panels, so it keeps its settings only.</summary>
     public class DockManager : Component, ISupportInitialize
     {
-        public DockManager() { }
         public DockManager(IContainer container) { container?.Add(this); }
         public BarAndDockingController Controller { get; set; }
         public Control Form { get; set; }

@@ -186,10 +186,6 @@ public class DataSource
     private int busy;
     private event EventHandler Changed;
 
-    public DataSource() : this("/", null)
-    {
-    }
-
     // fahrenheit: whether the °F setting is on (read at each call)
     public DataSource(Func<bool> fahrenheit) : this("/", fahrenheit)
     {

@@ -14,13 +14,13 @@ namespace HDDObserver.Implementation
 {
     public class DetailedSmartInfo
     {
-        public int ID { get; set; }
-        public string Name { get; set; }
-        public int Value { get; set; }
+        public int ID { get; internal set; }
+        public string Name { get; internal set; }
+        public int Value { get; internal set; }
         // the raw value (clamped to Integer)
-        public int MaxValue { get; set; }
-        public int WorstValue { get; set; }
-        public int Threshold { get; set; }
+        public int MaxValue { get; internal set; }
+        public int WorstValue { get; internal set; }
+        public int Threshold { get; internal set; }
     }
 
     public class SmartReader
