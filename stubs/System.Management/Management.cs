@@ -177,7 +177,7 @@ namespace System.Management
         }
 
         // Like WMI, an unknown class fails when the collection is enumerated.
-        public ManagementObjectCollection GetInstances() => new ManagementObjectCollection(() => Provider.GetInstances(null, null));
+        public ManagementObjectCollection GetInstances() => new ManagementObjectCollection(() => Provider.GetInstances(null));
     }
 
     public class ManagementObjectCollection : IEnumerable

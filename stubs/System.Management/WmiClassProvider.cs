@@ -43,7 +43,7 @@ namespace System.Management.Providers
 
         internal bool HasProperty(string name) => Properties.Contains(name, StringComparer.OrdinalIgnoreCase);
 
-        internal List<ManagementObject> GetInstances(Func<ManagementBaseObject, bool> where, List<string> selected)
+        internal List<ManagementObject> GetInstances(List<string> selected)
         {
             var result = new List<ManagementObject>();
             foreach (var values in Read())
@@ -51,7 +51,6 @@ namespace System.Management.Providers
                 var full = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
                 foreach (string p in Properties) full[p] = values.TryGetValue(p, out object v) ? v : null;
                 var o = new ManagementObject(Name, full);
-                if (where != null && !where(o)) continue;
                 if (selected != null)
                 {
                     var some = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
