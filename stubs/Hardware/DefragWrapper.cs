@@ -1,8 +1,8 @@
 // Stands in for the defrag engine (HDDObserver.Implementation.DF.DefragWrapper, DefragData, DefragItem):
 // "analyze" (mode 0) and "defragment" (mode 2) walk the files of the volume path they are given (staying on
 // that file system) and report them through the On* callbacks. Cluster ranges are where the file system
-// keeps each file (Linux FIEMAP, read-only), or, where it can't tell, laid one after the other from the
-// file sizes. "Defragment" reports the moves it would make to bring each fragmented file together; nothing
+// keeps each file (Linux FIEMAP, read-only); a file whose place the file system can't tell is counted, not
+// drawn. "Defragment" reports the moves it would make to bring each fragmented file together; nothing
 // is moved or written. Stop ends the walk.
 // Cluster states given to OnDrawCluster: 1 file in one piece, 2 folder, 3 not movable (shared/encoded),
 // 4 fragmented file, 5 fragmented file after its moves, 6 file being processed.
@@ -76,7 +76,6 @@ namespace HDDObserver.Implementation.DF
 
         private ulong pendingStart, pendingEnd;
         private int pendingColor = -1;
-        private ulong cursor;
         private long walked, inUse;
         private DateTime lastStatus;
 
@@ -91,7 +90,6 @@ namespace HDDObserver.Implementation.DF
             ClustersCount = (uint)Math.Min(uint.MaxValue, total / blockSize);
             inUse = Math.Max(1, total - free);
             walked = 0;
-            cursor = 0;
             pendingColor = -1;
             var data = new DefragData { Phase = defragment ? 2 : 1 };
             OnClearScreen(path, new object[0]);
@@ -110,7 +108,7 @@ namespace HDDObserver.Implementation.DF
                 while (folders.Count > 0 && !stopping)
                 {
                     string folder = folders.Pop();
-                    Report(buffer, folder, 0, true, blockSize, defragment, data);
+                    Report(buffer, folder, true, blockSize, defragment, data);
                     string[] files, subfolders;
                     try
                     {
@@ -137,7 +135,7 @@ namespace HDDObserver.Implementation.DF
                             Debug(1, file, ex.Message);
                             continue;
                         }
-                        Report(buffer, file, info.Length, false, blockSize, defragment, data);
+                        Report(buffer, file, false, blockSize, defragment, data);
                         walked += info.Length;
                     }
                     Array.Sort(subfolders, StringComparer.Ordinal);
@@ -165,25 +163,16 @@ namespace HDDObserver.Implementation.DF
             OnShowStatus(data);
         }
 
-        private void Report(IntPtr buffer, string path, long length, bool folder, long blockSize, bool defragment, DefragData data)
+        private void Report(IntPtr buffer, string path, bool folder, long blockSize, bool defragment, DefragData data)
         {
             var item = new DefragItem(path);
             if (ShowDebugMessages && ShowDebugLevel >= 2) OnShowDebug(2, item, "{0}", new object[] { path });
 
             List<Fiemap.Extent> extents = Fiemap.Read(buffer, path);
             bool movable = true;
-            if (extents == null)
-            {
-                // the file system keeps no map: lay the file after the previous one
-                ulong count = (ulong)((length + blockSize - 1) / blockSize);
-                extents = new List<Fiemap.Extent>();
-                if (count > 0) extents.Add(new Fiemap.Extent { Physical = cursor * (ulong)blockSize, Length = count * (ulong)blockSize });
-                cursor += count;
-            }
-            else
-            {
-                movable = !extents.Any(e => e.Fixed);
-            }
+            // where the file system keeps no map, where the file lies is not known: it is counted, not drawn
+            if (extents == null) extents = new List<Fiemap.Extent>();
+            else movable = !extents.Any(e => e.Fixed);
 
             // pieces that follow each other on disk count as one
             var pieces = new List<ulong[]>();
