@@ -1,6 +1,6 @@
 // Stands in for System.ServiceProcess.ServiceController and its enums (Mono's throws NotImplementedException).
 // No service manager runs here: the services are those kept in the registry under
-// HKLM\SYSTEM\CurrentControlSet\Services\<name> (DisplayName, Start, ImagePath, Type), and a service's state is the
+// HKLM\SYSTEM\CurrentControlSet\Services\<name> (DisplayName, ImagePath, Type), and a service's state is the
 // DWORD value "Status" there (a ServiceControllerStatus number; Stopped when absent), which Stop changes.
 using System.ComponentModel;
 using System.Globalization;
