@@ -50,20 +50,20 @@ Public Class PopulatorListPage
 
     ' The services list (RefreshServices); Apply rule hands the selected service and its start type to ApplyRule.
     Public Shared Function Services() As PopulatorListPage
-        Return New PopulatorListPage("services", {"Name", "Status", "Start type", "Path", "Date", "Service", ""},
+        Return New PopulatorListPage("Services", {"Name", "Status", "Start type", "Path", "Date", "Service", ""},
                                      Sub(p, list, images) p.RefreshServices(list, images)) _
             .WithCommand("Apply rule", Sub(p, item) p.ApplyRule(item.SubItems(5).Text, item.SubItems(2).Text))
     End Function
 
     ' The startup commands that WMI lists (Win32_StartupCommand, PopulateListView2).
     Public Shared Function StartupCommands() As PopulatorListPage
-        Return New PopulatorListPage("startup commands", {"Name", "Command", "Location", "User", "Exists", "Date", "", "Publisher", "Caption"},
+        Return New PopulatorListPage("Startup commands", {"Name", "Command", "Location", "User", "Exists", "Date", "", "Publisher", "Caption"},
                                      Sub(p, list, images) p.PopulateListView2(list, images))
     End Function
 
     ' The issue report (ReportIssues) in its two lists.
     Public Shared Function Report() As PopulatorListPage
-        Return New PopulatorListPage("report", {"Name", "Start type", "Description", "Path", ""},
+        Return New PopulatorListPage("Report", {"Name", "Start type", "Description", "Path", ""},
                                      Sub(p, list, second) p.ReportIssues(list, second))
     End Function
 

@@ -49,14 +49,14 @@ Public Class TeaForm
         AddPage("Registry scan", New TweakPage())
         AddPage("Disk cleanup", New TweaksPage())
         ' issue 4: process manager
-        AddPage("processes", New ProcessTreeView())
+        AddPage("Processes", New ProcessTreeView())
         ' issue 5: startup manager, system items, file types, services
-        AddPage("startup", New ProgramListForm())
-        AddPage("system items", New ItemListForm())
-        AddPage("file types", New ShellExtensionsForm())
-        AddPage("services", PopulatorListPage.Services())
-        AddPage("startup commands", PopulatorListPage.StartupCommands())
-        AddPage("report", PopulatorListPage.Report())
+        AddPage("Startup", New ProgramListForm())
+        AddPage("System items", New ItemListForm())
+        AddPage("File types", New ShellExtensionsForm())
+        AddPage("Services", PopulatorListPage.Services())
+        AddPage("Startup commands", PopulatorListPage.StartupCommands())
+        AddPage("Report", PopulatorListPage.Report())
         ' issue 6: system information, disk health, sensors, defrag
         AddPage("System information", HardwarePages.SystemInformation())
         AddPage("Disk health", HardwarePages.DiskHealth())
