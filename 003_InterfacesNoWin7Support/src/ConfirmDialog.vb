@@ -7,11 +7,11 @@ Public Class ConfirmDialog
     End Sub
 
     Public Shared Sub Info(text As String)
-        MessageBox.Show(text, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        ShowMessage(text)
     End Sub
 
     Public Shared Sub success(text As String)
-        MessageBox.Show(text, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        ShowMessage(text)
     End Sub
 
     Public Shared Sub advice(text As String)
@@ -19,10 +19,10 @@ Public Class ConfirmDialog
     End Sub
 
     Public Shared Sub c(text As String)
-        MessageBox.Show(text, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        advice(text)
     End Sub
 
     Public Shared Sub d(text As String)
-        MessageBox.Show(text, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        advice(text)
     End Sub
 End Class

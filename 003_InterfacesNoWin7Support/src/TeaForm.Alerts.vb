@@ -25,22 +25,21 @@ Partial Class TeaForm
     End Sub
 
     Public Shared Sub AddNotifications(item As AlertItem)
-        Dim panel As ReminderPanel = _reminders
-        If panel Is Nothing OrElse panel.IsDisposed Then Return
-        If panel.InvokeRequired Then
-            panel.BeginInvoke(New MethodInvoker(Sub() panel.QueueItem(item)))
-        Else
-            panel.QueueItem(item)
-        End If
+        OnReminders(Sub(panel) panel.QueueItem(item))
     End Sub
 
     Public Shared Sub DeleteNotification(key As String)
+        OnReminders(Sub(panel) panel.DismissKey(key))
+    End Sub
+
+    ' Runs a change of the reminder panel on the window's thread (the background checks call from their own).
+    Private Shared Sub OnReminders(change As Action(Of ReminderPanel))
         Dim panel As ReminderPanel = _reminders
         If panel Is Nothing OrElse panel.IsDisposed Then Return
         If panel.InvokeRequired Then
-            panel.BeginInvoke(New MethodInvoker(Sub() panel.DismissKey(key)))
+            panel.BeginInvoke(New MethodInvoker(Sub() change(panel)))
         Else
-            panel.DismissKey(key)
+            change(panel)
         End If
     End Sub
 
