@@ -4,15 +4,7 @@ Public NotInheritable Class HardwarePages
     Private Sub New()
     End Sub
 
-    Private Shared _reader As HDDObserver.Implementation.SmartReader
     Private Shared _source As DataSource
-
-    Public Shared ReadOnly Property Reader As HDDObserver.Implementation.SmartReader
-        Get
-            If _reader Is Nothing Then _reader = New HDDObserver.Implementation.SmartReader()
-            Return _reader
-        End Get
-    End Property
 
     ' Its °F setting is the one that InfoDialog's check box stores.
     Public Shared ReadOnly Property Source As DataSource
@@ -31,9 +23,10 @@ Public NotInheritable Class HardwarePages
 
     ' A SMART panel per disk, then the details of the first disk with its chart.
     Public Shared Function DiskHealth() As Control()
+        Dim reader As New HDDObserver.Implementation.SmartReader()
         Dim panels As New List(Of Control)()
-        For device As Integer = 0 To Reader.DeviceCount - 1
-            panels.Add(New SmartAttributesPanel(Reader, device))
+        For device As Integer = 0 To reader.DeviceCount - 1
+            panels.Add(New SmartAttributesPanel(reader, device))
         Next
         panels.Add(New DetailsPanel(Source))
         Return panels.ToArray()
