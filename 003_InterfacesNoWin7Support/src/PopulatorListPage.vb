@@ -7,7 +7,6 @@ Public Class PopulatorListPage
 
     Private ReadOnly _fill As Action(Of FileListPopulator)
     Private _populator As FileListPopulator
-    Private _loaded As Boolean
 
     Public ReadOnly Property MainList As New ListView With {.View = View.Details, .FullRowSelect = True, .HideSelection = False}
     Public ReadOnly Property SecondList As ListView
@@ -99,13 +98,6 @@ Public Class PopulatorListPage
     End Sub
 
     Public Property IsLoaded As Boolean Implements IListHost.IsBusy
-        Get
-            Return _loaded
-        End Get
-        Set(value As Boolean)
-            _loaded = value
-        End Set
-    End Property
 
     Public Overloads Sub Load() Implements IListHost.Load
         RefreshList()
