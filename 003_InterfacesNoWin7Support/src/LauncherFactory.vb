@@ -12,21 +12,18 @@ Public Class LauncherFactory
     Private ReadOnly _description As String
     Private ReadOnly _icon As Icon
 
-    ' flag: what the callers mean by it is not known from the code; it is kept as given.
+    ' flag: what the callers mean by it is not known from the code; nothing reads it, so it is not kept.
     Public Sub New(path As String, caption As String, arguments As String, description As String, flag As Boolean)
         _path = path
         _caption = caption
         _arguments = arguments
         _description = description
-        Me.Flag = flag
         _icon = Icon.ExtractAssociatedIcon(path)
     End Sub
 
     Public Shared Function a(path As String, caption As String, arguments As String, description As String, flag As Boolean) As LauncherFactory
         Return New LauncherFactory(path, caption, arguments, description, flag)
     End Function
-
-    Public ReadOnly Property Flag As Boolean
 
     Public ReadOnly Property Caption As String Implements IProgramsLauncher.Caption
         Get
