@@ -92,10 +92,7 @@ Namespace Interfaces
         End Sub
 
         Public Sub New(message As String)
-            Me.Message = message
         End Sub
-
-        Public ReadOnly Property Message As String
     End Class
 
 End Namespace
