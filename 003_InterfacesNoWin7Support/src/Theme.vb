@@ -34,7 +34,7 @@ Public NotInheritable Class Theme
     Public Shared ReadOnly g_clrMapGrid As Color = Color.FromArgb(220, 220, 220)
 
     ' Windows 7 mode (panels marked NoWin7Support are disabled in it)
-    Public Shared ReadOnly s As Boolean = Environment.OSVersion.Platform = PlatformID.Win32NT AndAlso Environment.OSVersion.Version.Major = 6 AndAlso Environment.OSVersion.Version.Minor = 1
+    Public Shared ReadOnly s As Boolean = OsVersion.IsWindows7()
     Public Shared ReadOnly t As Boolean = False
     Public Shared ReadOnly r As Boolean = False
     Public Shared ReadOnly IsDark As Boolean = False
