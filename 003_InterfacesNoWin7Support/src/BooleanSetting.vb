@@ -23,7 +23,7 @@ Public Class BooleanSetting
     End Sub
 
     Public Shared Function IsEnabled(key As String) As Boolean
-        Return FlagStore.GetValue(Of Boolean)(key, False)
+        Return FeatureFlags.IsEnabled(key)
     End Function
 
     Public ReadOnly Property Name As String Implements IBooleanTweaker.Name
