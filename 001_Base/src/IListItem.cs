@@ -47,4 +47,7 @@ public interface IListItem
 
     /// <summary>just added (true) or taken off (false) when ScanView reports the change</summary>
     bool g { get; set; }
+
+    /// <summary>acts on the item when its row's action runs (ScanView.e): deletes the file or folder, removes the registry finding</summary>
+    void Delete();
 }

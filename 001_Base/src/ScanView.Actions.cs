@@ -24,10 +24,7 @@ public partial class ScanView<T0>
 				continue;
 			try
 			{
-				if (item is DeletableEntry)
-					((DeletableEntry) (object) item).Delete();
-				else if (item is RegistryFinding)
-					((RegistryFinding) (object) item).Delete();
+				item.Delete();
 			}
 			catch (Exception ex)
 			{
