@@ -1,30 +1,23 @@
 using System;
-using System.Collections.Generic;
 using System.IO;
 using System.Runtime.Serialization.Formatters.Binary;
 
 // What only 001 lacks, written from its callers.
 
-/// <summary>A running scan worker, as WorkerRegistry keeps it.</summary>
+/// <summary>A running scan worker, as it reports itself to WorkerRegistry.</summary>
 public interface IScanWorker
 {
 }
 
-/// <summary>The scan workers now running: ScanWorker adds itself when it starts (a) and removes itself when it ends (b).</summary>
+/// <summary>ScanWorker reports itself when it starts (a) and when it ends (b); nothing asks which workers run, so none is kept.</summary>
 public static class WorkerRegistry
 {
-	private static readonly List<IScanWorker> running = new List<IScanWorker>();
-
 	public static void a(IScanWorker worker)
 	{
-		lock (running)
-			running.Add(worker);
 	}
 
 	public static void b(IScanWorker worker)
 	{
-		lock (running)
-			running.Remove(worker);
 	}
 }
 
