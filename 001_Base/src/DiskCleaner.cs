@@ -287,9 +287,9 @@ public sealed class DiskCleaner
         public bool ConfirmBeforeDelete;
         public bool Initialized;
         // FileScanner reads the options under other names: the same setting where one fits, a field of its own where none does.
-        public ArrayList Extensions { get { return TempFolders; } set { TempFolders = value; } }
-        public ArrayList ExcludedPaths { get { return SystemPaths; } set { SystemPaths = value; } }
-        public bool InvalidShortcuts { get { return ScanInvalidShortcuts; } set { ScanInvalidShortcuts = value; } }
+        public ArrayList Extensions { get { return TempFolders; } }
+        public ArrayList ExcludedPaths { get { return SystemPaths; } }
+        public bool InvalidShortcuts { get { return ScanInvalidShortcuts; } }
         public bool SkipDriveScan, SkipReadOnly, SkipHidden, SkipTempFolders, EmptyFiles, EmptyFolders, JunkFolders, ExtensionScan, OtherItems;
     }
 }
