@@ -139,12 +139,12 @@ public class RegistryFinding : EventArgs, IListItem, Interfaces.IBooleanTweaker
 	/// </summary>
 	public void Delete()
 	{
+		if (string.IsNullOrEmpty(Key))
+			return;
 		RegistryKey named = RootOf(Hive);
 		RegistryKey[] roots = named != null ? new RegistryKey[] { named } : new RegistryKey[] { Registry.CurrentUser, Registry.LocalMachine, Registry.ClassesRoot };
 		foreach (RegistryKey root in roots)
 		{
-			if (string.IsNullOrEmpty(Key))
-				return;
 			using (RegistryKey key = root.OpenSubKey(Key, true))
 			{
 				if (key == null)
