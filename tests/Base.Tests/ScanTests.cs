@@ -29,29 +29,6 @@ public class ScanTests : IClassFixture<ScanTests.DataFolder>
 	}
 
 	[Fact]
-	public void RegistryScannerFindsLeftoverKeyAndApplyRemovesIt()
-	{
-		string name = CreateLeftoverKey();
-		try
-		{
-			StartupRegistryScanner scanner = new StartupRegistryScanner();
-			bool finished = false;
-			scanner.Finished += (s, e) => finished = true;
-			List<RegistryFinding> found = Scan(scanner, name);
-			Assert.True(finished);
-			Assert.False(scanner.IsRunning);
-			RegistryFinding finding = Assert.Single(found);
-			Assert.Equal("SOFTWARE\\" + name, finding.Key);
-			finding.Delete();
-			Assert.Null(Registry.CurrentUser.OpenSubKey("Software\\" + name));
-		}
-		finally
-		{
-			Registry.CurrentUser.DeleteSubKeyTree("Software\\" + name, false);
-		}
-	}
-
-	[Fact]
 	public void KeyWithValueIsNotALeftoverAndApplyLeavesItAlone()
 	{
 		string name = CreateLeftoverKey();
@@ -90,7 +67,7 @@ public class ScanTests : IClassFixture<ScanTests.DataFolder>
 	}
 
 	[Fact]
-	public void BackgroundScanReportsFinished()
+	public void BackgroundScanFindsLeftoverKeyAndApplyRemovesIt()
 	{
 		string name = CreateLeftoverKey();
 		try
@@ -103,7 +80,11 @@ public class ScanTests : IClassFixture<ScanTests.DataFolder>
 				scanner.Finished += (s, e) => done.Set();
 				scanner.Start(true);
 				Assert.True(done.WaitOne(60000));
-				Assert.Single(found);
+				Assert.False(scanner.IsRunning);
+				RegistryFinding finding = Assert.Single(found);
+				Assert.Equal("SOFTWARE\\" + name, finding.Key);
+				finding.Delete();
+				Assert.Null(Registry.CurrentUser.OpenSubKey("Software\\" + name));
 			}
 		}
 		finally
