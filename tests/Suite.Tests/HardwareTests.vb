@@ -30,16 +30,6 @@ Public Class HardwareTests
         Return root
     End Function
 
-    Private Shared Function Field(Of T)(target As Object, name As String) As T
-        Dim type As Type = target.GetType()
-        While type IsNot Nothing
-            Dim found As FieldInfo = type.GetField(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public)
-            If found IsNot Nothing Then Return CType(found.GetValue(target), T)
-            type = type.BaseType
-        End While
-        Throw New MissingFieldException(name)
-    End Function
-
     <Fact>
     Public Sub SystemInformationFillsTheOperatingSystemAndMemoryFromWmi()
         Dim memTotal As String = File.ReadAllLines("/proc/meminfo").First(Function(l) l.StartsWith("MemTotal:")).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)(1)
@@ -233,15 +223,6 @@ Public Class HardwareTests
         End Function
     End Class
 
-    Private Shared Sub RunUntil(done As Func(Of Boolean))
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        While Not done() AndAlso watch.ElapsedMilliseconds < 30000
-            Application.DoEvents()
-            Thread.Sleep(10)
-        End While
-        Assert.True(done())
-    End Sub
-
     <Fact>
     Public Sub DefragPageAnalyzesDefragmentsAndOffersTheRestartUnlessStopped()
         Dim folder As String = FolderWithFiles()
@@ -274,7 +255,7 @@ Public Class HardwareTests
                 AddHandler panel.RunFinished, Sub(s, e) finished += 1
 
                 panel.Commands(1).Execute()
-                RunUntil(Function() finished = 1)
+                Assert.True(WaitFor(Function() finished = 1, 30))
                 Assert.True(drawn > 0)
                 Assert.Equal("0", Field(Of ListView)(panel, "lvTasks").Items(0).SubItems(4).Text)
                 Assert.Equal(100, DirectCast(Field(Of DockedListView)(panel, "lvTasks").GetDockedControl(5, 0), DevExpress.XtraEditors.ProgressBarControl).Position)
@@ -282,13 +263,13 @@ Public Class HardwareTests
 
                 Field(Of DevExpress.XtraEditors.CheckEdit)(panel, "chkAfterFinish").Checked = True
                 panel.Commands(0).Execute()
-                RunUntil(Function() finished = 2 AndAlso countdowns = 1)
+                Assert.True(WaitFor(Function() finished = 2 AndAlso countdowns = 1, 30))
 
                 ' stopped: no countdown
                 Dim stopOnStart As EventHandler(Of TaskEventArgs) = Sub(s, e) monitor.StopDefrag(False)
                 AddHandler monitor.TaskStarted, stopOnStart
                 panel.Commands(0).Execute()
-                RunUntil(Function() finished = 3)
+                Assert.True(WaitFor(Function() finished = 3, 30))
                 RemoveHandler monitor.TaskStarted, stopOnStart
                 Application.DoEvents()
                 Assert.Equal(1, countdowns)

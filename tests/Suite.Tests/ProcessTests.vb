@@ -42,10 +42,6 @@ Public Class ProcessManagerTests
         Directory.Delete(_folder, True)
     End Sub
 
-    Private Shared Sub Run(target As Object, name As String, ParamArray args As Object())
-        target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
-    End Sub
-
     Private Function ChildNode() As TreeListNode
         For Each node As TreeListNode In _page.ProcessTree.Nodes
             If CStr(node.GetValue("Defragmentatión")) = _child.Id.ToString() Then Return node

@@ -22,16 +22,6 @@ Public Class ScanPagesTests
         End Sub
     End Class
 
-    Private Shared Function Field(Of T)(owner As Object, name As String) As T
-        Dim type As Type = owner.GetType()
-        Dim info As FieldInfo = Nothing
-        While info Is Nothing AndAlso type IsNot Nothing
-            info = type.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static)
-            type = type.BaseType
-        End While
-        Return CType(info.GetValue(owner), T)
-    End Function
-
     Private Shared Function PanelOf(Of T As Control)(form As TeaForm) As T
         For Each page As Control In form.Pages
             Dim stack = TryCast(page, ItemStackPanel)
@@ -41,16 +31,6 @@ Public Class ScanPagesTests
             Next
         Next
         Return Nothing
-    End Function
-
-    ' The rows scan on threads of their own and report through the window: pump its messages meanwhile.
-    Private Shared Function WaitFor(condition As Func(Of Boolean)) As Boolean
-        Dim deadline As DateTime = DateTime.Now.AddSeconds(60)
-        While Not condition() AndAlso DateTime.Now < deadline
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
-        Return condition()
     End Function
 
     <Fact>
@@ -70,7 +50,8 @@ Public Class ScanPagesTests
                 Dim results As DockedListView = Field(Of DockedListView)(page, "ListView2")
                 Dim ours As Func(Of ListViewItem, Boolean) = Function(i) DirectCast(i.Tag, RegistryFinding).Hive = name
                 Dim apply As DevExpress.XtraEditors.SimpleButton = Field(Of DevExpress.XtraEditors.SimpleButton)(page, "bImportList")
-                Assert.True(WaitFor(Function() rows.All(Function(r) Not r.Active) AndAlso apply.Enabled AndAlso results.Items.Cast(Of ListViewItem)().Any(ours)))
+                ' the rows scan on threads of their own and report through the window
+                Assert.True(WaitFor(Function() rows.All(Function(r) Not r.Active) AndAlso apply.Enabled AndAlso results.Items.Cast(Of ListViewItem)().Any(ours), 60))
                 Assert.Equal("SOFTWARE\" & name, results.Items.Cast(Of ListViewItem)().First(ours).SubItems(1).Text)
 
                 For Each item As ListViewItem In results.Items
@@ -107,7 +88,7 @@ Public Class ScanPagesTests
                 Dim completed As Boolean = False
                 AddHandler row.Completed, Sub() completed = True
                 page.StartRun()
-                Assert.True(WaitFor(Function() completed AndAlso Not row.Active))
+                Assert.True(WaitFor(Function() completed AndAlso Not row.Active, 60))
                 Assert.True(row.StartControl.Enabled)
             End Using
         Finally

@@ -9,14 +9,6 @@ Imports Interfaces.NoWin7Support
 Public Class StartupTests
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
 
-    Private Shared Function Field(Of T)(owner As Object, name As String) As T
-        Return CType(owner.GetType().GetField(name, Hidden).GetValue(owner), T)
-    End Function
-
-    Private Shared Function Run(owner As Object, type As Type, name As String, ParamArray args As Object()) As Object
-        Return type.GetMethod(name, Hidden).Invoke(owner, args)
-    End Function
-
     ' Answers every dialog that opens on this thread while action runs (message boxes, confirmations).
     Private Shared Sub Answering(result As DialogResult, action As Action)
         Using timer As New Timer With {.Interval = 50}
@@ -132,8 +124,8 @@ Public Class StartupTests
                 Assert.NotEqual(IntPtr.Zero, list.Handle)
                 list.Items.Add(New ListViewItem(New String() {"." & progId, "type", """/icons/changed.ico"",1", progId, """/icons/saved.ico"",2"}))
                 list.Items(0).Selected = True
-                Run(page, GetType(ShellExtensionsForm), "CheckItems", Nothing, Nothing)
-                Run(page, GetType(ShellExtensionsForm), "cDpbDel", Nothing, Nothing)
+                Run(page, "CheckItems", Nothing, Nothing)
+                Run(page, "cDpbDel", Nothing, Nothing)
                 Assert.Equal("""/icons/saved.ico"",2", list.Items(0).SubItems(2).Text)
                 Assert.Equal("", list.Items(0).SubItems(4).Text)
             End Using
