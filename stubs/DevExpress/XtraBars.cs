@@ -20,11 +20,7 @@ namespace DevExpress.XtraBars
 
     public delegate void ItemClickEventHandler(object sender, ItemClickEventArgs e);
 
-    public class ItemClickEventArgs : EventArgs
-    {
-        internal ItemClickEventArgs(BarItem item) { ClickedItem = item; }
-        internal BarItem ClickedItem { get; }
-    }
+    public class ItemClickEventArgs : EventArgs { }
 
     /// <summary>Skin settings of a bar controller (kept, not drawn).</summary>
     public class BarAndDockingControllerLookAndFeel : UserLookAndFeel { }
@@ -144,7 +140,7 @@ namespace DevExpress.XtraBars
         internal override ToolStripItem CreateView(bool inMenu, BarItemPaintStyle style)
         {
             var v = base.CreateView(inMenu, style);
-            v.Click += (s, e) => ItemClick?.Invoke(this, new ItemClickEventArgs(this));
+            v.Click += (s, e) => ItemClick?.Invoke(this, new ItemClickEventArgs());
             return v;
         }
     }

@@ -8,12 +8,7 @@ namespace DevExpress.XtraTab
 {
     public delegate void TabPageChangedEventHandler(object sender, TabPageChangedEventArgs e);
 
-    public class TabPageChangedEventArgs : EventArgs
-    {
-        internal TabPageChangedEventArgs(XtraTabPage prevPage, XtraTabPage page) { PrevPage = prevPage; Page = page; }
-        internal XtraTabPage PrevPage { get; }
-        internal XtraTabPage Page { get; }
-    }
+    public class TabPageChangedEventArgs : EventArgs { }
 
     public class XtraTabPage : TabPage { }
 
@@ -68,9 +63,8 @@ namespace DevExpress.XtraTab
             base.OnSelectedIndexChanged(e);
             var now = SelectedTabPage;
             if (now == last) return;
-            var prev = last;
             last = now;
-            SelectedPageChanged?.Invoke(this, new TabPageChangedEventArgs(prev, now));
+            SelectedPageChanged?.Invoke(this, new TabPageChangedEventArgs());
         }
 
         public void BeginInit() { }

@@ -27,27 +27,21 @@ namespace DevExpress.XtraTreeList
 
     public class FocusedNodeChangedEventArgs : EventArgs
     {
-        internal FocusedNodeChangedEventArgs(TreeListNode oldNode, TreeListNode node) { OldNode = oldNode; Node = node; }
-        internal TreeListNode OldNode { get; }
+        internal FocusedNodeChangedEventArgs(TreeListNode node) { Node = node; }
         public TreeListNode Node { get; }
     }
 
     public class GetCustomNodeCellStyleEventArgs : EventArgs
     {
-        internal GetCustomNodeCellStyleEventArgs(TreeListNode node, TreeListColumn column, AppearanceObject appearance)
+        internal GetCustomNodeCellStyleEventArgs(TreeListNode node, AppearanceObject appearance)
         {
-            Node = node; Column = column; Appearance = appearance;
+            Node = node; Appearance = appearance;
         }
         public TreeListNode Node { get; }
-        internal TreeListColumn Column { get; }
         public AppearanceObject Appearance { get; }
     }
 
-    public class NodeChangedEventArgs : EventArgs
-    {
-        internal NodeChangedEventArgs(TreeListNode node) { Node = node; }
-        internal TreeListNode Node { get; }
-    }
+    public class NodeChangedEventArgs : EventArgs { }
 
     public class TreeListAppearanceCollection
     {
@@ -155,7 +149,7 @@ namespace DevExpress.XtraTreeList
             byId[node.Id] = node;
             owner.Add(node);
             MarkDirty();
-            NodeChanged?.Invoke(this, new NodeChangedEventArgs(node));
+            NodeChanged?.Invoke(this, new NodeChangedEventArgs());
             return node;
         }
 
@@ -242,7 +236,7 @@ namespace DevExpress.XtraTreeList
         internal void CellChanged(TreeListNode node)
         {
             if (node.View != null && !dirty) FillRow(node);
-            NodeChanged?.Invoke(this, new NodeChangedEventArgs(node));
+            NodeChanged?.Invoke(this, new NodeChangedEventArgs());
         }
 
         protected override void OnHandleCreated(EventArgs e)
@@ -326,7 +320,7 @@ namespace DevExpress.XtraTreeList
                 var look = new AppearanceObject();
                 look.BackColor = rowLook.HasBackColor ? rowLook.BackColor : Appearance.Row.HasBackColor ? Appearance.Row.BackColor : BackColor;
                 look.ForeColor = rowLook.HasForeColor ? rowLook.ForeColor : Appearance.Row.HasForeColor ? Appearance.Row.ForeColor : ForeColor;
-                NodeCellStyle?.Invoke(this, new GetCustomNodeCellStyleEventArgs(node, shown[i], look));
+                NodeCellStyle?.Invoke(this, new GetCustomNodeCellStyleEventArgs(node, look));
                 var sub = item.SubItems[i];
                 if (look.BackColor.A == 255) sub.BackColor = look.BackColor;
                 sub.ForeColor = look.ForeColor;
@@ -339,7 +333,7 @@ namespace DevExpress.XtraTreeList
             if (node == focused) return;
             var old = focused;
             focused = node;
-            FocusedNodeChanged?.Invoke(this, new FocusedNodeChangedEventArgs(old, node));
+            FocusedNodeChanged?.Invoke(this, new FocusedNodeChangedEventArgs(node));
             // The focused row is drawn without the custom cell colours, the others with them.
             if (old?.View != null) PaintRow(old);
             if (node?.View != null) PaintRow(node);
