@@ -45,12 +45,6 @@ namespace DevExpress.XtraTreeList
 
     public class TreeListAppearanceCollection
     {
-        internal event EventHandler Changed;
-        internal TreeListAppearanceCollection()
-        {
-            foreach (var a in new[] { Empty, EvenRow, OddRow, Row })
-                a.Changed += (s, e) => Changed?.Invoke(this, EventArgs.Empty);
-        }
         public AppearanceObject Empty { get; } = new AppearanceObject();
         public AppearanceObject EvenRow { get; } = new AppearanceObject();
         public AppearanceObject FocusedCell { get; } = new AppearanceObject();
@@ -81,10 +75,8 @@ namespace DevExpress.XtraTreeList
 
     public class TreeListOptionsView
     {
-        internal event EventHandler Changed;
-        bool even, odd;
-        public bool EnableAppearanceEvenRow { get => even; set { even = value; Changed?.Invoke(this, EventArgs.Empty); } }
-        public bool EnableAppearanceOddRow { get => odd; set { odd = value; Changed?.Invoke(this, EventArgs.Empty); } }
+        public bool EnableAppearanceEvenRow { get; set; }
+        public bool EnableAppearanceOddRow { get; set; }
     }
 
     /// <summary>A tree of rows with named columns, shown in a details ListView.</summary>
@@ -107,8 +99,6 @@ namespace DevExpress.XtraTreeList
             LabelEdit = false;
             Columns = new TreeListColumnCollection(this);
             Nodes = new TreeListNodes(this, null);
-            Appearance.Changed += (s, e) => Invalidate(true);
-            OptionsView.Changed += (s, e) => MarkDirty();
         }
 
         public event FocusedNodeChangedEventHandler FocusedNodeChanged;
