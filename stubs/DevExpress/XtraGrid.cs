@@ -96,7 +96,6 @@ namespace DevExpress.XtraGrid.Columns
     public class GridColumn : Component
     {
         string caption = "", fieldName = "";
-        bool visible;
         int visibleIndex = -1, width = 75;
         internal GridView View;
 
@@ -122,14 +121,14 @@ namespace DevExpress.XtraGrid.Columns
 
         public bool Visible
         {
-            get => visible;
-            set { visible = value; if (value && visibleIndex < 0) visibleIndex = int.MaxValue; if (!value) visibleIndex = -1; Changed(); }
+            get => visibleIndex >= 0;
+            set { if (value && visibleIndex < 0) visibleIndex = int.MaxValue; if (!value) visibleIndex = -1; Changed(); }
         }
 
         public int VisibleIndex
         {
             get => visibleIndex;
-            set { visibleIndex = value < 0 ? -1 : value; visible = visibleIndex >= 0; Changed(); }
+            set { visibleIndex = value < 0 ? -1 : value; Changed(); }
         }
     }
 
@@ -342,7 +341,7 @@ namespace DevExpress.XtraGrid.Views.Grid
         void BuildColumns(GridControl g)
         {
             shown.Clear();
-            shown.AddRange(Columns.Where(c => c.Visible && c.VisibleIndex >= 0).OrderBy(c => c.VisibleIndex));
+            shown.AddRange(Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex));
             g.Columns.Clear();
             g.ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft;
             Appearance.HeaderPanel.ApplyTo(g.ColumnHeadersDefaultCellStyle);

@@ -88,7 +88,6 @@ namespace DevExpress.XtraTreeList
         int nextId, updateCount;
         bool dirty, columnsDirty, rebuilding, flushPosted;
         TreeListNode focused;
-        object selectImageList;
 
         public TreeList()
         {
@@ -118,8 +117,8 @@ namespace DevExpress.XtraTreeList
 
         public object SelectImageList
         {
-            get => selectImageList;
-            set { selectImageList = value; SmallImageList = value as ImageList; }
+            get => SmallImageList;
+            set => SmallImageList = value as ImageList;
         }
 
         public TreeListNode FocusedNode => focused;
@@ -261,7 +260,7 @@ namespace DevExpress.XtraTreeList
         {
             columnsDirty = false;
             shown.Clear();
-            shown.AddRange(Columns.Where(c => c.Visible && c.VisibleIndex >= 0).OrderBy(c => c.VisibleIndex));
+            shown.AddRange(Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex));
             base.Columns.Clear();
             foreach (var c in shown)
                 base.Columns.Add(new ColumnHeader { Text = c.Caption, Width = Math.Max(c.Width, c.MinWidth), Name = c.Name });
@@ -374,7 +373,6 @@ namespace DevExpress.XtraTreeList.Columns
     public class TreeListColumn : Component
     {
         string caption = "";
-        bool visible;
         int visibleIndex = -1, width = 75, minWidth;
         internal TreeList Owner;
         internal int AbsoluteIndex;
@@ -390,14 +388,14 @@ namespace DevExpress.XtraTreeList.Columns
 
         public bool Visible
         {
-            get => visible;
-            set { visible = value; if (value && visibleIndex < 0) visibleIndex = int.MaxValue; if (!value) visibleIndex = -1; Owner?.ColumnsChanged(); }
+            get => visibleIndex >= 0;
+            set { if (value && visibleIndex < 0) visibleIndex = int.MaxValue; if (!value) visibleIndex = -1; Owner?.ColumnsChanged(); }
         }
 
         public int VisibleIndex
         {
             get => visibleIndex;
-            set { visibleIndex = value < 0 ? -1 : value; visible = visibleIndex >= 0; Owner?.ColumnsChanged(); }
+            set { visibleIndex = value < 0 ? -1 : value; Owner?.ColumnsChanged(); }
         }
     }
 
