@@ -301,7 +301,7 @@ namespace DevExpress.XtraGrid.Views.Grid
                 BuildColumns(g);
                 rows.Clear();
                 g.Rows.Clear();
-                var table = AsTable(g.DataSource);
+                var table = g.DataSource as DataTable;
                 if (table == null) return;
                 for (int r = 0; r < table.Rows.Count; r++)
                 {
@@ -325,17 +325,6 @@ namespace DevExpress.XtraGrid.Views.Grid
                 g.ClearSelection();
             }
             finally { filling = false; }
-        }
-
-        static DataTable AsTable(object source)
-        {
-            switch (source)
-            {
-                case DataTable t: return t;
-                case DataView v: return v.ToTable();
-                case DataSet s: return s.Tables.Count > 0 ? s.Tables[0] : null;
-                default: return null;
-            }
         }
 
         void BuildColumns(GridControl g)
