@@ -257,8 +257,7 @@ namespace DevExpress.XtraBars
             {
                 var s = bar.Strip;
                 if (s == null || !s.Visible) continue;
-                if (vertical) { s.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow; s.Location = new Point(pos, 0); s.Height = Height; pos += s.Width; }
-                else { s.Location = new Point(0, pos); s.Width = Width; pos += s.Height; }
+                s.Location = new Point(0, pos); s.Width = Width; pos += s.Height;
             }
             if (Dock == DockStyle.Fill || Dock == DockStyle.None) return;
             if (vertical) { if (Width != pos) Width = pos; }
