@@ -547,8 +547,7 @@ namespace DevExpress.XtraGauges.Win.Gauges.Linear
 
             foreach (var lamp in Indicators.OrderByDescending(i => i.ZOrder))
             {
-                float v = lamp.IndicatorScale is LinearScaleComponent ls ? ls.Value
-                        : lamp.IndicatorScale is ArcScaleComponent arc ? arc.Value : 0;
+                float v = lamp.IndicatorScale is LinearScaleComponent ls ? ls.Value : 0;
                 var state = lamp.States.OfType<ScaleIndicatorState>().FirstOrDefault(st => st.Holds(v));
                 var color = state != null ? Paint.StateColor(state.ShapeType) : Color.DimGray;
                 var rect = new RectangleF(lamp.Center.X - lamp.Size.Width / 2, lamp.Center.Y - lamp.Size.Height / 2, lamp.Size.Width, lamp.Size.Height);
