@@ -186,8 +186,7 @@ namespace DevExpress.XtraTreeList
         public void EndInit()
         {
             if (updateCount > 0) updateCount--;
-            columnsDirty = true;
-            MarkDirty();
+            ColumnsChanged();
         }
 
         internal static IEnumerable<TreeListNode> All(TreeListNodes nodes)
