@@ -20,11 +20,7 @@ namespace DevExpress.XtraBars
 
     public delegate void ItemClickEventHandler(object sender, ItemClickEventArgs e);
 
-    public class ItemClickEventArgs : EventArgs
-    {
-        internal ItemClickEventArgs(BarItem item) { ClickedItem = item; }
-        internal BarItem ClickedItem { get; }
-    }
+    public class ItemClickEventArgs : EventArgs { }
 
     /// <summary>Skin settings of a bar controller (kept, not drawn).</summary>
     public class BarAndDockingControllerLookAndFeel : UserLookAndFeel { }
@@ -144,7 +140,7 @@ namespace DevExpress.XtraBars
         internal override ToolStripItem CreateView(bool inMenu, BarItemPaintStyle style)
         {
             var v = base.CreateView(inMenu, style);
-            v.Click += (s, e) => ItemClick?.Invoke(this, new ItemClickEventArgs(this));
+            v.Click += (s, e) => ItemClick?.Invoke(this, new ItemClickEventArgs());
             return v;
         }
     }
@@ -261,8 +257,7 @@ namespace DevExpress.XtraBars
             {
                 var s = bar.Strip;
                 if (s == null || !s.Visible) continue;
-                if (vertical) { s.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow; s.Location = new Point(pos, 0); s.Height = Height; pos += s.Width; }
-                else { s.Location = new Point(0, pos); s.Width = Width; pos += s.Height; }
+                s.Location = new Point(0, pos); s.Width = Width; pos += s.Height;
             }
             if (Dock == DockStyle.Fill || Dock == DockStyle.None) return;
             if (vertical) { if (Width != pos) Width = pos; }
