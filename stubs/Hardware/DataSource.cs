@@ -264,28 +264,14 @@ public class DataSource
         foreach (string chip in MachineFiles.Dirs(Path.Combine(root, "sys/class/hwmon"), "hwmon*"))
         {
             string name = MachineFiles.Read(Path.Combine(chip, "name")) ?? Path.GetFileName(chip);
-            var items = Inputs(chip, "temp").Select(p => new SensorItem(chip, Label(p), p, false, fahrenheit))
-                .Concat(Inputs(chip, "fan").Select(p => new SensorItem(chip, Label(p), p, true, fahrenheit)))
+            var items = MachineFiles.Files(chip, "temp*_input").Select(p => new SensorItem(chip, Label(p), p, false, fahrenheit))
+                .Concat(MachineFiles.Files(chip, "fan*_input").Select(p => new SensorItem(chip, Label(p), p, true, fahrenheit)))
                 .ToArray();
             if (items.Length > 0) yield return new SensorGroup(name, items);
         }
         var zoneItems = zones.Select(z => new SensorItem(z, MachineFiles.Read(Path.Combine(z, "type")) ?? Path.GetFileName(z),
             Path.Combine(z, "temp"), false, fahrenheit)).ToArray();
         if (zoneItems.Length > 0) yield return new SensorGroup("thermal", zoneItems);
-    }
-
-    private static IEnumerable<string> Inputs(string chip, string kind)
-    {
-        try
-        {
-            var files = Directory.GetFiles(chip, kind + "*_input").ToList();
-            files.Sort(MachineFiles.CompareNatural);
-            return files;
-        }
-        catch (Exception)
-        {
-            return new string[0];
-        }
     }
 
     // temp1_input -> the text of temp1_label, else "temp1"
@@ -297,7 +283,7 @@ public class DataSource
 
     private Observation ReadZone(string zone)
     {
-        var trips = SafeFiles(zone, "trip_point_*_temp");
+        var trips = MachineFiles.Files(zone, "trip_point_*_temp");
         long temp = MachineFiles.ReadLong(Path.Combine(zone, "temp")) ?? 0;
         var o = new Observation
         {
@@ -328,20 +314,6 @@ public class DataSource
         return o;
     }
 
-    private static List<string> SafeFiles(string dir, string pattern)
-    {
-        try
-        {
-            var files = Directory.GetFiles(dir, pattern).ToList();
-            files.Sort(MachineFiles.CompareNatural);
-            return files;
-        }
-        catch (Exception)
-        {
-            return new List<string>();
-        }
-    }
-
     private SampleSet ReadSampleSet(string disk)
     {
         var set = new SampleSet();
@@ -369,17 +341,7 @@ public class DataSource
         }
         set.RotorList = rotors.ToArray();
 
-        string device = Path.Combine(root, "sys/block", disk, "device");
-        set.DiskTemperature = 0;
-        foreach (string hwmon in MachineFiles.Dirs(Path.Combine(device, "hwmon"), "hwmon*").Concat(MachineFiles.Dirs(device, "hwmon*")))
-        {
-            long? milli = MachineFiles.ReadLong(Path.Combine(hwmon, "temp1_input"));
-            if (milli.HasValue)
-            {
-                set.DiskTemperature = (int)(milli.Value / 1000);
-                break;
-            }
-        }
+        set.DiskTemperature = (int)((MachineFiles.DiskMillidegrees(root, disk) ?? 0) / 1000);
 
         var parts = MachineFiles.Partitions(root, disk);
         if (parts.Length == 0) parts = new[] { disk };

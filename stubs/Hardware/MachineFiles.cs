@@ -45,6 +45,33 @@ internal static class MachineFiles
         }
     }
 
+    // The files of a folder that fit the pattern, in natural order; none when it can't be listed.
+    internal static string[] Files(string path, string pattern)
+    {
+        try
+        {
+            var files = Directory.GetFiles(path, pattern);
+            Array.Sort(files, CompareNatural);
+            return files;
+        }
+        catch (Exception)
+        {
+            return new string[0];
+        }
+    }
+
+    // The drive temperature that the kernel gives for a disk of /sys/block (its hwmon's temp1_input), in millidegrees.
+    internal static long? DiskMillidegrees(string root, string disk)
+    {
+        string device = Path.Combine(root, "sys/block", disk, "device");
+        foreach (string hwmon in Dirs(Path.Combine(device, "hwmon"), "hwmon*").Concat(Dirs(device, "hwmon*")))
+        {
+            long? milli = ReadLong(Path.Combine(hwmon, "temp1_input"));
+            if (milli.HasValue) return milli;
+        }
+        return null;
+    }
+
     // hwmon1 < hwmon2 < hwmon10, temp2_input < temp10_input
     internal static int CompareNatural(string x, string y)
     {

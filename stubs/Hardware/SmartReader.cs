@@ -104,12 +104,8 @@ namespace HDDObserver.Implementation
 
         private double ReadTemperature(int device, List<DetailedSmartInfo> list)
         {
-            string dev = Path.Combine(root, "sys/block", disks[device], "device");
-            foreach (string hwmon in MachineFiles.Dirs(Path.Combine(dev, "hwmon"), "hwmon*").Concat(MachineFiles.Dirs(dev, "hwmon*")))
-            {
-                long? milli = MachineFiles.ReadLong(Path.Combine(hwmon, "temp1_input"));
-                if (milli.HasValue) return milli.Value / 1000.0;
-            }
+            long? milli = MachineFiles.DiskMillidegrees(root, disks[device]);
+            if (milli.HasValue) return milli.Value / 1000.0;
             var temp = list.FirstOrDefault(a => a.ID == 194) ?? list.FirstOrDefault(a => a.ID == 190);
             return temp != null ? temp.MaxValue & 0xFF : 0;
         }
