@@ -320,15 +320,21 @@ public class DataSource
         var rotors = new List<SampleSet.Rotor>();
         foreach (var group in groups)
         {
-            foreach (var fan in group.e().Where(i => i.h() == SensorFlags.Rpm))
+            var fans = group.e().Where(i => i.h() == SensorFlags.Rpm).ToList();
+            // the group's temperature and its limits, read once for all its fans (not at all without fans)
+            var temp = fans.Count > 0 ? group.e().FirstOrDefault(i => i.h() != SensorFlags.Rpm) : null;
+            long? crit = null, max = null;
+            if (temp != null)
+            {
+                string stem = temp.File.Substring(0, temp.File.Length - "_input".Length);
+                crit = MachineFiles.ReadLong(stem + "_crit");
+                max = MachineFiles.ReadLong(stem + "_max");
+            }
+            foreach (var fan in fans)
             {
                 var rotor = new SampleSet.Rotor { Rpm = fan.g() };
-                var temp = group.e().FirstOrDefault(i => i.h() != SensorFlags.Rpm);
                 if (temp != null)
                 {
-                    string stem = temp.File.Substring(0, temp.File.Length - "_input".Length);
-                    long? crit = MachineFiles.ReadLong(stem + "_crit");
-                    long? max = MachineFiles.ReadLong(stem + "_max");
                     rotor.Temperature = new SampleSet.RotorSensor
                     {
                         Current = temp.g(),
@@ -345,13 +351,14 @@ public class DataSource
 
         var parts = MachineFiles.Partitions(root, disk);
         if (parts.Length == 0) parts = new[] { disk };
+        var mounts = MachineFiles.Mounts(root);
         var all = new List<SampleSet.Partition>();
         var volumes = new List<SampleSet.Volume>();
         foreach (string part in parts)
         {
             string sysPath = part == disk ? Path.Combine(root, "sys/block", disk) : Path.Combine(root, "sys/block", disk, part);
             long bytes = (MachineFiles.ReadLong(Path.Combine(sysPath, "size")) ?? 0) * 512;
-            var mount = MachineFiles.MountsOf(root, part).FirstOrDefault();
+            var mount = MachineFiles.MountsOf(mounts, part).FirstOrDefault();
             var partition = new SampleSet.Partition
             {
                 Size = MachineFiles.Gigabytes(bytes),

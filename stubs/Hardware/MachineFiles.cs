@@ -148,10 +148,10 @@ internal static class MachineFiles
         return sb.ToString();
     }
 
-    // The mounts of one block device (by its /dev name).
-    internal static List<Mount> MountsOf(string root, string blockName)
+    // The mounts (of Mounts) of one block device (by its /dev name).
+    internal static List<Mount> MountsOf(List<Mount> mounts, string blockName)
     {
-        return Mounts(root).Where(m => m.Device == "/dev/" + blockName).ToList();
+        return mounts.Where(m => m.Device == "/dev/" + blockName).ToList();
     }
 
     [StructLayout(LayoutKind.Sequential)]

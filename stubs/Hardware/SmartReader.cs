@@ -131,8 +131,9 @@ namespace HDDObserver.Implementation
             TransferMode = Driver(dev) ?? vendor ?? "";
 
             var letters = new List<string>();
+            var mounts = MachineFiles.Mounts(root);
             foreach (string part in new[] { name }.Concat(MachineFiles.Partitions(root, name)))
-                letters.AddRange(MachineFiles.MountsOf(root, part).Select(m => m.Path));
+                letters.AddRange(MachineFiles.MountsOf(mounts, part).Select(m => m.Path));
             DriveLettersStr = string.Join(", ", letters.Distinct());
 
             AtaAtapiVersion = "";
