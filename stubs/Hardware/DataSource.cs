@@ -32,13 +32,11 @@ public class SensorItem
     private readonly bool fan;
     private readonly Func<bool> fahrenheit;
     internal readonly string File;
-    internal readonly string Chip;
     private float min, max, current;
     private bool read;
 
-    internal SensorItem(string chip, string name, string file, bool fan, Func<bool> fahrenheit)
+    internal SensorItem(string name, string file, bool fan, Func<bool> fahrenheit)
     {
-        Chip = chip;
         this.name = name;
         File = file;
         this.fan = fan;
@@ -264,12 +262,12 @@ public class DataSource
         foreach (string chip in MachineFiles.Dirs(Path.Combine(root, "sys/class/hwmon"), "hwmon*"))
         {
             string name = MachineFiles.Read(Path.Combine(chip, "name")) ?? Path.GetFileName(chip);
-            var items = MachineFiles.Files(chip, "temp*_input").Select(p => new SensorItem(chip, Label(p), p, false, fahrenheit))
-                .Concat(MachineFiles.Files(chip, "fan*_input").Select(p => new SensorItem(chip, Label(p), p, true, fahrenheit)))
+            var items = MachineFiles.Files(chip, "temp*_input").Select(p => new SensorItem(Label(p), p, false, fahrenheit))
+                .Concat(MachineFiles.Files(chip, "fan*_input").Select(p => new SensorItem(Label(p), p, true, fahrenheit)))
                 .ToArray();
             if (items.Length > 0) yield return new SensorGroup(name, items);
         }
-        var zoneItems = zones.Select(z => new SensorItem(z, MachineFiles.Read(Path.Combine(z, "type")) ?? Path.GetFileName(z),
+        var zoneItems = zones.Select(z => new SensorItem(MachineFiles.Read(Path.Combine(z, "type")) ?? Path.GetFileName(z),
             Path.Combine(z, "temp"), false, fahrenheit)).ToArray();
         if (zoneItems.Length > 0) yield return new SensorGroup("thermal", zoneItems);
     }

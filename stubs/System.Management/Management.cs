@@ -8,21 +8,9 @@ using System.Management.Providers;
 
 namespace System.Management
 {
-    internal enum ManagementStatus
-    {
-        Failed = unchecked((int)0x80041001),
-        NotFound = unchecked((int)0x80041002),
-        InvalidParameter = unchecked((int)0x80041008),
-        InvalidNamespace = unchecked((int)0x8004100E),
-        InvalidClass = unchecked((int)0x80041010),
-        InvalidQuery = unchecked((int)0x80041017),
-        InvalidMethod = unchecked((int)0x80041055),
-    }
-
     internal class ManagementException : SystemException
     {
-        internal ManagementException(ManagementStatus code, string message) : base(message) { ErrorCode = code; }
-        internal ManagementStatus ErrorCode { get; }
+        internal ManagementException(string message) : base(message) { }
     }
 
     public class ManagementScope
@@ -76,14 +64,13 @@ namespace System.Management
     {
         internal readonly string className;
         internal readonly Dictionary<string, object> properties;
-        internal readonly List<string> names = new List<string>();
 
         internal ManagementBaseObject(string className, IDictionary<string, object> values)
         {
             this.className = className;
             properties = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
             if (values != null)
-                foreach (var kv in values) { properties[kv.Key] = kv.Value; names.Add(kv.Key); }
+                foreach (var kv in values) properties[kv.Key] = kv.Value;
         }
 
         // WMI property names are not case-sensitive; a name the class lacks fails as WMI does.
@@ -93,13 +80,13 @@ namespace System.Management
             {
                 object value;
                 if (propertyName == null || !properties.TryGetValue(propertyName, out value))
-                    throw new ManagementException(ManagementStatus.NotFound, "Not found");
+                    throw new ManagementException("Not found");
                 return value;
             }
             set
             {
                 if (propertyName == null || !properties.ContainsKey(propertyName))
-                    throw new ManagementException(ManagementStatus.NotFound, "Not found");
+                    throw new ManagementException("Not found");
                 properties[propertyName] = value;
             }
         }
@@ -117,7 +104,7 @@ namespace System.Management
         {
             WmiClassProvider provider = Provider;
             string[] parameters = provider.MethodParameters(methodName);
-            if (parameters == null) throw new ManagementException(ManagementStatus.InvalidMethod, "Invalid method");
+            if (parameters == null) throw new ManagementException("Invalid method");
             var inParams = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
             int n = 0;
             foreach (string p in parameters)
@@ -133,7 +120,7 @@ namespace System.Management
         {
             WmiClassProvider provider = Provider;
             string[] parameters = provider.MethodParameters(methodName);
-            if (parameters == null) throw new ManagementException(ManagementStatus.InvalidMethod, "Invalid method");
+            if (parameters == null) throw new ManagementException("Invalid method");
             var inParams = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
             foreach (string p in parameters)
                 if (!p.StartsWith("out:")) inParams[p] = inParameters != null && inParameters.properties.TryGetValue(p, out object v) ? v : null;
@@ -146,7 +133,7 @@ namespace System.Management
         public ManagementBaseObject GetMethodParameters(string methodName)
         {
             string[] parameters = Provider.MethodParameters(methodName);
-            if (parameters == null) throw new ManagementException(ManagementStatus.InvalidMethod, "Invalid method");
+            if (parameters == null) throw new ManagementException("Invalid method");
             var values = new Dictionary<string, object>();
             foreach (string p in parameters) if (!p.StartsWith("out:")) values[p] = null;
             return new ManagementBaseObject("__PARAMETERS", values);
@@ -171,7 +158,7 @@ namespace System.Management
             get
             {
                 var provider = WmiClassProvider.Find(scope.NamespaceName, path.ClassName);
-                if (provider == null) throw new ManagementException(ManagementStatus.NotFound, "Not found");
+                if (provider == null) throw new ManagementException("Not found");
                 return provider;
             }
         }

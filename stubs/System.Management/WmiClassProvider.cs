@@ -26,7 +26,7 @@ namespace System.Management.Providers
         internal static WmiClassProvider Find(string ns, string className)
         {
             if (ns == null || !(ns.Equals("root\\cimv2", StringComparison.OrdinalIgnoreCase) || ns.Equals("root\\WMI", StringComparison.OrdinalIgnoreCase)))
-                throw new ManagementException(ManagementStatus.InvalidNamespace, "Invalid namespace");
+                throw new ManagementException("Invalid namespace");
             return Find(className);
         }
 
@@ -66,7 +66,7 @@ namespace System.Management.Providers
         internal virtual string[] MethodParameters(string method) => null;
 
         internal virtual object Invoke(ManagementBaseObject target, string method, Dictionary<string, object> inParams, Dictionary<string, object> outParams) =>
-            throw new ManagementException(ManagementStatus.InvalidMethod, "Invalid method");
+            throw new ManagementException("Invalid method");
 
         // --- reading the machine ---
 

@@ -27,7 +27,7 @@ namespace System.Management
             }
         }
 
-        private static ManagementException Invalid() => new ManagementException(ManagementStatus.InvalidQuery, "Invalid query");
+        private static ManagementException Invalid() => new ManagementException("Invalid query");
 
         private string Peek => pos < tokens.Count ? tokens[pos] : null;
         private bool Is(string word) => Peek != null && string.Equals(Peek, word, StringComparison.OrdinalIgnoreCase);
@@ -57,7 +57,7 @@ namespace System.Management
             if (!IsName(className)) throw Invalid();
             if (q.Peek != null) throw Invalid();
             WmiClassProvider provider = WmiClassProvider.Find(ns, className);
-            if (provider == null) throw new ManagementException(ManagementStatus.InvalidClass, "Invalid class");
+            if (provider == null) throw new ManagementException("Invalid class");
             if (selected != null)
                 foreach (string name in selected)
                     if (!provider.HasProperty(name)) throw Invalid();

@@ -21,7 +21,7 @@ namespace System.ServiceProcess
     }
 
 
-    public class ServiceController : Component
+    public class ServiceController
     {
         private const string ServicesKey = @"SYSTEM\CurrentControlSet\Services";
 
