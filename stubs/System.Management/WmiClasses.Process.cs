@@ -14,9 +14,7 @@ namespace System.Management.Providers
 
         internal override string[] Properties => new[]
         {
-            "Name", "Caption", "Description", "ProcessId", "ParentProcessId", "Handle", "ExecutablePath", "CommandLine",
-            "WorkingSetSize", "PeakWorkingSetSize", "VirtualSize", "Priority", "CreationDate", "SessionId", "ThreadCount",
-            "HandleCount", "UserModeTime", "KernelModeTime", "CSName",
+            "Name", "Description", "ProcessId", "ExecutablePath", "CommandLine", "WorkingSetSize", "Priority", "CreationDate",
         };
 
         private const int ClockTicks = 100; // USER_HZ of /proc/<pid>/stat times
@@ -55,32 +53,18 @@ namespace System.Management.Providers
             string cmd = ReadText("/proc/" + pid + "/cmdline");
             cmd = string.IsNullOrEmpty(cmd) ? null : string.Join(" ", cmd.TrimEnd('\0').Split('\0').Select(a => a.Contains(" ") ? "\"" + a + "\"" : a));
 
-            object handles = null;
-            try { handles = (uint)Directory.GetFileSystemEntries("/proc/" + pid + "/fd").Length; } catch { }
-
-            ulong? rss = Kilobytes(status, "VmRSS"), peak = Kilobytes(status, "VmHWM");
+            ulong? rss = Kilobytes(status, "VmRSS");
             int policy = f.Length > 41 - 3 ? (int)field(41) : 0;
             return new Dictionary<string, object>
             {
                 ["Name"] = name,
-                ["Caption"] = name,
                 ["Description"] = name,
                 ["ProcessId"] = (uint)pid,
-                ["ParentProcessId"] = (uint)field(4),
-                ["Handle"] = pid.ToString(CultureInfo.InvariantCulture),
                 ["ExecutablePath"] = exe,
                 ["CommandLine"] = cmd,
                 ["WorkingSetSize"] = (rss ?? 0) * 1024,
-                ["PeakWorkingSetSize"] = peak.HasValue ? (object)(uint)peak.Value : null,
-                ["VirtualSize"] = (ulong)field(23),
                 ["Priority"] = BasePriority((int)field(19), policy),
                 ["CreationDate"] = ManagementDateTimeConverter.ToDmtfDateTime(boot.AddSeconds(field(22) / (double)ClockTicks)),
-                ["SessionId"] = (uint)field(6),
-                ["ThreadCount"] = (uint)field(20),
-                ["HandleCount"] = handles,
-                ["UserModeTime"] = (ulong)field(14) * (10000000UL / ClockTicks),
-                ["KernelModeTime"] = (ulong)field(15) * (10000000UL / ClockTicks),
-                ["CSName"] = HostName,
             };
         }
 

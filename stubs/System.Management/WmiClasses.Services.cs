@@ -11,38 +11,38 @@ namespace System.Management.Providers
     {
         internal override string Name => "Win32_StartupCommand";
 
-        internal override string[] Properties => new[] { "Caption", "Name", "Description", "Command", "Location", "User", "UserSID", "SettingID" };
+        internal override string[] Properties => new[] { "Caption", "Command", "Location", "UserSID" };
 
         private const string RunKey = @"SOFTWARE\Microsoft\Windows\CurrentVersion\Run";
 
         protected override IEnumerable<Dictionary<string, object>> Read()
         {
-            string user = Environment.UserName, uid = UserId(user);
+            string uid = UserId(Environment.UserName);
             var list = new List<Dictionary<string, object>>();
-            AddRunKey(list, Registry.LocalMachine, "HKLM\\", RunKey, null, null);
-            AddRunKey(list, Registry.LocalMachine, "HKLM\\", RunKey + "Once", null, null);
-            AddRunKey(list, Registry.CurrentUser, "HKCU\\", RunKey, user, uid);
-            AddRunKey(list, Registry.CurrentUser, "HKCU\\", RunKey + "Once", user, uid);
+            AddRunKey(list, Registry.LocalMachine, "HKLM\\", RunKey, null);
+            AddRunKey(list, Registry.LocalMachine, "HKLM\\", RunKey + "Once", null);
+            AddRunKey(list, Registry.CurrentUser, "HKCU\\", RunKey, uid);
+            AddRunKey(list, Registry.CurrentUser, "HKCU\\", RunKey + "Once", uid);
             string home = Environment.GetEnvironmentVariable("HOME");
             string config = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME") ?? (home == null ? null : Path.Combine(home, ".config"));
             foreach (string dir in new[] { Environment.GetFolderPath(Environment.SpecialFolder.Startup), config == null ? null : Path.Combine(config, "autostart") }.Distinct())
-                AddFolder(list, dir, "Startup", user, uid);
+                AddFolder(list, dir, "Startup", uid);
             foreach (string dir in new[] { Environment.GetFolderPath(Environment.SpecialFolder.CommonStartup), "/etc/xdg/autostart" }.Distinct())
-                AddFolder(list, dir, "Common Startup", null, null);
+                AddFolder(list, dir, "Common Startup", null);
             return list;
         }
 
-        private static void AddRunKey(List<Dictionary<string, object>> list, RegistryKey root, string prefix, string path, string user, string uid)
+        private static void AddRunKey(List<Dictionary<string, object>> list, RegistryKey root, string prefix, string path, string uid)
         {
             using (RegistryKey key = root.OpenSubKey(path))
             {
                 if (key == null) return;
                 foreach (string name in key.GetValueNames())
-                    list.Add(Entry(name, Convert.ToString(key.GetValue(name), CultureInfo.InvariantCulture), prefix + path, user, uid));
+                    list.Add(Entry(name, Convert.ToString(key.GetValue(name), CultureInfo.InvariantCulture), prefix + path, uid));
             }
         }
 
-        private static void AddFolder(List<Dictionary<string, object>> list, string dir, string location, string user, string uid)
+        private static void AddFolder(List<Dictionary<string, object>> list, string dir, string location, string uid)
         {
             if (string.IsNullOrEmpty(dir) || !Directory.Exists(dir)) return;
             foreach (string file in Directory.GetFiles(dir).OrderBy(f => f, StringComparer.Ordinal))
@@ -56,16 +56,12 @@ namespace System.Management.Providers
                     if (fields.TryGetValue("Exec", out string exec)) command = exec;
                     if (fields.TryGetValue("Name", out string name) && name.Length > 0) caption = name;
                 }
-                list.Add(Entry(caption, command, location, user, uid));
+                list.Add(Entry(caption, command, location, uid));
             }
         }
 
-        private static Dictionary<string, object> Entry(string caption, string command, string location, string user, string uid) =>
-            new Dictionary<string, object>
-            {
-                ["Caption"] = caption, ["Name"] = caption, ["Description"] = caption, ["SettingID"] = caption,
-                ["Command"] = command, ["Location"] = location, ["User"] = user, ["UserSID"] = uid,
-            };
+        private static Dictionary<string, object> Entry(string caption, string command, string location, string uid) =>
+            new Dictionary<string, object> { ["Caption"] = caption, ["Command"] = command, ["Location"] = location, ["UserSID"] = uid };
 
         // the Unix user id stands for the user's SID
         private static string UserId(string user)

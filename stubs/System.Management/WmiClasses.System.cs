@@ -1,4 +1,4 @@
-// Stands in for WMI's Win32_OperatingSystem (/etc/os-release, /proc/sys/kernel, /proc/meminfo), Win32_Processor
+// Stands in for WMI's Win32_OperatingSystem (/etc/os-release, /proc/sys/kernel), Win32_Processor
 // (/proc/cpuinfo, /sys/devices/system/cpu), Win32_PhysicalMemory, Win32_PhysicalMemoryArray
 // (/proc/meminfo) and Win32_SystemEnclosure (/sys/class/dmi/id where the kernel offers it).
 using System.Collections.Generic;
@@ -74,11 +74,7 @@ namespace System.Management.Providers
 
         internal override string[] Properties => new[]
         {
-            "Caption", "Name", "Version", "BuildNumber", "BuildType", "CodeSet", "CSDVersion", "CreationClassName",
-            "CurrentTimeZone", "CSName", "OSArchitecture", "LastBootUpTime", "LocalDateTime", "InstallDate",
-            "TotalVisibleMemorySize", "FreePhysicalMemory", "TotalVirtualMemorySize", "FreeVirtualMemory",
-            "NumberOfProcesses", "NumberOfUsers", "SystemDirectory", "WindowsDirectory", "SerialNumber", "Manufacturer",
-            "OSLanguage", "Locale", "CountryCode", "RegisteredUser", "Organization",
+            "Caption", "BuildNumber", "BuildType", "CodeSet", "CSDVersion", "CreationClassName", "CurrentTimeZone",
         };
 
         protected override IEnumerable<Dictionary<string, object>> Read()
@@ -86,35 +82,15 @@ namespace System.Management.Providers
             var release = ReadFields(ReadText("/etc/os-release"), '=');
             Func<string, string> rel = k => release.Get(k)?.Trim('"');
             string caption = rel("PRETTY_NAME") ?? rel("NAME");
-            string kernel = ReadLine("/proc/sys/kernel/osrelease");
             string kernelVersion = ReadLine("/proc/sys/kernel/version"); // "#1 SMP ..." — '#N' is the kernel's build count
             string build = kernelVersion != null && kernelVersion.StartsWith("#") ? new string(kernelVersion.Skip(1).TakeWhile(char.IsDigit).ToArray()) : null;
-            var mem = Machine.MemInfo();
-            ulong? total = Kilobytes(mem, "MemTotal"), avail = Kilobytes(mem, "MemAvailable") ?? Kilobytes(mem, "MemFree");
-            ulong? swapTotal = Kilobytes(mem, "SwapTotal"), swapFree = Kilobytes(mem, "SwapFree");
-            DateTime now = DateTime.Now;
-            int processes = Directory.GetDirectories("/proc").Count(d => Path.GetFileName(d).All(char.IsDigit));
             yield return new Dictionary<string, object>
             {
                 ["Caption"] = caption,
-                ["Name"] = caption,
-                ["Version"] = kernel,
                 ["BuildNumber"] = string.IsNullOrEmpty(build) ? null : build,
                 ["CodeSet"] = Encoding.Default.CodePage.ToString(CultureInfo.InvariantCulture),
                 ["CreationClassName"] = Name,
-                ["CurrentTimeZone"] = (short)TimeZoneInfo.Local.GetUtcOffset(now).TotalMinutes,
-                ["CSName"] = HostName,
-                ["OSArchitecture"] = Environment.Is64BitOperatingSystem ? "64-bit" : "32-bit",
-                ["LastBootUpTime"] = ManagementDateTimeConverter.ToDmtfDateTime(BootTime()),
-                ["LocalDateTime"] = ManagementDateTimeConverter.ToDmtfDateTime(now),
-                ["TotalVisibleMemorySize"] = total,
-                ["FreePhysicalMemory"] = avail,
-                ["TotalVirtualMemorySize"] = total + swapTotal,
-                ["FreeVirtualMemory"] = avail + swapFree,
-                ["NumberOfProcesses"] = (uint)processes,
-                ["SystemDirectory"] = Environment.SystemDirectory == "" ? null : Environment.SystemDirectory,
-                ["Locale"] = CultureInfo.CurrentCulture.LCID.ToString("X4", CultureInfo.InvariantCulture),
-                ["OSLanguage"] = (uint)CultureInfo.CurrentUICulture.LCID,
+                ["CurrentTimeZone"] = (short)TimeZoneInfo.Local.GetUtcOffset(DateTime.Now).TotalMinutes,
             };
         }
     }
@@ -125,9 +101,7 @@ namespace System.Management.Providers
 
         internal override string[] Properties => new[]
         {
-            "DeviceID", "Name", "Caption", "Description", "Manufacturer", "L2CacheSize", "L3CacheSize", "NumberOfCores",
-            "NumberOfLogicalProcessors", "CurrentClockSpeed", "MaxClockSpeed", "AddressWidth", "DataWidth", "ProcessorId",
-            "SocketDesignation", "Family", "Stepping", "Revision", "Architecture", "LoadPercentage", "Status",
+            "L2CacheSize", "ProcessorId",
         };
 
         protected override IEnumerable<Dictionary<string, object>> Read()
@@ -135,27 +109,10 @@ namespace System.Management.Providers
             // one instance per physical package
             foreach (var package in Machine.CpuInfo().GroupBy(b => b.Get("physical id") ?? "0").OrderBy(g => g.Key))
             {
-                var b = package.First();
-                string family = b.Get("cpu family"), model = b.Get("model"), stepping = b.Get("stepping");
-                string max = ReadLine("/sys/devices/system/cpu/cpu" + b.Get("processor") + "/cpufreq/cpuinfo_max_freq");
                 yield return new Dictionary<string, object>
                 {
-                    ["DeviceID"] = "CPU" + package.Key,
-                    ["Name"] = b.Get("model name") ?? b.Get("Processor") ?? b.Get("cpu model"),
-                    ["Caption"] = family == null ? null : "Family " + family + " Model " + model + " Stepping " + stepping,
-                    ["Description"] = family == null ? null : "Family " + family + " Model " + model + " Stepping " + stepping,
-                    ["Manufacturer"] = b.Get("vendor_id") ?? b.Get("CPU implementer"),
                     ["L2CacheSize"] = Machine.CacheKB(2),
-                    ["L3CacheSize"] = Machine.CacheKB(3),
-                    ["NumberOfCores"] = Machine.UInt(b.Get("cpu cores")) ?? (uint)package.Select(x => x.Get("core id")).Distinct().Count(),
-                    ["NumberOfLogicalProcessors"] = (uint)package.Count(),
-                    ["CurrentClockSpeed"] = Machine.UInt(b.Get("cpu MHz")),
-                    ["MaxClockSpeed"] = max != null ? Machine.UInt(max) / 1000 : Machine.UInt(b.Get("cpu MHz")),
-                    ["AddressWidth"] = (ushort)(IntPtr.Size * 8),
-                    ["DataWidth"] = (ushort)(Environment.Is64BitOperatingSystem ? 64 : 32),
-                    ["Family"] = family == null ? null : (object)(ushort)Machine.UInt(family).Value,
-                    ["Stepping"] = stepping,
-                    ["ProcessorId"] = Machine.ProcessorId(b),
+                    ["ProcessorId"] = Machine.ProcessorId(package.First()),
                 };
             }
         }
@@ -166,7 +123,7 @@ namespace System.Management.Providers
     {
         internal override string Name => "Win32_PhysicalMemory";
 
-        internal override string[] Properties => new[] { "Capacity", "BankLabel", "DeviceLocator", "Manufacturer", "PartNumber", "SerialNumber", "Speed" };
+        internal override string[] Properties => new[] { "Capacity" };
 
         protected override IEnumerable<Dictionary<string, object>> Read()
         {
@@ -205,7 +162,6 @@ namespace System.Management.Providers
         internal override string[] Properties => new[]
         {
             "Manufacturer", "Model", "Version", "SerialNumber", "SMBIOSBIOSVersion", "Name", "ReleaseDate", "BIOSVersion",
-            "ChassisTypes", "SMBIOSAssetTag",
         };
 
         protected override IEnumerable<Dictionary<string, object>> Read()
@@ -214,19 +170,16 @@ namespace System.Management.Providers
             string releaseDate = null;
             if (date != null && DateTime.TryParseExact(date, "MM/dd/yyyy", CultureInfo.InvariantCulture, DateTimeStyles.None, out DateTime d))
                 releaseDate = d.ToString("yyyyMMdd", CultureInfo.InvariantCulture) + "000000.000000+000";
-            string chassis = Machine.Dmi("chassis_type");
             yield return new Dictionary<string, object>
             {
                 ["Manufacturer"] = Machine.Dmi("chassis_vendor") ?? Machine.Dmi("sys_vendor"),
                 ["Model"] = Machine.Dmi("product_name"),
                 ["Version"] = Machine.Dmi("chassis_version"),
                 ["SerialNumber"] = Machine.Dmi("chassis_serial"),
-                ["SMBIOSAssetTag"] = Machine.Dmi("chassis_asset_tag"),
                 ["Name"] = Machine.Dmi("board_name"),
                 ["SMBIOSBIOSVersion"] = Machine.Dmi("bios_version"),
                 ["BIOSVersion"] = Machine.Dmi("bios_version"),
                 ["ReleaseDate"] = releaseDate,
-                ["ChassisTypes"] = chassis != null && ushort.TryParse(chassis, out ushort t) ? new[] { t } : null,
             };
         }
     }
