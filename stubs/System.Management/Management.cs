@@ -104,7 +104,6 @@ namespace System.Management
         {
             WmiClassProvider provider = Provider;
             string[] parameters = provider.MethodParameters(methodName);
-            if (parameters == null) throw new ManagementException("Invalid method");
             var inParams = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
             int n = 0;
             foreach (string p in parameters)
@@ -120,7 +119,6 @@ namespace System.Management
         {
             WmiClassProvider provider = Provider;
             string[] parameters = provider.MethodParameters(methodName);
-            if (parameters == null) throw new ManagementException("Invalid method");
             var inParams = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
             foreach (string p in parameters)
                 if (!p.StartsWith("out:")) inParams[p] = inParameters != null && inParameters.properties.TryGetValue(p, out object v) ? v : null;
@@ -133,7 +131,6 @@ namespace System.Management
         public ManagementBaseObject GetMethodParameters(string methodName)
         {
             string[] parameters = Provider.MethodParameters(methodName);
-            if (parameters == null) throw new ManagementException("Invalid method");
             var values = new Dictionary<string, object>();
             foreach (string p in parameters) if (!p.StartsWith("out:")) values[p] = null;
             return new ManagementBaseObject("__PARAMETERS", values);

@@ -62,8 +62,9 @@ namespace System.Management.Providers
             return result;
         }
 
-        // Parameter names of a method, in order; "out:Name" marks an out-parameter. null: no such method.
-        internal virtual string[] MethodParameters(string method) => null;
+        // Parameter names of a method, in order; "out:Name" marks an out-parameter. No such method: throws.
+        internal virtual string[] MethodParameters(string method) =>
+            throw new ManagementException("Invalid method");
 
         internal virtual object Invoke(ManagementBaseObject target, string method, Dictionary<string, object> inParams, Dictionary<string, object> outParams) =>
             throw new ManagementException("Invalid method");

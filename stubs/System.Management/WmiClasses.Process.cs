@@ -84,7 +84,7 @@ namespace System.Management.Providers
             switch ((method ?? "").ToLowerInvariant())
             {
                 case "getowner": return new[] { "out:User", "out:Domain" };
-                default: return null;
+                default: return base.MethodParameters(method);
             }
         }
 
