@@ -70,14 +70,13 @@ namespace System.ServiceProcess
 
         public ServiceControllerStatus Status
         {
-            get
-            {
-                using (RegistryKey key = Open(false))
-                {
-                    int status = ToInt(key.GetValue("Status")) ?? 1;
-                    return status >= 1 && status <= 7 ? (ServiceControllerStatus)status : ServiceControllerStatus.Stopped;
-                }
-            }
+            get { using (RegistryKey key = Open(false)) return StatusOf(key); }
+        }
+
+        private static ServiceControllerStatus StatusOf(RegistryKey key)
+        {
+            int status = ToInt(key.GetValue("Status")) ?? 1;
+            return status >= 1 && status <= 7 ? (ServiceControllerStatus)status : ServiceControllerStatus.Stopped;
         }
 
 
@@ -85,7 +84,7 @@ namespace System.ServiceProcess
         {
             using (RegistryKey key = Open(true))
             {
-                if (Status == ServiceControllerStatus.Stopped)
+                if (StatusOf(key) == ServiceControllerStatus.Stopped)
                     throw new InvalidOperationException("Cannot stop " + ServiceName + " service on computer '.'.", new Win32Exception(1062));
                 key.SetValue("Status", (int)ServiceControllerStatus.Stopped, RegistryValueKind.DWord);
             }
