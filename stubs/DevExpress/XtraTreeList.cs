@@ -27,36 +27,24 @@ namespace DevExpress.XtraTreeList
 
     public class FocusedNodeChangedEventArgs : EventArgs
     {
-        internal FocusedNodeChangedEventArgs(TreeListNode oldNode, TreeListNode node) { OldNode = oldNode; Node = node; }
-        internal TreeListNode OldNode { get; }
+        internal FocusedNodeChangedEventArgs(TreeListNode node) { Node = node; }
         public TreeListNode Node { get; }
     }
 
     public class GetCustomNodeCellStyleEventArgs : EventArgs
     {
-        internal GetCustomNodeCellStyleEventArgs(TreeListNode node, TreeListColumn column, AppearanceObject appearance)
+        internal GetCustomNodeCellStyleEventArgs(TreeListNode node, AppearanceObject appearance)
         {
-            Node = node; Column = column; Appearance = appearance;
+            Node = node; Appearance = appearance;
         }
         public TreeListNode Node { get; }
-        internal TreeListColumn Column { get; }
         public AppearanceObject Appearance { get; }
     }
 
-    public class NodeChangedEventArgs : EventArgs
-    {
-        internal NodeChangedEventArgs(TreeListNode node) { Node = node; }
-        internal TreeListNode Node { get; }
-    }
+    public class NodeChangedEventArgs : EventArgs { }
 
     public class TreeListAppearanceCollection
     {
-        internal event EventHandler Changed;
-        internal TreeListAppearanceCollection()
-        {
-            foreach (var a in new[] { Empty, EvenRow, OddRow, Row })
-                a.Changed += (s, e) => Changed?.Invoke(this, EventArgs.Empty);
-        }
         public AppearanceObject Empty { get; } = new AppearanceObject();
         public AppearanceObject EvenRow { get; } = new AppearanceObject();
         public AppearanceObject FocusedCell { get; } = new AppearanceObject();
@@ -87,10 +75,8 @@ namespace DevExpress.XtraTreeList
 
     public class TreeListOptionsView
     {
-        internal event EventHandler Changed;
-        bool even, odd;
-        public bool EnableAppearanceEvenRow { get => even; set { even = value; Changed?.Invoke(this, EventArgs.Empty); } }
-        public bool EnableAppearanceOddRow { get => odd; set { odd = value; Changed?.Invoke(this, EventArgs.Empty); } }
+        public bool EnableAppearanceEvenRow { get; set; }
+        public bool EnableAppearanceOddRow { get; set; }
     }
 
     /// <summary>A tree of rows with named columns, shown in a details ListView.</summary>
@@ -102,7 +88,6 @@ namespace DevExpress.XtraTreeList
         int nextId, updateCount;
         bool dirty, columnsDirty, rebuilding, flushPosted;
         TreeListNode focused;
-        object selectImageList;
 
         public TreeList()
         {
@@ -113,8 +98,6 @@ namespace DevExpress.XtraTreeList
             LabelEdit = false;
             Columns = new TreeListColumnCollection(this);
             Nodes = new TreeListNodes(this, null);
-            Appearance.Changed += (s, e) => Invalidate(true);
-            OptionsView.Changed += (s, e) => MarkDirty();
         }
 
         public event FocusedNodeChangedEventHandler FocusedNodeChanged;
@@ -134,8 +117,8 @@ namespace DevExpress.XtraTreeList
 
         public object SelectImageList
         {
-            get => selectImageList;
-            set { selectImageList = value; SmallImageList = value as ImageList; }
+            get => SmallImageList;
+            set => SmallImageList = value as ImageList;
         }
 
         public TreeListNode FocusedNode => focused;
@@ -155,7 +138,7 @@ namespace DevExpress.XtraTreeList
             byId[node.Id] = node;
             owner.Add(node);
             MarkDirty();
-            NodeChanged?.Invoke(this, new NodeChangedEventArgs(node));
+            NodeChanged?.Invoke(this, new NodeChangedEventArgs());
             return node;
         }
 
@@ -203,8 +186,7 @@ namespace DevExpress.XtraTreeList
         public void EndInit()
         {
             if (updateCount > 0) updateCount--;
-            columnsDirty = true;
-            MarkDirty();
+            ColumnsChanged();
         }
 
         internal static IEnumerable<TreeListNode> All(TreeListNodes nodes)
@@ -242,7 +224,7 @@ namespace DevExpress.XtraTreeList
         internal void CellChanged(TreeListNode node)
         {
             if (node.View != null && !dirty) FillRow(node);
-            NodeChanged?.Invoke(this, new NodeChangedEventArgs(node));
+            NodeChanged?.Invoke(this, new NodeChangedEventArgs());
         }
 
         protected override void OnHandleCreated(EventArgs e)
@@ -277,7 +259,7 @@ namespace DevExpress.XtraTreeList
         {
             columnsDirty = false;
             shown.Clear();
-            shown.AddRange(Columns.Where(c => c.Visible && c.VisibleIndex >= 0).OrderBy(c => c.VisibleIndex));
+            shown.AddRange(Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex));
             base.Columns.Clear();
             foreach (var c in shown)
                 base.Columns.Add(new ColumnHeader { Text = c.Caption, Width = Math.Max(c.Width, c.MinWidth), Name = c.Name });
@@ -326,7 +308,7 @@ namespace DevExpress.XtraTreeList
                 var look = new AppearanceObject();
                 look.BackColor = rowLook.HasBackColor ? rowLook.BackColor : Appearance.Row.HasBackColor ? Appearance.Row.BackColor : BackColor;
                 look.ForeColor = rowLook.HasForeColor ? rowLook.ForeColor : Appearance.Row.HasForeColor ? Appearance.Row.ForeColor : ForeColor;
-                NodeCellStyle?.Invoke(this, new GetCustomNodeCellStyleEventArgs(node, shown[i], look));
+                NodeCellStyle?.Invoke(this, new GetCustomNodeCellStyleEventArgs(node, look));
                 var sub = item.SubItems[i];
                 if (look.BackColor.A == 255) sub.BackColor = look.BackColor;
                 sub.ForeColor = look.ForeColor;
@@ -339,7 +321,7 @@ namespace DevExpress.XtraTreeList
             if (node == focused) return;
             var old = focused;
             focused = node;
-            FocusedNodeChanged?.Invoke(this, new FocusedNodeChangedEventArgs(old, node));
+            FocusedNodeChanged?.Invoke(this, new FocusedNodeChangedEventArgs(node));
             // The focused row is drawn without the custom cell colours, the others with them.
             if (old?.View != null) PaintRow(old);
             if (node?.View != null) PaintRow(node);
@@ -390,7 +372,6 @@ namespace DevExpress.XtraTreeList.Columns
     public class TreeListColumn : Component
     {
         string caption = "";
-        bool visible;
         int visibleIndex = -1, width = 75, minWidth;
         internal TreeList Owner;
         internal int AbsoluteIndex;
@@ -406,14 +387,14 @@ namespace DevExpress.XtraTreeList.Columns
 
         public bool Visible
         {
-            get => visible;
-            set { visible = value; if (value && visibleIndex < 0) visibleIndex = int.MaxValue; if (!value) visibleIndex = -1; Owner?.ColumnsChanged(); }
+            get => visibleIndex >= 0;
+            set { if (value && visibleIndex < 0) visibleIndex = int.MaxValue; if (!value) visibleIndex = -1; Owner?.ColumnsChanged(); }
         }
 
         public int VisibleIndex
         {
             get => visibleIndex;
-            set { visibleIndex = value < 0 ? -1 : value; visible = visibleIndex >= 0; Owner?.ColumnsChanged(); }
+            set { visibleIndex = value < 0 ? -1 : value; Owner?.ColumnsChanged(); }
         }
     }
 
