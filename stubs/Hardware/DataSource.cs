@@ -32,13 +32,11 @@ public class SensorItem
     private readonly bool fan;
     private readonly Func<bool> fahrenheit;
     internal readonly string File;
-    internal readonly string Chip;
     private float min, max, current;
     private bool read;
 
-    internal SensorItem(string chip, string name, string file, bool fan, Func<bool> fahrenheit)
+    internal SensorItem(string name, string file, bool fan, Func<bool> fahrenheit)
     {
-        Chip = chip;
         this.name = name;
         File = file;
         this.fan = fan;
@@ -264,28 +262,14 @@ public class DataSource
         foreach (string chip in MachineFiles.Dirs(Path.Combine(root, "sys/class/hwmon"), "hwmon*"))
         {
             string name = MachineFiles.Read(Path.Combine(chip, "name")) ?? Path.GetFileName(chip);
-            var items = Inputs(chip, "temp").Select(p => new SensorItem(chip, Label(p), p, false, fahrenheit))
-                .Concat(Inputs(chip, "fan").Select(p => new SensorItem(chip, Label(p), p, true, fahrenheit)))
+            var items = MachineFiles.Files(chip, "temp*_input").Select(p => new SensorItem(Label(p), p, false, fahrenheit))
+                .Concat(MachineFiles.Files(chip, "fan*_input").Select(p => new SensorItem(Label(p), p, true, fahrenheit)))
                 .ToArray();
             if (items.Length > 0) yield return new SensorGroup(name, items);
         }
-        var zoneItems = zones.Select(z => new SensorItem(z, MachineFiles.Read(Path.Combine(z, "type")) ?? Path.GetFileName(z),
+        var zoneItems = zones.Select(z => new SensorItem(MachineFiles.Read(Path.Combine(z, "type")) ?? Path.GetFileName(z),
             Path.Combine(z, "temp"), false, fahrenheit)).ToArray();
         if (zoneItems.Length > 0) yield return new SensorGroup("thermal", zoneItems);
-    }
-
-    private static IEnumerable<string> Inputs(string chip, string kind)
-    {
-        try
-        {
-            var files = Directory.GetFiles(chip, kind + "*_input").ToList();
-            files.Sort(MachineFiles.CompareNatural);
-            return files;
-        }
-        catch (Exception)
-        {
-            return new string[0];
-        }
     }
 
     // temp1_input -> the text of temp1_label, else "temp1"
@@ -297,7 +281,7 @@ public class DataSource
 
     private Observation ReadZone(string zone)
     {
-        var trips = SafeFiles(zone, "trip_point_*_temp");
+        var trips = MachineFiles.Files(zone, "trip_point_*_temp");
         long temp = MachineFiles.ReadLong(Path.Combine(zone, "temp")) ?? 0;
         var o = new Observation
         {
@@ -328,35 +312,27 @@ public class DataSource
         return o;
     }
 
-    private static List<string> SafeFiles(string dir, string pattern)
-    {
-        try
-        {
-            var files = Directory.GetFiles(dir, pattern).ToList();
-            files.Sort(MachineFiles.CompareNatural);
-            return files;
-        }
-        catch (Exception)
-        {
-            return new List<string>();
-        }
-    }
-
     private SampleSet ReadSampleSet(string disk)
     {
         var set = new SampleSet();
         var rotors = new List<SampleSet.Rotor>();
         foreach (var group in groups)
         {
-            foreach (var fan in group.e().Where(i => i.h() == SensorFlags.Rpm))
+            var fans = group.e().Where(i => i.h() == SensorFlags.Rpm).ToList();
+            // the group's temperature and its limits, read once for all its fans (not at all without fans)
+            var temp = fans.Count > 0 ? group.e().FirstOrDefault(i => i.h() != SensorFlags.Rpm) : null;
+            long? crit = null, max = null;
+            if (temp != null)
+            {
+                string stem = temp.File.Substring(0, temp.File.Length - "_input".Length);
+                crit = MachineFiles.ReadLong(stem + "_crit");
+                max = MachineFiles.ReadLong(stem + "_max");
+            }
+            foreach (var fan in fans)
             {
                 var rotor = new SampleSet.Rotor { Rpm = fan.g() };
-                var temp = group.e().FirstOrDefault(i => i.h() != SensorFlags.Rpm);
                 if (temp != null)
                 {
-                    string stem = temp.File.Substring(0, temp.File.Length - "_input".Length);
-                    long? crit = MachineFiles.ReadLong(stem + "_crit");
-                    long? max = MachineFiles.ReadLong(stem + "_max");
                     rotor.Temperature = new SampleSet.RotorSensor
                     {
                         Current = temp.g(),
@@ -369,27 +345,18 @@ public class DataSource
         }
         set.RotorList = rotors.ToArray();
 
-        string device = Path.Combine(root, "sys/block", disk, "device");
-        set.DiskTemperature = 0;
-        foreach (string hwmon in MachineFiles.Dirs(Path.Combine(device, "hwmon"), "hwmon*").Concat(MachineFiles.Dirs(device, "hwmon*")))
-        {
-            long? milli = MachineFiles.ReadLong(Path.Combine(hwmon, "temp1_input"));
-            if (milli.HasValue)
-            {
-                set.DiskTemperature = (int)(milli.Value / 1000);
-                break;
-            }
-        }
+        set.DiskTemperature = (int)((MachineFiles.DiskMillidegrees(root, disk) ?? 0) / 1000);
 
         var parts = MachineFiles.Partitions(root, disk);
         if (parts.Length == 0) parts = new[] { disk };
+        var mounts = MachineFiles.Mounts(root);
         var all = new List<SampleSet.Partition>();
         var volumes = new List<SampleSet.Volume>();
         foreach (string part in parts)
         {
             string sysPath = part == disk ? Path.Combine(root, "sys/block", disk) : Path.Combine(root, "sys/block", disk, part);
             long bytes = (MachineFiles.ReadLong(Path.Combine(sysPath, "size")) ?? 0) * 512;
-            var mount = MachineFiles.MountsOf(root, part).FirstOrDefault();
+            var mount = MachineFiles.MountsOf(mounts, part).FirstOrDefault();
             var partition = new SampleSet.Partition
             {
                 Size = MachineFiles.Gigabytes(bytes),

@@ -26,7 +26,7 @@ namespace System.Management.Providers
         internal static WmiClassProvider Find(string ns, string className)
         {
             if (ns == null || !(ns.Equals("root\\cimv2", StringComparison.OrdinalIgnoreCase) || ns.Equals("root\\WMI", StringComparison.OrdinalIgnoreCase)))
-                throw new ManagementException(ManagementStatus.InvalidNamespace, "Invalid namespace");
+                throw new ManagementException("Invalid namespace");
             return Find(className);
         }
 
@@ -62,11 +62,12 @@ namespace System.Management.Providers
             return result;
         }
 
-        // Parameter names of a method, in order; "out:Name" marks an out-parameter. null: no such method.
-        internal virtual string[] MethodParameters(string method) => null;
+        // Parameter names of a method, in order; "out:Name" marks an out-parameter. No such method: throws.
+        internal virtual string[] MethodParameters(string method) =>
+            throw new ManagementException("Invalid method");
 
         internal virtual object Invoke(ManagementBaseObject target, string method, Dictionary<string, object> inParams, Dictionary<string, object> outParams) =>
-            throw new ManagementException(ManagementStatus.InvalidMethod, "Invalid method");
+            throw new ManagementException("Invalid method");
 
         // --- reading the machine ---
 
