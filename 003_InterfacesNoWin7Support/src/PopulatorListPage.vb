@@ -44,7 +44,7 @@ Public Class PopulatorListPage
             MainList.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
             second.Bounds = New Rectangle(area.X, area.Y + area.Height \ 2 + 2, area.Width, area.Height \ 2 - 2)
         End If
-        Commands = New CommandItem() {New CommandItem("Refresh", "", AddressOf RefreshList, Function() True)}
+        Commands = New CommandItem() {New CommandItem("Refresh", "", AddressOf RefreshList, Function() False)}
     End Sub
 
     ' The services list (RefreshServices); Apply rule hands the selected service and its start type to ApplyRule.
@@ -84,7 +84,7 @@ Public Class PopulatorListPage
                                               Catch ex As Exception
                                                   ErrorLogger.Show(ex)
                                               End Try
-                                          End Sub, Function() True))
+                                          End Sub, Function() False))
         Commands = all.ToArray()
         Return Me
     End Function

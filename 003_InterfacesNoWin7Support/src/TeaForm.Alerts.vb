@@ -1,6 +1,6 @@
 Imports System.IO
 
-' Issue 7 in the main window: the About menu item (the about box opens the activation dialog), the reminders
+' The licence and alert parts of the main window: the About menu item (the about box opens the activation dialog), the reminders
 ' page that BackgroundChecker's alerts reach through AddNotifications/DeleteNotification, an alert's action
 ' opening the page of the type it names, and the background checks running while the window is open.
 Partial Class TeaForm

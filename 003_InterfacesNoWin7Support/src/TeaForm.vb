@@ -43,26 +43,26 @@ Public Class TeaForm
 
     ' The pages of the program, one line each.
     Private Sub AddPages()
-        ' issue 2: tweaks
+        ' tweaks
         AddPage("Tweaks", TweaksPages.Create())
-        ' issue 3: registry scan and disk cleanup
+        ' registry scan and disk cleanup
         AddPage("Registry scan", New TweakPage())
         AddPage("Disk cleanup", New TweaksPage())
-        ' issue 4: process manager
+        ' process manager
         AddPage("Processes", New ProcessTreeView())
-        ' issue 5: startup manager, system items, file types, services
+        ' startup manager, system items, file types, services
         AddPage("Startup", New ProgramListForm())
         AddPage("System items", New ItemListForm())
         AddPage("File types", New ShellExtensionsForm())
         AddPage("Services", PopulatorListPage.Services())
         AddPage("Startup commands", PopulatorListPage.StartupCommands())
         AddPage("Report", PopulatorListPage.Report())
-        ' issue 6: system information, disk health, sensors, defrag
+        ' system information, disk health, sensors, defrag
         AddPage("System information", HardwarePages.SystemInformation())
         AddPage("Disk health", HardwarePages.DiskHealth())
         AddPage("Sensors", HardwarePages.Sensors())
         AddPage("Defragment", New RunPanel())
-        ' issue 7: about, activation, alerts
+        ' about, activation, alerts
         AddAlertPages()
     End Sub
 
@@ -198,13 +198,9 @@ Public Class TeaForm
         End If
         button.Text = command.Name
         button.Image = command.Icon
-        Dim canRun As Boolean
-        Try
-            canRun = command.IsEnabled AndAlso command.CanExecute
-        Catch ex As Exception
-            canRun = command.IsEnabled
-        End Try
-        button.Enabled = canRun
+        ' CanExecute is the command's pressed (running) state; IsEnabled tells whether it may be clicked.
+        button.Enabled = command.IsEnabled
+        button.Checked = command.CanExecute
     End Sub
 
     Private Shared Sub RunCommand(command As CommandItem)

@@ -140,7 +140,8 @@ namespace DevExpress.XtraBars
         internal override ToolStripItem CreateView(bool inMenu, BarItemPaintStyle style)
         {
             var v = base.CreateView(inMenu, style);
-            v.Click += (s, e) => ItemClick?.Invoke(this, new ItemClickEventArgs());
+            // a drop-down (the bar's overflow, a menu) closes before the handler runs, also when it throws
+            v.Click += (s, e) => { (v.GetCurrentParent() as ToolStripDropDown)?.Close(); ItemClick?.Invoke(this, new ItemClickEventArgs()); };
             return v;
         }
     }

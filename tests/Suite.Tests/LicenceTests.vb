@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports Interfaces.NoWin7Support
 
-' Issue 7: validators, reminders, activation.
+' Validators, reminders, activation.
 Public Class ValidatorTests
     Private Shared Function ErrorOf(validator As ValidatorBase, control As Control) As String
         Dim provider = CType(GetType(ValidatorBase).GetField("_errorProvider", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(validator), ErrorProvider)

@@ -4,7 +4,7 @@ Imports System.Reflection
 Imports DevExpress.XtraTreeList.Nodes
 Imports Interfaces.NoWin7Support
 
-' Issue 4: the process manager page (ProcessTreeView + ProcessTools) and its dialogs, on a throw-away child process.
+' The process manager page (ProcessTreeView + ProcessTools) and its dialogs, on a throw-away child process.
 Public Class ProcessManagerTests
     Implements IDisposable
 

@@ -4,7 +4,7 @@ Imports System.Threading
 Imports Microsoft.Win32
 Imports Interfaces.NoWin7Support
 
-' Issue 3: the registry-scan and disk-cleanup pages as the main window holds them.
+' The registry-scan and disk-cleanup pages as the main window holds them.
 Public Class ScanPagesTests
     Implements IClassFixture(Of DataFolder)
 

@@ -5,7 +5,7 @@ Imports System.Reflection
 Imports Microsoft.Win32
 Imports Interfaces.NoWin7Support
 
-' Issue 5: startup manager, system items, file types, services and WMI lists.
+' Startup manager, system items, file types, services and WMI lists.
 Public Class StartupTests
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
 

@@ -5,7 +5,7 @@ Imports Microsoft.Win32
 Imports Interfaces
 Imports Interfaces.NoWin7Support
 
-' Issue 2: the main window, its tweaks page and the tweak controls, run as a user runs them.
+' The main window, its tweaks page and the tweak controls, run as a user runs them.
 Public Class TweaksTests
 
     ' Runs the action; every message box it opens is counted and closed.
