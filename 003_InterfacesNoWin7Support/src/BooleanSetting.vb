@@ -22,6 +22,16 @@ Public Class BooleanSetting
         _default = defaultValue
     End Sub
 
+    ' The settings of one choice (a select): turning one on turns the others off.
+    Private _choices As BooleanSetting()
+
+    Public Shared Function Choices(ParamArray settings As BooleanSetting()) As IBooleanTweaker()
+        For Each setting As BooleanSetting In settings
+            setting._choices = settings
+        Next
+        Return settings
+    End Function
+
     Public Shared Function IsEnabled(key As String) As Boolean
         Return FeatureFlags.IsEnabled(key)
     End Function
@@ -44,6 +54,10 @@ Public Class BooleanSetting
         End Get
         Set(value As Boolean)
             FlagStore.SetValue(Of Boolean)(_key, value)
+            If Not value OrElse _choices Is Nothing Then Return
+            For Each other As BooleanSetting In _choices
+                If other IsNot Me Then FlagStore.SetValue(Of Boolean)(other._key, False)
+            Next
         End Set
     End Property
 End Class

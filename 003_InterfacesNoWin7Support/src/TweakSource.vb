@@ -14,9 +14,9 @@ Friend Class TweakSource
         End Get
     End Property
 
-    Private m_List As IBooleanTweaker() = {New BooleanSetting(Localizator.SG.Tr("19", 1262), Localizator.SG.Tr("19", 1263), False), _
+    Private m_List As IBooleanTweaker() = BooleanSetting.Choices(New BooleanSetting(Localizator.SG.Tr("19", 1262), Localizator.SG.Tr("19", 1263), False), _
                                            New BooleanSetting(Localizator.SG.Tr("18", 1264), Localizator.SG.Tr("18", 1265), True), _
-                                           New BooleanSetting(Localizator.SG.Tr("23", 1266), Localizator.SG.Tr("21", 1267), False)}
+                                           New BooleanSetting(Localizator.SG.Tr("23", 1266), Localizator.SG.Tr("21", 1267), False))
 
     Public ReadOnly Property Tweakers As IBooleanTweaker() Implements ISelectTweaker.Values
         Get

@@ -87,8 +87,11 @@ Public Class ScanPagesTests
                 Next
                 Dim completed As Boolean = False
                 AddHandler row.Completed, Sub() completed = True
+                Dim started As DateTime = DateTime.Now
                 page.StartRun()
                 Assert.True(WaitFor(Function() completed AndAlso Not row.Active, 60))
+                ' the page's last-run date stays a date beside its run count
+                Assert.InRange(FlagStore.GetValue(Of DateTime)("@4", DateTime.MinValue), started, DateTime.Now)
                 Assert.True(row.StartControl.Enabled)
             End Using
         Finally

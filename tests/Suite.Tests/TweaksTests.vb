@@ -173,6 +173,9 @@ Public Class TweaksTests
                 Click(options(0))
                 Assert.True(New BooleanSetting("19").Value)
                 Assert.True(options(0).Font.Bold)
+                ' one choice at a time: the default one (18) is off now
+                Assert.False(New BooleanSetting("18", True).Value)
+                Assert.False(options(1).Font.Bold)
             End Using
         Finally
             Using store = Registry.CurrentUser.CreateSubKey(FlagStore.KeyPath)
