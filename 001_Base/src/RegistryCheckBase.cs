@@ -133,13 +133,15 @@ public class RegistryFinding : EventArgs, IListItem, Interfaces.IBooleanTweaker
 	}
 
 	/// <summary>
-	/// The fix: removes the value, or the key when the finding names no value. A finding whose hive text is
-	/// not a hive name (hidden, or a vendor name) is looked up under the current user, the machine and the
-	/// classes root, and only a key tree that holds no values (what such findings report) is removed.
+	/// The fix: removes the value, or the key when the finding names no value (never a whole hive: a blank key
+	/// gives only its value up). A finding whose hive text is not a hive name (hidden, or a vendor name) is looked
+	/// up under the current user, the machine and the classes root: its value is removed where the key holds it,
+	/// and only a key tree that holds no values (what such findings report) is removed.
 	/// </summary>
 	public void Delete()
 	{
-		if (string.IsNullOrEmpty(Key))
+		bool hasValue = !string.IsNullOrEmpty(ValueName);
+		if (string.IsNullOrEmpty(Key) && !hasValue)
 			return;
 		RegistryKey named = RootOf(Hive);
 		RegistryKey[] roots = named != null ? new RegistryKey[] { named } : new RegistryKey[] { Registry.CurrentUser, Registry.LocalMachine, Registry.ClassesRoot };
@@ -149,8 +151,10 @@ public class RegistryFinding : EventArgs, IListItem, Interfaces.IBooleanTweaker
 			{
 				if (key == null)
 					continue;
-				if (!string.IsNullOrEmpty(ValueName))
+				if (hasValue)
 				{
+					if (named == null && key.GetValue(ValueName) == null)
+						continue;
 					key.DeleteValue(ValueName, false);
 					return;
 				}

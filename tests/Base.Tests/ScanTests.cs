@@ -37,12 +37,43 @@ public class ScanTests : IClassFixture<ScanTests.DataFolder>
 			using (RegistryKey key = Registry.CurrentUser.OpenSubKey("Software\\" + name + "\\Empty", true))
 				key.SetValue("data", "1");
 			Assert.Empty(Scan(new StartupRegistryScanner(), name));
+			// a finding under a vendor name: only the same-named key without values (here the machine's) goes
+			Registry.LocalMachine.CreateSubKey("Software\\" + name + "\\Empty").Close();
 			new RegistryFinding(name, "SOFTWARE\\" + name, "", "", "", "").Delete();
 			Assert.NotNull(Registry.CurrentUser.OpenSubKey("Software\\" + name));
+			Assert.Null(Registry.LocalMachine.OpenSubKey("Software\\" + name));
 		}
 		finally
 		{
 			Registry.CurrentUser.DeleteSubKeyTree("Software\\" + name, false);
+			Registry.LocalMachine.DeleteSubKeyTree("Software\\" + name, false);
+		}
+	}
+
+	[Fact]
+	public void ApplyOfAFindingAtAHiveRootDeletesOnlyItsValue()
+	{
+		// StartupKeyScanner's key text is hidden, so it reads the values at the machine's root
+		string ticked = "scantest" + Guid.NewGuid().ToString("N"), kept = "scantest" + Guid.NewGuid().ToString("N");
+		Registry.LocalMachine.SetValue(ticked, "");
+		Registry.LocalMachine.SetValue(kept, "");
+		try
+		{
+			List<RegistryFinding> found = new List<RegistryFinding>();
+			StartupKeyScanner scanner = new StartupKeyScanner();
+			scanner.ItemFound += (s, f) => { if (f.ValueName == ticked || f.ValueName == kept) found.Add(f); };
+			scanner.Start(false);
+			Assert.Contains(found, f => f.ValueName == kept);
+			found.Find(f => f.ValueName == ticked).Delete();
+			Assert.Null(Registry.LocalMachine.GetValue(ticked));
+			Assert.Equal("", Registry.LocalMachine.GetValue(kept));
+			new RegistryFinding("", "", "", "", "", "").Delete(); // no key and no value: nothing, never a hive
+			Assert.Equal("", Registry.LocalMachine.GetValue(kept));
+		}
+		finally
+		{
+			Registry.LocalMachine.DeleteValue(ticked, false);
+			Registry.LocalMachine.DeleteValue(kept, false);
 		}
 	}
 
