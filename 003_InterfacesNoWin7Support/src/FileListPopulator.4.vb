@@ -112,7 +112,7 @@ Partial Public Class FileListPopulator
                     strs(3) = strs(3).Replace("usersid", "Well-Known")
                 End If
 
-                strs(7) = PathResolver2.ResolvePath(strs(3))
+                strs(7) = PathResolver2.ResolvePath(strs(1))
                 If strs(7) <> "" Then
                     If PathResolver2.PathExists(strs(7)) Then
                         strs(4) = Localizator.SG.Tr(Localizator.SG.Tr("System Volume", 1034, New Object() {}), 1034, New Object() {})

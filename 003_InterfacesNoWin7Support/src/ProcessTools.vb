@@ -198,7 +198,7 @@ Friend Module ProcessTools
 
             System.Windows.Forms.Application.DoEvents()
 
-            Dim arSingleProcessInfo(10) As String
+            Dim arSingleProcessInfo(11) As String
             Dim arErrorInfo(2) As String
 
             '0 _processname 
@@ -211,6 +211,13 @@ Friend Module ProcessTools
             '1 PID
             Try
                 arSingleProcessInfo(1) = oManagementObject("ProcessID").ToString
+            Catch
+
+            End Try
+
+            '11 Parent PID
+            Try
+                arSingleProcessInfo(11) = oManagementObject("ParentProcessId").ToString
             Catch
 
             End Try
@@ -345,7 +352,7 @@ Friend Module ProcessTools
             If TLViewer.Nodes.Count = 0 Then
                 TLViewer.AppendNode(spSuspiciousArray, -1, nIco, nIco, nIco)
             Else
-                If GetParentID(TLViewer.Nodes, spSuspiciousArray(10), spSuspiciousArray, nIco) <> spSuspiciousArray(1) Then
+                If GetParentID(TLViewer.Nodes, spSuspiciousArray(11), spSuspiciousArray, nIco) <> spSuspiciousArray(1) Then
                     TLViewer.AppendNode(spSuspiciousArray, -1, nIco, nIco, nIco)
                 End If
             End If

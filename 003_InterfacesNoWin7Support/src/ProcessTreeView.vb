@@ -270,7 +270,7 @@ Partial Public Class ProcessTreeView
             If Not flag Then
                 Me.ProcessTree.BeginUpdate()
                 Try
-                    Me.ProcessTree.Nodes.Remove(treeListNode)
+                    Me.ProcessTree.DeleteNode(treeListNode)
                 Catch ex As Exception
                     ErrorLogger.b(ex)
                 End Try

@@ -150,6 +150,9 @@ namespace DevExpress.XtraTreeList
             MarkDirty();
         }
 
+        /// <summary>Removes the node, with its children, from the level that holds it.</summary>
+        public void DeleteNode(TreeListNode node) => node?.Owner?.Remove(node);
+
         public void ExpandAll()
         {
             foreach (var n in All(Nodes)) n.Expanded = true;

@@ -14,7 +14,7 @@ namespace System.Management.Providers
 
         internal override string[] Properties => new[]
         {
-            "Name", "Description", "ProcessId", "ExecutablePath", "CommandLine", "WorkingSetSize", "Priority", "CreationDate",
+            "Name", "Description", "ProcessId", "ParentProcessId", "ExecutablePath", "CommandLine", "WorkingSetSize", "Priority", "CreationDate",
         };
 
         private const int ClockTicks = 100; // USER_HZ of /proc/<pid>/stat times
@@ -60,6 +60,7 @@ namespace System.Management.Providers
                 ["Name"] = name,
                 ["Description"] = name,
                 ["ProcessId"] = (uint)pid,
+                ["ParentProcessId"] = (uint)field(4),
                 ["ExecutablePath"] = exe,
                 ["CommandLine"] = cmd,
                 ["WorkingSetSize"] = (rss ?? 0) * 1024,

@@ -14,13 +14,14 @@ namespace System.Management.Providers
         internal override string[] Properties => new[] { "Caption", "Command", "Location", "UserSID" };
 
         private const string RunKey = @"SOFTWARE\Microsoft\Windows\CurrentVersion\Run";
+        private const string AllUsers = "Public"; // the user value that WMI gives machine-wide entries
 
         protected override IEnumerable<Dictionary<string, object>> Read()
         {
             string uid = UserId(Environment.UserName);
             var list = new List<Dictionary<string, object>>();
-            AddRunKey(list, Registry.LocalMachine, "HKLM\\", RunKey, null);
-            AddRunKey(list, Registry.LocalMachine, "HKLM\\", RunKey + "Once", null);
+            AddRunKey(list, Registry.LocalMachine, "HKLM\\", RunKey, AllUsers);
+            AddRunKey(list, Registry.LocalMachine, "HKLM\\", RunKey + "Once", AllUsers);
             AddRunKey(list, Registry.CurrentUser, "HKCU\\", RunKey, uid);
             AddRunKey(list, Registry.CurrentUser, "HKCU\\", RunKey + "Once", uid);
             string home = Environment.GetEnvironmentVariable("HOME");
@@ -28,7 +29,7 @@ namespace System.Management.Providers
             foreach (string dir in new[] { Environment.GetFolderPath(Environment.SpecialFolder.Startup), config == null ? null : Path.Combine(config, "autostart") }.Distinct())
                 AddFolder(list, dir, "Startup", uid);
             foreach (string dir in new[] { Environment.GetFolderPath(Environment.SpecialFolder.CommonStartup), "/etc/xdg/autostart" }.Distinct())
-                AddFolder(list, dir, "Common Startup", null);
+                AddFolder(list, dir, "Common Startup", AllUsers);
             return list;
         }
 

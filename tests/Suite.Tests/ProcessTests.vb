@@ -42,11 +42,18 @@ Public Class ProcessManagerTests
         Directory.Delete(_folder, True)
     End Sub
 
-    Private Function ChildNode() As TreeListNode
-        For Each node As TreeListNode In _page.ProcessTree.Nodes
-            If CStr(node.GetValue("Defragmentatión")) = _child.Id.ToString() Then Return node
+    ' The row of a process id, at any level of the tree.
+    Private Shared Function NodeOf(pid As Integer, nodes As TreeListNodes) As TreeListNode
+        For Each node As TreeListNode In nodes
+            If CStr(node.GetValue("Defragmentatión")) = pid.ToString() Then Return node
+            Dim found As TreeListNode = NodeOf(pid, node.Nodes)
+            If found IsNot Nothing Then Return found
         Next
         Return Nothing
+    End Function
+
+    Private Function ChildNode() As TreeListNode
+        Return NodeOf(_child.Id, _page.ProcessTree.Nodes)
     End Function
 
     ' Focuses a node as a click on its row does.
@@ -89,6 +96,11 @@ Public Class ProcessManagerTests
     End Sub
 
     <Fact>
+    Public Sub TreePutsTheChildUnderItsParent()
+        Assert.Contains(ChildNode(), NodeOf(Process.GetCurrentProcess().Id, _page.ProcessTree.Nodes).Nodes)
+    End Sub
+
+    <Fact>
     Public Sub DetailsDialogFillsItsTabsForTheFocusedProcessAndAnother()
         FocusChild()
         Using viewer As New ProcessViewerForm(_page)
@@ -127,7 +139,7 @@ Public Class ProcessManagerTests
             _page.RefreshTree()
             FocusChild()
             Run(_page, "btnMarkNode_ItemClick", Nothing, Nothing)
-            Focus(_page.ProcessTree.Nodes.Cast(Of TreeListNode)().First(Function(n) CStr(n.GetValue("Defragmentatión")) = spared.Id.ToString()))
+            Focus(NodeOf(spared.Id, _page.ProcessTree.Nodes))
             Run(_page, "btnMarkNode_ItemClick", Nothing, Nothing)
             Using list As New ProcessListForm()
                 list.Show()

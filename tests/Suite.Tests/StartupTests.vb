@@ -158,9 +158,12 @@ Public Class StartupTests
 
     <Fact>
     Public Sub StartupCommandsPageFillsFromWmi()
-        Dim name As String = Unique("zzCmd")
+        Dim name As String = Unique("zzCmd"), machineWide As String = Unique("zzAll"), file As String = Path.GetTempFileName()
         Using key As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
             key.SetValue(name, "/opt/" & name & ".exe -x")
+        End Using
+        Using key As RegistryKey = Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
+            key.SetValue(machineWide, file)
         End Using
         Try
             Dim page As New PopulatorListPage("startup commands", New String() {"Name"}, Sub(p, list, images) p.PopulateListView2(list, images))
@@ -168,8 +171,15 @@ Public Class StartupTests
             Dim row As ListViewItem = page.MainList.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = name)
             Assert.Equal("/opt/" & name & ".exe -x", row.SubItems(1).Text)
             Assert.Equal(Color.Maroon, row.ForeColor)
+            Assert.Equal("", row.SubItems(5).Text)
+            ' the machine-wide entry is listed too; its date and existence come from its command's file
+            Dim machineRow As ListViewItem = page.MainList.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = machineWide)
+            Assert.Equal(IO.File.GetLastWriteTime(file).ToShortDateString(), machineRow.SubItems(5).Text)
+            Assert.NotEqual(row.SubItems(4).Text, machineRow.SubItems(4).Text)
         Finally
             Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(name, False)
+            Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(machineWide, False)
+            IO.File.Delete(file)
         End Try
     End Sub
 End Class
