@@ -43,21 +43,6 @@ Public Class MainWindowTests
         Next
     End Sub
 
-    ' The tool strip item that shows the bar item.
-    Private Shared Function ItemOf(root As Control, barItem As Object) As ToolStripItem
-        Dim strip = TryCast(root, ToolStrip)
-        If strip IsNot Nothing Then
-            For Each item As ToolStripItem In strip.Items
-                If item.Tag Is barItem Then Return item
-            Next
-        End If
-        For Each child As Control In root.Controls
-            Dim found As ToolStripItem = ItemOf(child, barItem)
-            If found IsNot Nothing Then Return found
-        Next
-        Return Nothing
-    End Function
-
     <Fact>
     Public Sub ErrorInAPageHandlerIsShownAndLoggedAndTheWindowStaysOpen()
         Dim ui As New Thread(Sub() GetType(TeaForm).Assembly.EntryPoint.Invoke(Nothing, Nothing))
@@ -87,7 +72,7 @@ Public Class MainWindowTests
             ' the third bar button restores the selected item; with none selected its handler throws
             Dim restore As DevExpress.XtraBars.BarButtonItem = Field(Of DevExpress.XtraBars.BarButtonItem)(page, "BarButtonItem_Bar_Main_List_Change")
             form.Invoke(New MethodInvoker(Sub()
-                                              Dim view As ToolStripItem = ItemOf(page, restore)
+                                              Dim view As ToolStripItem = Find(Of ToolStrip)(page).SelectMany(Function(strip) strip.Items.Cast(Of ToolStripItem)()).Single(Function(item) item.Tag Is restore)
                                               PostClick(view.Owner, New Point(view.Bounds.X + view.Bounds.Width \ 2, view.Bounds.Y + view.Bounds.Height \ 2))
                                           End Sub))
             Assert.True(WaitFor(Function() boxes().Length > 0, 30))

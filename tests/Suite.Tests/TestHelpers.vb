@@ -15,6 +15,16 @@ Module TestHelpers
         Throw New MissingFieldException(name)
     End Function
 
+    ' The controls of the type below the root, at any depth.
+    Function Find(Of T As Control)(root As Control) As List(Of T)
+        Dim found As New List(Of T)()
+        For Each child As Control In root.Controls
+            If TypeOf child Is T Then found.Add(DirectCast(child, T))
+            found.AddRange(Find(Of T)(child))
+        Next
+        Return found
+    End Function
+
     ' Calls a private method of the object, as its event handler would run.
     Sub Run(target As Object, name As String, ParamArray args As Object())
         target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)

@@ -26,15 +26,6 @@ Public Class TweaksTests
         Return seen.Count
     End Function
 
-    Private Shared Function Find(Of T As Control)(root As Control) As List(Of T)
-        Dim found As New List(Of T)()
-        For Each child As Control In root.Controls
-            If TypeOf child Is T Then found.Add(DirectCast(child, T))
-            found.AddRange(Find(Of T)(child))
-        Next
-        Return found
-    End Function
-
     Private Shared Sub Click(control As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, New Object() {EventArgs.Empty})
     End Sub
