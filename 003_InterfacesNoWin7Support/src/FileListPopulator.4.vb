@@ -70,7 +70,7 @@ Partial Public Class FileListPopulator
                 _item.ForeColor = System.Drawing.Color.Maroon
             Else
 
-                Dim path As String = publisher.Substring(40)
+                Dim path As String = Mid(publisher, 41)
                 publisher = ""
                 For i = 0 To path.Length - 1
                     If path(i) = "\"c Then

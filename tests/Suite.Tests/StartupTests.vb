@@ -158,7 +158,8 @@ Public Class StartupTests
 
     <Fact>
     Public Sub StartupCommandsPageFillsFromWmi()
-        Dim name As String = Unique("zzCmd"), machineWide As String = Unique("zzAll"), file As String = Path.GetTempFileName()
+        Dim name As String = Unique("zzCmd"), machineWide As String = Unique("zzAll"), file As String = Path.GetTempFileName() & ".exe"
+        IO.File.Move(file.Substring(0, file.Length - 4), file)
         Using key As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
             key.SetValue(name, "/opt/" & name & ".exe -x")
         End Using
@@ -176,6 +177,7 @@ Public Class StartupTests
             Dim machineRow As ListViewItem = page.MainList.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = machineWide)
             Assert.Equal(IO.File.GetLastWriteTime(file).ToShortDateString(), machineRow.SubItems(5).Text)
             Assert.NotEqual(row.SubItems(4).Text, machineRow.SubItems(4).Text)
+            Assert.Equal("unknown", machineRow.SubItems(7).Text)
         Finally
             Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(name, False)
             Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue(machineWide, False)
