@@ -91,7 +91,7 @@ public partial class FileScanner : ScanWorker<DeletableEntry>
 		{
 			Console.WriteLine(StringDecoder.Decode("", 8));
 			string text8 = (string)Registry.GetValue(StringDecoder.Decode("", 7), StringDecoder.Decode("", 8), StringDecoder.Decode("", 4));
-			if (text8.Length > 1)
+			if (text8 != null && text8.Length > 1)
 			{
 				text8 += StringDecoder.Decode("", 5);
 			}

@@ -105,10 +105,10 @@ internal sealed class PathChecker
                         {
                             return !PathExists(path);
                         }
-                    }
-                    else
-                    {
-                        return !ExistsInPathVariable(path);
+                        else
+                        {
+                            return !ExistsInPathVariable(path);
+                        }
                     }
                 }
                 catch (Exception ex)

@@ -31,6 +31,7 @@ public class RegistryScanner : RegistryCheckBase
                 return;
             }
             foreach (string valueName in currentKey.GetValueNames()) {
+                currentValue = "";
                 try {
                     if (currentKey.GetValueKind(valueName) == Microsoft.Win32.RegistryValueKind.String) {
                         currentValue = Conversions.ToString(currentKey.GetValue(valueName, ""));
@@ -205,6 +206,7 @@ public class RegistryScanner : RegistryCheckBase
             this.currentKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(keyName);
             if (currentKey != null) {
                 foreach (string valueName in currentKey.GetValueNames()) {
+                    this.currentValue = "";
                     try {
                         if (currentKey.GetValueKind(valueName) == Microsoft.Win32.RegistryValueKind.String) {
                             this.currentValue = Conversions.ToString(currentKey.GetValue(valueName, ""));

@@ -190,7 +190,7 @@ Public NotInheritable Class ShellIconExtractor
 
         Dim retf(1) As String
 
-        If InStr(FileParmeter, """") = 0 Then
+        If InStr(FileParmeter, ",") = 0 Then
             retf(0) = FileParmeter
             retf(1) = ""
 

@@ -22,7 +22,7 @@ Public Class RestorePointCreator
         Dim sr As Object
         Dim rc$
         Try
-            sr = GetObject("winmgmts:\\.\root\default")
+            sr = GetObject("winmgmts:\\.\root\default:SystemRestore")
             rc = CStr(sr.CreateRestorePoint("SystemRestore" & H, 0, 100))
 
         Catch

@@ -137,7 +137,7 @@ Public Class BooleanTweakCheckBox
     End Sub
 
     Private Sub UpdateDisplayCallback(state As Object)
-        UpdateDisplay()
+        If InvokeRequired Then Invoke(New MethodInvoker(AddressOf UpdateDisplay)) Else UpdateDisplay()
     End Sub
 
 End Class

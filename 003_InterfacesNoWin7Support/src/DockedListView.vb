@@ -187,11 +187,11 @@ Public Class DockedListView
 		If index >= Items.Count Then Throw New ArgumentOutOfRangeException(StringDecryptor.DecodeString("", 7))
 
 		Dim item As ListViewItem = Items(index)
-		For Each entry As DockEntry In _itemsWithControls
+		For Each entry As DockEntry In New ArrayList(_itemsWithControls)
 			If entry.Item Is item Then
 				RemoveItemControl(entry.Control)
 
-				_itemsWithControls.Remove(entry.Control)
+				_itemsWithControls.Remove(entry)
 			End If
 		Next
 

@@ -267,7 +267,7 @@ Public Class ItemStackPanel
     Public Property IsLoaded As Boolean
 
     Public Overridable Shadows Sub Load() Implements IListHost.Load
-        If IsLoaded Then Return
+        If IsLoaded OrElse m_Panels Is Nothing Then Return
         For Each panel As CollapsiblePanel In m_Panels
             Dim host = TryCast(panel, IListHost)
             If host IsNot Nothing AndAlso host.IsBusy = False Then
@@ -279,6 +279,7 @@ Public Class ItemStackPanel
     End Sub
 
     Public Sub RefreshAll()
+        If m_Panels Is Nothing Then Return
         For Each panel As CollapsiblePanel In m_Panels
             RefreshControl(panel)
         Next

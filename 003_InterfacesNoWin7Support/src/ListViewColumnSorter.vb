@@ -281,7 +281,7 @@ Public Class ListViewColumnSorter
             columnInstance = New ListViewColumnSorter
             lv.ListViewItemSorter = Nothing
         End If
-        columnInstance.LocaleName = "Date"
+        columnInstance.LocaleName = ""
         columnInstance.SortColumn = column
         columnInstance.SortType = SortDataType.Numeric
         columnInstance.CompareMode = Microsoft.VisualBasic.CompareMethod.Binary

@@ -328,7 +328,7 @@ Partial Class ObservationEditor
         '
         Me.g_commit_succes_label.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
         Me.g_commit_succes_label.AutoSizeMode = DevExpress.XtraEditors.LabelAutoSizeMode.None
-        Me.g_commit_succes_label.Location = New System.Drawing.Point(264, 28)
+        Me.g_commit_succes_label.Location = New System.Drawing.Point(25, 28)
         Me.g_commit_succes_label.Name = "g_commit_succes_label"
         Me.g_commit_succes_label.Size = New System.Drawing.Size(58, 13)
         Me.g_commit_succes_label.TabIndex = 32
@@ -372,7 +372,7 @@ Partial Class ObservationEditor
         '
         Me.g_commit_result_label_application.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Far
         Me.g_commit_result_label_application.AutoSizeMode = DevExpress.XtraEditors.LabelAutoSizeMode.None
-        Me.g_commit_result_label_application.Location = New System.Drawing.Point(25, 28)
+        Me.g_commit_result_label_application.Location = New System.Drawing.Point(264, 28)
         Me.g_commit_result_label_application.Name = "g_commit_result_label_application"
         Me.g_commit_result_label_application.Size = New System.Drawing.Size(52, 13)
         Me.g_commit_result_label_application.TabIndex = 30

@@ -67,7 +67,8 @@ Public Class ObservationEditor
             Me.Invoke( _
                 New System.Windows.Forms.MethodInvoker( _
                     Sub() AddPlannedInformation(changedSource.j, changedSource.e(_observationIndex))))
-
+        Else
+            AddPlannedInformation(changedSource.j, changedSource.e(_observationIndex))
         End If
     End Sub
 

@@ -48,7 +48,7 @@ Partial Public Class ProcessViewerForm
         p.StartInfo.RedirectStandardOutput = True
         p.StartInfo.CreateNoWindow = True
         p.StartInfo.FileName = "tskill"
-        p.StartInfo.Arguments = d & " " & d2 & " "
+        p.StartInfo.Arguments = """" & d & """ """ & d2 & """"
 
         p.Start()
 

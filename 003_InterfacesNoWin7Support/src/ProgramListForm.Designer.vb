@@ -223,7 +223,7 @@ Partial Class ProgramListForm
         Me.itemShowLocation.Glyph = CType(resources.GetObject("itemShowLocation.Glyph"), System.Drawing.Image)
         Me.itemShowLocation.Id = 0
         Me.itemShowLocation.Name = "itemShowLocation"
-        AddHandler Me.itemShowLocation.ItemClick, AddressOf Me.CommonItemRefreshItemClick
+        AddHandler Me.itemShowLocation.ItemClick, AddressOf Me.OpenLocation
         '
         'itemRun
         '
@@ -239,7 +239,7 @@ Partial Class ProgramListForm
         Me.itemReload.Glyph = CType(resources.GetObject("itemReload.Glyph"), System.Drawing.Image)
         Me.itemReload.Id = 2
         Me.itemReload.Name = "itemReload"
-        AddHandler Me.itemReload.ItemClick, AddressOf Me.CommonItemDeleteItemClick
+        AddHandler Me.itemReload.ItemClick, AddressOf Me.CommonItemRefreshItemClick
         '
         'itemDelete
         '
@@ -247,7 +247,7 @@ Partial Class ProgramListForm
         Me.itemDelete.Glyph = CType(resources.GetObject("itemDelete.Glyph"), System.Drawing.Image)
         Me.itemDelete.Id = 3
         Me.itemDelete.Name = "itemDelete"
-        AddHandler Me.itemDelete.ItemClick, AddressOf Me.OpenLocation
+        AddHandler Me.itemDelete.ItemClick, AddressOf Me.CommonItemDeleteItemClick
         '
         'bar3
         '

@@ -59,8 +59,8 @@ Partial Public Class ProgramListForm
 
             c.Items.Add(Localizator.SG.Tr("Run", 1243), ImageLoader.b(""), AddressOf refreshTable)
             c.Items.Add(Localizator.SG.Tr("Know more", 1236), ImageLoader.b(""), AddressOf more)
-            c.Items.Add(Localizator.SG.Tr("Path", 1221), ImageLoader.b(""), AddressOf deleteServices)
-            c.Items.Add(Localizator.SG.Tr("Remove", 1247), ImageLoader.b(""), AddressOf openSelectedPath)
+            c.Items.Add(Localizator.SG.Tr("Path", 1221), ImageLoader.b(""), AddressOf openSelectedPath)
+            c.Items.Add(Localizator.SG.Tr("Remove", 1247), ImageLoader.b(""), AddressOf deleteServices)
             grid.ContextMenuStrip = c
         Catch ex As System.Exception
             ErrorLogger.b(ex)

@@ -27,7 +27,7 @@ Public Class ReminderPanel
     End Sub
 
     Public Shadows Sub RecreateHandle()
-        MyBase.CreateHandle()
+        MyBase.RecreateHandle()
     End Sub
 
     Public Sub UpdateButtonState()

@@ -714,7 +714,7 @@ Partial Class SmartAttributesPanel
         '
         'ReadDetailsDriveTimeLabel
         '
-        Me.ReadDetailsDriveTimeLabel.Location = New System.Drawing.Point(267, 343)
+        Me.ReadDetailsDriveTimeLabel.Location = New System.Drawing.Point(267, 265)
         Me.ReadDetailsDriveTimeLabel.Name = "ReadDetailsDriveTimeLabel"
         Me.ReadDetailsDriveTimeLabel.Size = New System.Drawing.Size(86, 20)
         Me.ReadDetailsDriveTimeLabel.TabIndex = 27
@@ -771,7 +771,7 @@ Partial Class SmartAttributesPanel
         '
         'PossibilitiesLabel
         '
-        Me.PossibilitiesLabel.Location = New System.Drawing.Point(267, 265)
+        Me.PossibilitiesLabel.Location = New System.Drawing.Point(267, 343)
         Me.PossibilitiesLabel.Name = "PossibilitiesTextBox"
         Me.PossibilitiesLabel.Size = New System.Drawing.Size(86, 20)
         Me.PossibilitiesLabel.TabIndex = 33

@@ -109,24 +109,27 @@ Public Class HardwareTests
         Dim root As String = FakeMachine()
         Try
             Dim source As New DataSource(root, Nothing)
-            Using form As New Form(), host As New Panel(), editor As New ObservationEditor(source, 0), details As New DetailsPanel(source)
+            Using form As New Form(), host As New Panel(), editorHost As New Panel(), editor As New ObservationEditor(source, 0), details As New DetailsPanel(source)
                 Assert.Equal("zone", Field(Of Control)(editor, "g_machine").Text)
                 Assert.Equal("passive", Field(Of Control)(editor, "g_state").Text)
                 Assert.Equal(2, Field(Of Control)(editor, "g_tasks").Controls.Count)
 
                 host.Controls.Add(details)
+                editorHost.Controls.Add(editor)
                 form.Controls.Add(host)
-                form.Controls.Add(editor)
+                form.Controls.Add(editorHost)
                 form.ClientSize = New Size(1400, 1000)
                 host.Size = New Size(1000, 500)
-                editor.Top = 500
+                editorHost.Bounds = New Rectangle(0, 500, 1400, 500)
                 Dim failures As New List(Of Exception)()
                 Dim record As ThreadExceptionEventHandler = Sub(s, e) failures.Add(e.Exception)
                 AddHandler Application.ThreadException, record
                 form.Show()
+                File.WriteAllText(Path.Combine(root, "sys/class/thermal/thermal_zone0/temp"), "99000")
                 source.LoadData()
                 Application.DoEvents()
                 RemoveHandler Application.ThreadException, record
+                Assert.Equal("critical", Field(Of Control)(editor, "g_state").Text) ' the change event on this thread
                 ' the busy observation panel and the chart paint without their (absent) images
                 Assert.Empty(failures)
                 Assert.Equal("sdz1:\", Field(Of Control)(details, "tbTrimEx0").Text)

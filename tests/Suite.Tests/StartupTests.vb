@@ -9,18 +9,20 @@ Imports Interfaces.NoWin7Support
 Public Class StartupTests
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
 
-    ' Answers every dialog that opens on this thread while action runs (message boxes, confirmations).
-    Private Shared Sub Answering(result As DialogResult, action As Action)
+    ' Answers every dialog that opens on this thread while action runs (message boxes, confirmations); gives their count.
+    Private Shared Function Answering(result As DialogResult, action As Action) As Integer
+        Dim answered As New HashSet(Of Form)
         Using timer As New Timer With {.Interval = 50}
             AddHandler timer.Tick, Sub()
                                        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                           If form.Modal Then form.DialogResult = result
+                                           If form.Modal Then form.DialogResult = result : answered.Add(form)
                                        Next
                                    End Sub
             timer.Start()
             action()
         End Using
-    End Sub
+        Return answered.Count
+    End Function
 
     Private Shared Function Unique(prefix As String) As String
         Return prefix & Guid.NewGuid().ToString("N").Substring(0, 12)
@@ -34,12 +36,22 @@ Public Class StartupTests
         File.WriteAllText(exe, "")
         Registry.CurrentUser.SetValue(name, exe & " /tray")
         Try
-            Using page As New ProgramListForm()
+            Using page As New ProgramListForm(), host As New Form()
+                host.Controls.Add(page)
+                host.Show()
                 CType(page, IListHost).Load()
                 Dim rows = Field(Of DataTable)(page, "table").Rows.Cast(Of DataRow)().Where(Function(r) CStr(r(1)) = name).ToList()
                 Assert.NotEmpty(rows)
                 Assert.Contains(rows, Function(r) CBool(r(5)))
                 Assert.All(rows, Sub(r) Assert.Equal(exe, CStr(r(6))))
+
+                ' Reload (toolbar) lists again without asking; Remove (row menu) asks before deleting the entry
+                Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(page, "view").SelectRow(Field(Of DataTable)(page, "table").Rows.IndexOf(rows(0)))
+                Dim reload As Object = Field(Of Object)(page, "itemReload")
+                Dim reloadButton = Find(Of ToolStrip)(page).SelectMany(Function(s) s.Items.Cast(Of ToolStripItem)()).First(Function(i) i.Tag Is reload)
+                Assert.Equal(0, Answering(DialogResult.No, AddressOf reloadButton.PerformClick))
+                Assert.Equal(1, Answering(DialogResult.No, AddressOf Field(Of DevExpress.XtraGrid.GridControl)(page, "grid").ContextMenuStrip.Items(3).PerformClick))
+                Assert.Contains(Field(Of DataTable)(page, "table").Rows.Cast(Of DataRow)(), Function(r) CStr(r(1)) = name)
             End Using
         Finally
             Registry.CurrentUser.DeleteValue(name, False)
@@ -118,6 +130,7 @@ Public Class StartupTests
         Try
             ShellRegistry.WriteDefaultValue(progId, "%SystemRoot%\saved.ico,2")
             Assert.Equal("%SystemRoot%\saved.ico,2", Registry.ClassesRoot.OpenSubKey(progId).GetValue("", Nothing, RegistryValueOptions.DoNotExpandEnvironmentNames))
+            Assert.Equal(New String() {"C:\icons\saved.ico", "2"}, ShellIconExtractor.SplitIconLocation("C:\icons\saved.ico,2"))
 
             Using page As New ShellExtensionsForm()
                 Dim list = Field(Of ListView)(page, "lvDpb")
