@@ -72,7 +72,7 @@ Public Class MainWindowTests
             ' the third bar button restores the selected item; with none selected its handler throws
             Dim restore As DevExpress.XtraBars.BarButtonItem = Field(Of DevExpress.XtraBars.BarButtonItem)(page, "BarButtonItem_Bar_Main_List_Change")
             form.Invoke(New MethodInvoker(Sub()
-                                              Dim view As ToolStripItem = Find(Of ToolStrip)(page).SelectMany(Function(strip) strip.Items.Cast(Of ToolStripItem)()).Single(Function(item) item.Tag Is restore)
+                                              Dim view As ToolStripItem = ViewOf(page, restore)
                                               PostClick(view.Owner, New Point(view.Bounds.X + view.Bounds.Width \ 2, view.Bounds.Y + view.Bounds.Height \ 2))
                                           End Sub))
             Assert.True(WaitFor(Function() boxes().Length > 0, 30))

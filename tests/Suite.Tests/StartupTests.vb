@@ -47,8 +47,7 @@ Public Class StartupTests
 
                 ' Reload (toolbar) lists again without asking; Remove (row menu) asks before deleting the entry
                 Field(Of DevExpress.XtraGrid.Views.Grid.GridView)(page, "view").SelectRow(Field(Of DataTable)(page, "table").Rows.IndexOf(rows(0)))
-                Dim reload As Object = Field(Of Object)(page, "itemReload")
-                Dim reloadButton = Find(Of ToolStrip)(page).SelectMany(Function(s) s.Items.Cast(Of ToolStripItem)()).First(Function(i) i.Tag Is reload)
+                Dim reloadButton As ToolStripItem = ViewOf(page, Field(Of Object)(page, "itemReload"))
                 Assert.Equal(0, Answering(DialogResult.No, AddressOf reloadButton.PerformClick))
                 Assert.Equal(1, Answering(DialogResult.No, AddressOf Field(Of DevExpress.XtraGrid.GridControl)(page, "grid").ContextMenuStrip.Items(3).PerformClick))
                 Assert.Contains(Field(Of DataTable)(page, "table").Rows.Cast(Of DataRow)(), Function(r) CStr(r(1)) = name)

@@ -25,6 +25,11 @@ Module TestHelpers
         Return found
     End Function
 
+    ' The button that shows a bar item in the tool strips below the root.
+    Function ViewOf(root As Control, barItem As Object) As ToolStripItem
+        Return Find(Of ToolStrip)(root).SelectMany(Function(strip) strip.Items.Cast(Of ToolStripItem)()).Single(Function(item) item.Tag Is barItem)
+    End Function
+
     ' Calls a private method of the object, as its event handler would run.
     Sub Run(target As Object, name As String, ParamArray args As Object())
         target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
