@@ -125,7 +125,10 @@ public partial class ScanView<T0> where T0 : System.EventArgs, IListItem
 	private void OnReset(object sender, System.EventArgs e)
 	{
 		pending = false;
-		completed(this, null);
+		if (completed != null)
+		{
+			completed(this, null);
+		}
 	}
 
 	private void OnItemRemoved(object sender, T0 item)
@@ -172,7 +175,10 @@ public partial class ScanView<T0> where T0 : System.EventArgs, IListItem
 
 	private void OnFinished(object sender, System.EventArgs e)
 	{
-		completed(this, e);
+		if (completed != null)
+		{
+			completed(this, e);
+		}
 	}
 
 	private void AddItem(object sender, T0 item)

@@ -478,12 +478,9 @@ public partial class FileScanner : ScanWorker<DeletableEntry>
 								this.AddEntry(text, extension.ToUpper().Remove(0, 1) + Localizator.SG.Tr(StringDecoder.Decode("", 1), 2202), DiskCleaner.PathInspector.GetFileSize(text));
 							}
 						}
-						else if (DiskCleaner.Options.InvalidShortcuts)
+						else if (DiskCleaner.Options.InvalidShortcuts && this.IsBrokenShortcut(text))
 						{
-							if (this.IsBrokenShortcut(text))
-							{
-								this.AddEntry(text, StringDecoder.Decode("", 6), DiskCleaner.PathInspector.GetFileSize(text));
-							}
+							this.AddEntry(text, StringDecoder.Decode("", 6), DiskCleaner.PathInspector.GetFileSize(text));
 						}
 						else if (DiskCleaner.Options.EmptyFiles && Math.Abs(Conversions.ToDouble(DiskCleaner.PathInspector.GetFileSize(text)) - 0.0) < 0.01 && Strings.InStr(text.ToLower(), StringDecoder.Decode("", 3), CompareMethod.Binary) == 0)
 						{

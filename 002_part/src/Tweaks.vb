@@ -74,7 +74,7 @@ Public Class FileRunLauncher
             If D.ShowDialog() <> DialogResult.OK Then Exit Sub
             Dim fileName As String = D.FileName
             If IO.File.Exists(fileName) = False Then Throw New Exception(String.Format(SG.Tr("", 2248), fileName))
-            Shell("runAs /profile " + fileName + "", AppWinStyle.NormalFocus, True, -1)
+            Shell("runAs /profile """ + fileName + """", AppWinStyle.NormalFocus, True, -1)
         Catch ex As Exception
             Throw New Exception(SG.Tr("", 2249) + ex.Message)
         End Try

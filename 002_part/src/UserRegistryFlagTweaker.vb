@@ -24,7 +24,7 @@ Public Class UserRegistryFlagTweaker
             If (sVal = "") Then
                 Return False
             Else
-                Return (sVal <> "")
+                Return (sVal <> "0")
             End If
         End Get
         Set(ByVal value As Boolean)

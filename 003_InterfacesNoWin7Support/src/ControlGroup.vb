@@ -72,9 +72,9 @@ Public Class ControlGroup
 			Dim ht As Integer = Controls(i).Height
 			Dim hnext As Integer = 0
 
-			If Controls.Length > i + 1 AndAlso Controls(i + 1) IsNot Nothing Then
-				hnext = Controls(i + 1).Height
-			End If
+			For j As Integer = i + 1 To Math.Min(i + _columnCount, Controls.Length) - 1
+				If Controls(j) IsNot Nothing AndAlso Controls(j).Height > hnext Then hnext = Controls(j).Height
+			Next
 
 			W += If(ht > hnext, ht, hnext)
 		Next
@@ -83,9 +83,9 @@ Public Class ControlGroup
 			Dim ht As Integer = Controls(i * _columnCount).Height
 			Dim hnext As Integer = 0
 
-			If Controls.Length > i * _columnCount + 1 Then
-				hnext = Controls(i * _columnCount + 1).Height
-			End If
+			For j As Integer = i * _columnCount + 1 To Math.Min((i + 1) * _columnCount, Controls.Length) - 1
+				If Controls(j).Height > hnext Then hnext = Controls(j).Height
+			Next
 
 			Dim ih As Integer = If((ht > hnext), ht, hnext)
 			_tlpControls.RowStyles.Add(New RowStyle(SizeType.Percent, ih / CSng(W)))

@@ -126,7 +126,9 @@ Partial Public Class DetailsPanel
     End Sub
 
     Private Sub ShowinHardwareInfo(ByVal item As DataSource)
-        Enable(item, 0, lbPartition0, tbTrimEx0, tbTrimTime3)
+        If item.a(HARDWARE_INFO_SMART_VALUE).p().Length > 0 Then
+            Enable(item, 0, lbPartition0, tbTrimEx0, tbTrimTime3)
+        End If
 
         If item.a(HARDWARE_INFO_SMART_VALUE).p().Length > 1 Then
             Enable(item, 1, lbPartition1, tbTrimEx1, tbTrimTime4)

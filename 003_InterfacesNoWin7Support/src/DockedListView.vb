@@ -166,7 +166,7 @@ Public Class DockedListView
 	Public Function GetDockedControl(ByVal containerColumn As Integer, ByVal containerRowValue As Integer) As Control
 		Dim result As Control = Nothing
 		For Each entry As DockEntry In _itemsWithControls
-			If entry.RowIndex = containerRowValue AndAlso entry.ColumnIndex = containerColumn Then
+			If entry.Item.Index = containerRowValue AndAlso entry.ColumnIndex = containerColumn Then
 				result = entry.Control
 
 				Exit For

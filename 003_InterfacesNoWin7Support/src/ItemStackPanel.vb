@@ -112,6 +112,15 @@ Public Class ItemStackPanel
 #Region "methods"
 
     Public Sub SetItems(ByVal ParamArray items As CollapsiblePanel())
+        If m_Panels IsNot Nothing Then
+            For Each panel As CollapsiblePanel In m_Panels
+                Controls.Remove(panel)
+                RemoveHandler panel.Resized, AddressOf HandlePanelShrinking
+                RemoveHandler panel.Toggled, AddressOf HandlePanelGrowing
+                RemoveHandler panel.Closed, AddressOf HandlePanelGrown
+                RemoveHandler panel.Opened, AddressOf HandlePanelShrunk
+            Next
+        End If
         m_Panels = New List(Of CollapsiblePanel)()
         For Each panel As CollapsiblePanel In items
             m_Panels.Add(panel)

@@ -496,12 +496,12 @@ Partial Public Class ProcessViewerForm
             Me.TSMEjectionDLL.Enabled = True
             Me.TSMGoToFile.Enabled = True
         Else
-            Me.TSMICheckThis.Enabled = True
-            Me.btnPage1.Enabled = True
-            Me.btnPage2.Enabled = True
-            Me.MTSMICheckThis.Enabled = True
-            Me.TSMEjectionDLL.Enabled = True
-            Me.TSMGoToFile.Enabled = True
+            Me.TSMICheckThis.Enabled = False
+            Me.btnPage1.Enabled = False
+            Me.btnPage2.Enabled = False
+            Me.MTSMICheckThis.Enabled = False
+            Me.TSMEjectionDLL.Enabled = False
+            Me.TSMGoToFile.Enabled = False
         End If
     End Sub
 
@@ -623,6 +623,7 @@ Partial Public Class ProcessViewerForm
     End Sub
 
     Private Sub livModule_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles livModule.SelectedIndexChanged
+        btnPage2_MouseClick(Nothing, Nothing)
     End Sub
 
     Private Sub TabControl1_SelectedPageChanged(ByVal sender As Object, ByVal e As DevExpress.XtraTab.TabPageChangedEventArgs) Handles TabControl1.SelectedPageChanged

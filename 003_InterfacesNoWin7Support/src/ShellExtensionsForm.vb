@@ -117,6 +117,8 @@ Public Class ShellExtensionsForm
         Cms.Items.Add("Ctrl_Restore".Tr(1608), Nothing, AddressOf RestoreMenuItem_Click)
         lvDpb.ContextMenuStrip = Cms
 
+        lvDpb.Items.Clear()
+        ImageList1.Images.Clear()
         PopulateVerbList(lvDpb, ImageList1)
     End Sub
 

@@ -169,8 +169,8 @@ Public Class StartupScanner
     Public Sub MoveEntry(ByVal item As ListViewItem, ByVal disabled As Boolean)
         Try
             If item.SubItems(6).Text = StringDecryptor.DecodeString("", 1) Then
-                CallByName(GetLocation(item.SubItems(3).Text, disabled), StringDecryptor.DecodeString("", 8), CallType.Method, item.SubItems(0).Text, False)
                 WriteEntry(GetLocation(item.SubItems(3).Text, Not disabled), item.SubItems(0).Text, item.SubItems(1).Text)
+                CallByName(GetLocation(item.SubItems(3).Text, disabled), StringDecryptor.DecodeString("", 8), CallType.Method, item.SubItems(0).Text, False)
             Else
                 Dim sourcePath As String = CStr(GetLocation(item.SubItems(3).Text, disabled) & Path.DirectorySeparatorChar & item.SubItems(0).Text & StringDecryptor.DecodeString("", 7) & item.SubItems(6).Text)
                 Dim targetFolder As String = CStr(GetLocation(item.SubItems(3).Text, Not disabled))

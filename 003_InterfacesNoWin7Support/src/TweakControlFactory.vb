@@ -7,7 +7,7 @@ Public Module TweakControlFactory
 
     Public Function CreateBooleanControlChecked(tweaker As IBooleanTweaker, inBackground As Boolean) As Control
         Dim cb As New BooleanTweakCheckBox With {.Tweaker = tweaker}
-        cb.RunInBackground = True
+        cb.RunInBackground = inBackground
         Return cb
     End Function
 

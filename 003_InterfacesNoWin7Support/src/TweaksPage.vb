@@ -277,9 +277,9 @@ Partial Public Class TweaksPage
             Dim n As Integer = If(ascending, 1, -1)
             Try
                 'Data is numeric so sort numerically
-                Dim r1 As Double = Double.Parse(DirectCast(x, ListViewItem).SubItems(col).Text)
-                Dim r2 As Double = Double.Parse(DirectCast(y, ListViewItem).SubItems(col).Text)
-                Dim result As Integer = If(r1 > r2, -1, 1)
+                Dim r1 As Double = Double.Parse(DirectCast(x, ListViewItem).SubItems(col).Text.Replace(" KB", ""))
+                Dim r2 As Double = Double.Parse(DirectCast(y, ListViewItem).SubItems(col).Text.Replace(" KB", ""))
+                Dim result As Integer = r2.CompareTo(r1)
                 Return n * result
             Catch
                 ' One or both cannot be parsed to a number, so sort alphabetically

@@ -115,6 +115,10 @@ Public Class ProcessManagerTests
             Assert.Equal(_exe, viewer.livExponent.Items(0).SubItems(1).Text)
             viewer.TabControl1.SelectedTabPage = viewer.tpModules
             Assert.NotEqual(0, viewer.livModule.Items.Count)
+            ' the module buttons wait for a module to be picked
+            Assert.False(Field(Of Control)(viewer, "btnPage2").Enabled)
+            viewer.livModule.Items(0).Selected = True
+            Assert.True(Field(Of Control)(viewer, "btnPage2").Enabled)
             ' Another process from the combo box.
             viewer.cboName.SelectedIndex = If(viewer.cboName.SelectedIndex = 0, 1, 0)
             Dim shown = CType(GetType(ProcessViewerForm).GetField("ProcessByID", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(viewer), Process)

@@ -93,6 +93,13 @@ Public Class ScanPagesTests
                 ' the page's last-run date stays a date beside its run count
                 Assert.InRange(FlagStore.GetValue(Of DateTime)("@4", DateTime.MinValue), started, DateTime.Now)
                 Assert.True(row.StartControl.Enabled)
+                ' the size column sorts by the number before its unit
+                Dim results = Field(Of DockedListView)(page, "lvTweaks")
+                For Each size As Long In {300000, 2000, 10000}
+                    results.Items.Add(CType(GetType(TweaksPage).GetMethod("CreateListItem", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(page, New Object() {New DeletableEntry(True, folder, size, "", "")}), ListViewItem))
+                Next
+                Run(page, "lvTweaks_ColumnClick", results, New ColumnClickEventArgs(2))
+                Assert.Equal({"2.00 KB", "10.00 KB", "300.00 KB"}, results.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text))
             End Using
         Finally
             drives.Remove(drive)

@@ -51,6 +51,10 @@ Public Class TweaksTests
             Assert.Single(page.Panels.OfType(Of TweaksPage2)())
             Assert.Single(page.Panels.OfType(Of LauncherPanel)())
             Assert.Same(form, WaitDialog.OwnerForm)
+            ' a group's row is as tall as its tallest control, in any column
+            Using group As New ControlGroup("group", New Label(), New Label(), New Panel() With {.Height = 90}, New Label())
+                Assert.InRange(Field(Of TableLayoutPanel)(group, "_tlpControls").Height, 90, Integer.MaxValue)
+            End Using
         End Using
     End Sub
 
@@ -68,8 +72,16 @@ Public Class TweaksTests
             Registry.CurrentUser.SetValue("MonitorSleepComputer", "SetActiveMode")
             box.RefreshValue()
             Assert.True(box.Checked)
+            ' a flag written as "0" reads back as off
+            Dim flag = DirectCast(TweakControlFactory.CreateBooleanControl(New UserRegistryFlagTweaker()), BooleanTweakCheckBox)
+            flag.Checked = True
+            flag.Checked = False
+            Assert.Equal("0", Registry.CurrentUser.GetValue("EnableInfocenterLoadCheck"))
+            flag.RefreshValue()
+            Assert.False(flag.Checked)
         Finally
             Registry.CurrentUser.DeleteValue("MonitorSleepComputer", False)
+            Registry.CurrentUser.DeleteValue("EnableInfocenterLoadCheck", False)
         End Try
     End Sub
 
