@@ -15,7 +15,7 @@ public class ShellRegistryScanner : RegistryCheckBase
 			{
 				return true;
 			}
-			if (Registry.ClassesRoot.OpenSubKey(".avi" + file) == null && Registry.ClassesRoot.OpenSubKey(".mp3" + file) == null && Registry.ClassesRoot.OpenSubKey(".wmv" + file) == null)
+			if (!File.Exists(file.Trim('"')) && Registry.ClassesRoot.OpenSubKey(".avi" + file) == null && Registry.ClassesRoot.OpenSubKey(".mp3" + file) == null && Registry.ClassesRoot.OpenSubKey(".wmv" + file) == null)
 			{
 				return false;
 			}

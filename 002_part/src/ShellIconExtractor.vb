@@ -25,7 +25,7 @@ Public NotInheritable Class ShellIconExtractor
 
 #Region "PlatformInvoke"
     <DllImport("user32.dll", EntryPoint:="DestroyIcon", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> _
-    Public Shared Function DestroyIcon(ByVal hIcon As Int32) As Int32            ' : handle to icon to destroy
+    Public Shared Function DestroyIcon(ByVal hIcon As IntPtr) As Int32            ' : handle to icon to destroy
         ' Do not call DestroyIcon on shared 
         ' icons. The system automatically 
         ' deletes these icons when the process 
@@ -44,8 +44,8 @@ Public NotInheritable Class ShellIconExtractor
     Private Shared Function IntExtractIconEx( _
          <MarshalAs(UnmanagedType.VBByRefStr)> ByRef file As String, _
          ByVal resourceId As Int32, _
-         ByRef largeIcons As Int32, _
-         ByRef smallIcons As Int32, _
+         ByRef largeIcons As IntPtr, _
+         ByRef smallIcons As IntPtr, _
          ByVal iconsAmount As Int32) As Int32
     End Function
 
@@ -148,23 +148,23 @@ Public NotInheritable Class ShellIconExtractor
                                                ByVal iconIdx As Short, _
                                                ByVal wrt As Boolean) As Bitmap
         Try
-            Dim largeIcon As Int32 = 0
-            Dim smallIcon As Int32 = 0
+            Dim largeIcon As IntPtr = IntPtr.Zero
+            Dim smallIcon As IntPtr = IntPtr.Zero
             Dim cres = IntExtractIconEx(fileName, iconIdx, largeIcon, smallIcon, 1)
             If cres <= 0 Then Return Nothing
             Dim ip As IntPtr
             If True = wrt Then
-                ip = New IntPtr(largeIcon)
+                ip = largeIcon
             Else
-                ip = New IntPtr(smallIcon)
+                ip = smallIcon
             End If
             Dim bmp As Bitmap = Bitmap.FromHicon(ip)
-            If 0 = largeIcon Then
+            If IntPtr.Zero = largeIcon Then
 
             Else
                 DestroyIcon(largeIcon)
             End If
-            If 0 = smallIcon Then
+            If IntPtr.Zero = smallIcon Then
 
             Else
                 DestroyIcon(smallIcon)

@@ -317,7 +317,7 @@ Partial Public Class ItemListForm
     End Sub
 
     Private Sub BarButtonItem_Bar_Main_List_Add_ItemClick(ByVal sender As System.Object, ByVal e As ItemClickEventArgs)
-        Me.DR(Me.ListView_Main_List.SelectedItems(0), Me.ImageList_Main_Images_)
+        If Me.ListView_Main_List.SelectedItems.Count > 0 Then Me.DR(Me.ListView_Main_List.SelectedItems(0), Me.ImageList_Main_Images_)
     End Sub
 
     Private Sub DR(item As ListViewItem, images As ImageList)

@@ -35,7 +35,7 @@ Public Class MessageBar
             CloseButton.Visible = m_Item.CanClose
 
             If Not m_Item.CanClose Then
-                ActionButton.Location = CloseButton.Location
+                ActionButton.Location = New Point(CloseButton.Right - ActionButton.Width, CloseButton.Top)
             End If
 
             ActionButton.Text = m_Item.ActionText

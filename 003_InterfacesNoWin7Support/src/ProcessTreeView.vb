@@ -379,11 +379,12 @@ Partial Public Class ProcessTreeView
                 While Not standardOutput.EndOfStream
                     Dim text As String = standardOutput.ReadLine()
                     If text.ToLower.Contains("not signed") Then
-                        Return status
+                        Return ""
                     End If
                 End While
                 standardOutput.Close()
                 proc.Close()
+                Return status
             Else
                 Return status
             End If

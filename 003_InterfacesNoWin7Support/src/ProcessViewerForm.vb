@@ -436,7 +436,7 @@ Partial Public Class ProcessViewerForm
 
             Try
                 liInfo(0) = Localizator.SG.Tr("Час системи", 1691)
-                liInfo(1) = .TotalProcessorTime.Seconds & Localizator.SG.Tr(Localizator.SG.Tr("сек", 1692), 1692)
+                liInfo(1) = Math.Floor(.TotalProcessorTime.TotalSeconds) & Localizator.SG.Tr(Localizator.SG.Tr("сек", 1692), 1692)
                 CreateNewListViewItem(liInfo, Me.livProcessInfo)
             Catch
 
@@ -444,7 +444,7 @@ Partial Public Class ProcessViewerForm
 
             Try
                 liInfo(0) = Localizator.SG.Tr("Час користувача", 1693)
-                liInfo(1) = .UserProcessorTime.Seconds & Localizator.SG.Tr(Localizator.SG.Tr("сек", 1692), 1692)
+                liInfo(1) = Math.Floor(.UserProcessorTime.TotalSeconds) & Localizator.SG.Tr(Localizator.SG.Tr("сек", 1692), 1692)
                 CreateNewListViewItem(liInfo, Me.livProcessInfo)
             Catch
 
@@ -461,7 +461,7 @@ Partial Public Class ProcessViewerForm
             Try
                 liInfo(0) = ProcessByID.Threads.Item(i).Id
                 liInfo(1) = ProcessByID.Threads.Item(i).StartTime
-                liInfo(2) = CInt(ProcessByID.Threads.Item(i).StartAddress)
+                liInfo(2) = CLng(ProcessByID.Threads.Item(i).StartAddress)
                 liInfo(3) = ProcessByID.Threads.Item(i).ThreadState
 
                 CreateNewListViewItem(liInfo, Me.livThreads)

@@ -129,8 +129,8 @@ Partial Public Class ProgramListForm
 
         Try
             Dim sname, descr As String
-            sname = Me.view.GetRowCellDisplayText(Me.view.GetSelectedRows().GetValue(0), Me.view.Columns("Path"))
-            descr = Me.view.GetRowCellDisplayText(Me.view.GetSelectedRows().GetValue(0), Me.view.Columns("Status"))
+            sname = Me.view.GetRowCellDisplayText(Me.view.GetSelectedRows().GetValue(0), Me.view.Columns(Localizator.SG.Tr("Path", 1221)))
+            descr = Me.view.GetRowCellDisplayText(Me.view.GetSelectedRows().GetValue(0), Me.view.Columns(Localizator.SG.Tr("Icon", 1239)))
             Try
                 Dim lt As New List(Of String)
                 Dim fromFileInfo As FileVersionInfo

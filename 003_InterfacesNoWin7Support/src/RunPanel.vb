@@ -140,7 +140,7 @@ Partial Public Class RunPanel
 		End If
 		Dim minutes, seconds As Integer
 		Dim elapsed As TimeSpan = DateTime.Now - startTime
-		minutes = elapsed.Minutes
+		minutes = CInt(Math.Floor(elapsed.TotalMinutes))
 		seconds = (DateTime.Now - startTime).Seconds Mod 60
 		lblElapsed.Text = String.Format(SG.Tr(StringDecryptor.DecodeString("", 6), 1271, New Object() {}), minutes, seconds)
 		UpdateProgress()

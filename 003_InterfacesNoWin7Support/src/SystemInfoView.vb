@@ -125,7 +125,7 @@ Partial Public Class SystemInfoView
                     ErrorLogger.a(ex)
                 End Try
             Next
-            txtCacheSize.Text = (totalCache \ 1024UL \ 1024UL) & ""
+            txtCacheSize.Text = totalCache & ""
 
             q = New Management.ObjectQuery("SELECT * FROM Win32_OperatingSystem")
             win32Query = New Management.ManagementObjectSearcher(mo, q)

@@ -24,7 +24,7 @@ Module SystemIntegration
     Public Function IsAutoStartEnabled(ByVal Instance As String) As Boolean
         Try
             If Instance.ToLower = "Start".ToLower Then
-                If Registry.CurrentUser.OpenSubKey("Control Panel\Desktop\WindowMetrics").GetValue(Instance, -1) = 0 Then
+                If Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\DriveIcons").GetValue(Instance, -1) = 0 Then
                     Return True
                 End If
             Else
@@ -40,12 +40,12 @@ Module SystemIntegration
     Public Sub SetAutoStart(ByVal Instance As String, ByVal State As Boolean)
         Try
             If State Then
-                Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\DriveIcons", True).SetValue(Instance, 0, RegistryValueKind.DWord)
+                Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\DriveIcons").SetValue(Instance, 0, RegistryValueKind.DWord)
             Else
                 If Instance.ToLower = "Start".ToLower Then
-                    Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\DriveIcons", True).SetValue(Instance, 1, RegistryValueKind.DWord)
+                    Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\DriveIcons").SetValue(Instance, 1, RegistryValueKind.DWord)
                 Else
-                    Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\DriveIcons", True).DeleteValue(Instance, False)
+                    Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Explorer\HideDesktopIcons\DriveIcons").DeleteValue(Instance, False)
                 End If
             End If
         Catch : End Try

@@ -197,4 +197,26 @@ public class ScanTests : IClassFixture<ScanTests.DataFolder>
 		new DeletableEntry(false, folder, 1, "", "").Delete();
 		Assert.False(Directory.Exists(folder));
 	}
+
+	[Fact]
+	public void ShellCommandOfAQuotedExistingFileIsNotReported()
+	{
+		string name = "scantest" + Guid.NewGuid().ToString("N"), existing = Path.GetTempFileName(), missing = existing + ".gone";
+		try
+		{
+			using (RegistryKey key = Registry.ClassesRoot.CreateSubKey(name + "\\shell\\open\\command")) key.SetValue("", "\"" + existing + "\"");
+			using (RegistryKey key = Registry.ClassesRoot.CreateSubKey(name + "\\shell\\edit\\command")) key.SetValue("", "\"" + missing + "\"");
+			List<RegistryFinding> found = new List<RegistryFinding>();
+			ShellRegistryScanner scanner = new ShellRegistryScanner();
+			scanner.ItemFound += (s, f) => { if (f.Key == name) found.Add(f); };
+			scanner.Start(false);
+			Assert.Contains(found, f => f.Data == "\"" + missing + "\"");
+			Assert.DoesNotContain(found, f => f.Data == "\"" + existing + "\"");
+		}
+		finally
+		{
+			Registry.ClassesRoot.DeleteSubKeyTree(name, false);
+			File.Delete(existing);
+		}
+	}
 }

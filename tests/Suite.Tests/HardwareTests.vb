@@ -36,6 +36,12 @@ Public Class HardwareTests
         Using view As New SystemInfoView()
             Assert.Equal(memTotal, Field(Of Control)(view, "txtTotalMemory").Text)
             Assert.NotEqual("", Field(Of Control)(view, "txtCaption").Text)
+            ' the processors' L2 cache, as WMI gives it (in kilobytes, as the memory above)
+            Dim l2 As ULong = 0
+            For Each cpu As System.Management.ManagementObject In New System.Management.ManagementObjectSearcher("SELECT * FROM Win32_Processor").Get()
+                l2 += Convert.ToUInt64(cpu("L2CacheSize"))
+            Next
+            Assert.Equal(l2.ToString(), Field(Of Control)(view, "txtCacheSize").Text)
         End Using
     End Sub
 

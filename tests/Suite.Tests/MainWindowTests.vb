@@ -69,14 +69,18 @@ Public Class MainWindowTests
                 form.Invoke(New MethodInvoker(AddressOf box.Close))
             Next
 
-            ' the third bar button restores the selected item; with none selected its handler throws
+            ' the third bar button restores the selected item: with none selected it does nothing; then a handler that throws
             Dim restore As DevExpress.XtraBars.BarButtonItem = Field(Of DevExpress.XtraBars.BarButtonItem)(page, "BarButtonItem_Bar_Main_List_Change")
-            form.Invoke(New MethodInvoker(Sub()
-                                              Dim view As ToolStripItem = ViewOf(page, restore)
-                                              PostClick(view.Owner, New Point(view.Bounds.X + view.Bounds.Width \ 2, view.Bounds.Y + view.Bounds.Height \ 2))
-                                          End Sub))
+            Dim click As New MethodInvoker(Sub()
+                                               Dim view As ToolStripItem = ViewOf(page, restore)
+                                               PostClick(view.Owner, New Point(view.Bounds.X + view.Bounds.Width \ 2, view.Bounds.Y + view.Bounds.Height \ 2))
+                                           End Sub)
+            form.Invoke(click)
+            Assert.False(WaitFor(Function() boxes().Length > 0, 3))
+            AddHandler restore.ItemClick, Sub() Throw New InvalidOperationException("zzHandlerFailed")
+            form.Invoke(click)
             Assert.True(WaitFor(Function() boxes().Length > 0, 30))
-            Assert.Contains("ArgumentOutOfRangeException", File.ReadAllText(ErrorLogger.LogFile).Substring(CInt(logged)))
+            Assert.Contains("zzHandlerFailed", File.ReadAllText(ErrorLogger.LogFile).Substring(CInt(logged)))
             For Each box As Form In boxes()
                 form.Invoke(New MethodInvoker(AddressOf box.Close))
             Next

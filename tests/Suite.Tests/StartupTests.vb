@@ -9,13 +9,15 @@ Imports Interfaces.NoWin7Support
 Public Class StartupTests
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
 
-    ' Answers every dialog that opens on this thread while action runs (message boxes, confirmations); gives their count.
-    Private Shared Function Answering(result As DialogResult, action As Action) As Integer
+    ' Answers every dialog that opens on this thread while action runs (message boxes, confirmations); gives their count
+    ' and adds their titles to the list given.
+    Private Shared Function Answering(result As DialogResult, action As Action, Optional titles As List(Of String) = Nothing) As Integer
         Dim answered As New HashSet(Of Form)
         Using timer As New Timer With {.Interval = 50}
             AddHandler timer.Tick, Sub()
                                        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                           If form.Modal Then form.DialogResult = result : answered.Add(form)
+                                           If form.Modal AndAlso answered.Add(form) Then titles?.Add(form.Text)
+                                           If form.Modal Then form.DialogResult = result
                                        Next
                                    End Sub
             timer.Start()
@@ -51,6 +53,10 @@ Public Class StartupTests
                 Assert.Equal(0, Answering(DialogResult.No, AddressOf reloadButton.PerformClick))
                 Assert.Equal(1, Answering(DialogResult.No, AddressOf Field(Of DevExpress.XtraGrid.GridControl)(page, "grid").ContextMenuStrip.Items(3).PerformClick))
                 Assert.Contains(Field(Of DataTable)(page, "table").Rows.Cast(Of DataRow)(), Function(r) CStr(r(1)) = name)
+                ' Know more (row menu) shows the entry's file under the entry's name
+                Dim titles As New List(Of String)
+                Assert.Equal(1, Answering(DialogResult.OK, AddressOf Field(Of DevExpress.XtraGrid.GridControl)(page, "grid").ContextMenuStrip.Items(1).PerformClick, titles))
+                Assert.Equal({name}, titles)
             End Using
         Finally
             Registry.CurrentUser.DeleteValue(name, False)
