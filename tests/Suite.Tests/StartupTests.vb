@@ -16,8 +16,10 @@ Public Class StartupTests
         Using timer As New Timer With {.Interval = 50}
             AddHandler timer.Tick, Sub()
                                        For Each form As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                           If form.Modal AndAlso answered.Add(form) Then titles?.Add(form.Text)
-                                           If form.Modal Then form.DialogResult = result
+                                           If form.Modal Then
+                                               If answered.Add(form) Then titles?.Add(form.Text)
+                                               form.DialogResult = result
+                                           End If
                                        Next
                                    End Sub
             timer.Start()
